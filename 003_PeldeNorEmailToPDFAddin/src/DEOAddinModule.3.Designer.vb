@@ -1,0 +1,4 @@
+Partial Public Class DEOAddinModule
+    Inherits AddinExpress.MSO.ADXAddinModule
+
+End Class

@@ -3,8 +3,6 @@ using System.Linq;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using LorsaRix.Common;
-using LorsaRix.Common.Data;
-using LorsaRix.Common.IO;
 using System.IO;
 using LorsaRix.FileToPDFHelper;
 using static LorsaRix.FileToPDFHelper.mFileHandling;

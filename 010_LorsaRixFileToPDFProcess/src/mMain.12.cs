@@ -5,7 +5,6 @@ using Microsoft.VisualBasic.CompilerServices;
 using LorsaRix.FileToPDFHelper;
 using System.Windows.Forms;
 using LorsaRix.FileToPDFProcess.My;
-using PeldeNorFIWrapper64;
 
 namespace LorsaRix.FileToPDFProcess
 {

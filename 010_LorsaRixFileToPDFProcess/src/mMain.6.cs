@@ -5,7 +5,6 @@ using System.IO;
 using System.Linq;
 using System.Runtime.InteropServices;
 using System.Windows.Forms;
-using PeldeNorFIWrapper64;
 using iTextSharp.text;
 using iTextSharp.text.pdf;
 using LorsaRix.FileToPDFHelper;

@@ -1,5 +1,4 @@
 #pragma warning disable
-using LorsaRix.ConstantsCommon;
 using LorsaRix.FileToPDFHelper;
 using LorsaRix.FileToPDFProcess.My;
 using Microsoft.VisualBasic;

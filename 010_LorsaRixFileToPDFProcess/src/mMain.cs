@@ -1,10 +1,8 @@
 #pragma warning disable 1591
 using System;
 using System.Windows.Forms;
-using PeldeNorFIWrapper64;
 using LorsaRix.FileToPDFHelper;
 using LorsaRix.Common;
-using LorsaRix.Common_Gui;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 

@@ -40,7 +40,7 @@ Partial Module mMain
 190:                strOutputFilePath += ".pdf"
 200:                strOutputFilePath = mFileHandling.GetFileNamePathAfterOverwritePolicy(strOutputFilePath)
 210:            Else
-220:                strOutputFilePath = mPDFMerger.fncClearEndSlash(mFileHandling.GetWindowsTempEpoFolder()) + "\" + mFileHandling.GetFileNameWithoutExtension(objFile.Name) + "_" & mPDFMerger.GetRandom(111, 999)
+220:                strOutputFilePath = mPDFMerger.fncClearEndSlash(mFileHandling.GetWindowsTempEpoFolder()) + "\" + mFileHandling.GetFileNameWithoutExtension(objFile.Name) + "_" & mFunctions.GetRandom(111, 999)
 230:            End If
 
 240:            If mFileFormats.IsGemBoxDocumentDocs(objFile.Name) Then

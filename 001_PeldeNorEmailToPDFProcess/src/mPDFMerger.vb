@@ -912,16 +912,6 @@ L0:
         subGlobalErrorHandler(Err.Description, Err.Number, Erl, "DocumentProcess.GetBookmarkKeyFromCollection")
         Exit Function
     End Function
-    ''' <summary>
-    ''' Int floors the result and Rnd stays below 1, so values run from Lowerbound up to Upperbound
-    ''' - 1. GetRandom(1, 6) gives 1 to 5. The generator is reseeded from the timer on every call.
-    ''' </summary>
-    Public Function GetRandom(ByVal Lowerbound As Integer, ByVal Upperbound As Integer)
-        ' Initialize the random-number generator.
-        Randomize()
-        GetRandom = Int(((Upperbound - Lowerbound) * Rnd()) + Lowerbound)
-    End Function
-
     Private Function GetWindowsTempEpoFolder() As String
         Dim strOut As String = ""
         On Error GoTo L0

@@ -11,7 +11,7 @@ Partial Public Class fSettings
     ''' later with Nothing, Nothing must not use sender or e, and they run only after all the values
     ''' they depend on are set.
     ''' </summary>
-    Private Sub fSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub fSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 10:     On Error GoTo ErrorHandling
 
 20:     setupCaptions()

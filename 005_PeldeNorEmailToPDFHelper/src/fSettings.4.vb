@@ -38,7 +38,7 @@ Partial Public Class fSettings
 240:            Exit Sub
 250:        End If
 260:        Dim intBatchNumber As Integer = 0
-270:        intBatchNumber = CInt(fncNZ(tbBatchNumber.Text, VariantType.Integer))
+270:        intBatchNumber = CInt(fNZ(tbBatchNumber.Text, VariantType.Integer))
 280:        If intBatchNumber < 25 Or intBatchNumber > 10000 Then
 290:            lvMains.Items(15).Selected = True
 300:            MsgBox("The value for batch number should between 25 and " & 10000, vbInformation)

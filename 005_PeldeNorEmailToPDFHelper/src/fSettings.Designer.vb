@@ -510,6 +510,8 @@ Partial Class fSettings
         'tabMains
         '
         Me.tabMains.Alignment = System.Windows.Forms.TabAlignment.Left
+        ' The pages name their image by key; Mono needs the tab control's image list for that (the tabs are hidden).
+        Me.tabMains.ImageList = Me.il16
         Me.tabMains.Controls.Add(Me.tpPdfOutput)
         Me.tabMains.Controls.Add(Me.tpQuickExport)
         Me.tabMains.Controls.Add(Me.tpAttachments)

@@ -14,6 +14,11 @@ Public Class frmBates
     ''' </summary>
     Public blnResetCounter As Boolean = False
     ''' <summary>
+    ''' Set by the settings dialogs that open the editor. The editor always saves the profile to
+    ''' its file, so the flag changes nothing here.
+    ''' </summary>
+    Public blnSettingsMode As Boolean = False
+    ''' <summary>
     ''' Saving under an existing profile name replaces its file, because the old file is deleted
     ''' before the new one is written. Only an exact "0" start number is rejected here. A pending
     ''' counter reset is written at this point, so Cancel discards it.

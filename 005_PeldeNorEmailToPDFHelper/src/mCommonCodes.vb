@@ -1,4 +1,7 @@
 Public Module mCommonCodes
+    ''' <summary>The VB6 variant type constant for Char, which Visual Basic .NET lacks.</summary>
+    Public Const vbChar As VariantType = VariantType.Char
+
     ''' <summary>
     ''' Replaces DBNull with an empty value of the requested type. Numeric input comes back as
     ''' passed, not converted: the string "12" stays "12", while non-numeric input becomes 0. Types

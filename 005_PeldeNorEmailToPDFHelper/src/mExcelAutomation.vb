@@ -442,4 +442,35 @@ ErrorHandler:
 ErrorHandler:
 1210:   Call mErrorHandling.subGlobalErrorHandler(Err.Description, Err.Number, Erl(), "MSOfficeExcel.GetExcelWorksheetPaperSize")
     End Function
+
+    ''' <summary>
+    ''' Office keeps the "ISO 19005-1 compliant (PDF/A)" choice of its PDF export in
+    ''' HKCU\Software\Microsoft\Office\(version)\Common\FixedFormat, value LastISO19005-1 (1 or 0);
+    ''' the newest Office version found there is used, 16.0 when there is none.
+    ''' </summary>
+    Private Function GetFixedFormatKeyPath() As String
+        Dim strVersion As String = "16.0"
+        Using objOffice As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Microsoft\Office")
+            If objOffice IsNot Nothing Then
+                For Each strName As String In objOffice.GetSubKeyNames()
+                    If IsNumeric(strName) AndAlso Val(strName) > Val(strVersion) Then strVersion = strName
+                Next
+            End If
+        End Using
+        Return "Software\Microsoft\Office\" & strVersion & "\Common\FixedFormat"
+    End Function
+
+    Public Function GetLastISO19005Setting() As Integer
+        On Error Resume Next
+        GetLastISO19005Setting = CInt(fNZ(mRegistry.ReadFromRegistry(Microsoft.Win32.RegistryHive.CurrentUser, GetFixedFormatKeyPath(), "LastISO19005-1", ""), vbInteger))
+        Err.Clear()
+    End Function
+
+    Public Sub SetLastISO19005Setting(intValue As Integer)
+        On Error GoTo ErrorHandler
+        Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\" & GetFixedFormatKeyPath(), "LastISO19005-1", intValue, Microsoft.Win32.RegistryValueKind.DWord)
+        Exit Sub
+ErrorHandler:
+        Call mErrorHandling.subGlobalErrorHandler(Err.Description, Err.Number, Erl(), "MSOfficeExcel.SetLastISO19005Setting")
+    End Sub
 End Module

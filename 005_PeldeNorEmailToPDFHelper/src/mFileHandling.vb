@@ -1463,7 +1463,13 @@ Err_Handler:
     Public Maximum As Integer
     Public InnerProgressBar As Boolean
     Public OutputFolder As String
-    Public Sub New(text As String, max As Integer, InnerBar As Boolean, Optional DestinationFolder As String = "")
+    ''' <summary>Which bar a report is for, as the value of InnerProgressBar (False 0, True -1).</summary>
+    Public Enum eStatusBar
+      outer = 0
+      inner = -1
+      Entering = inner
+    End Enum
+    Public Sub New(text As String, max As Integer, Optional InnerBar As Boolean = False, Optional DestinationFolder As String = "")
       Me.Text = text
       Me.Maximum = max
       Me.InnerProgressBar = InnerBar

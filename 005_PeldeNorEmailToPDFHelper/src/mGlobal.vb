@@ -37,6 +37,115 @@ Public Module mGlobal
         EmailBodyToPdfPageAndEmbedAttachments
         MergeAllAttachmentsOnly
         AttachmentToIndividualPdfOnly
+
+        ' The names the converter, the add-in and the batch program use for these modes; the
+        ' value is what travels on the command line, so names of the same mode share it.
+
+        ' -1 no mode chosen / not yet known (batch: -1 = use the quick default); eIncludeBatesNumber is only a default-parameter flag
+        Unknown = None
+        enUnknown = None
+        eIncludeBatesNumber = None
+
+        ' 0 email as PDF, each attachment to its own PDF (sticky: attachments to individual PDFs)
+        SaveAsSeparatePDFs = IndividualPDF
+        CurrentEmailOnlySeparatePdfs = IndividualPDF
+        enSeparate = IndividualPDF
+        IndividualPdfs = IndividualPDF
+        fileOwnPDF = IndividualPDF
+        IndividualPDFWithAttachments = IndividualPDF
+        PDF_INDIVIDUALLY_ONLY = IndividualPDF
+        TagBasedEmbeddedPDF1 = IndividualPDF
+        NeitherSaveNorAttach = IndividualPDF
+        MergedAttachmentsToPDF = IndividualPDF
+
+        ' 1 email as PDF, attachments combined into one other PDF (sticky: attachments merged into one PDF)
+        CombineAttachmentsIntoOnePDF = MergeAllAttachments
+        CurrentEmailAttachmentsIntoOnePDF = MergeAllAttachments
+        enCombineAttachmentsIntoPdf = MergeAllAttachments
+        MergedAttachmentsOnly = MergeAllAttachments
+        SinglePDFWithAttachments = MergeAllAttachments
+        ConvertWithoutAutomaticNames = MergeAllAttachments
+        enSinglePDFPages = MergeAllAttachments
+        TagBasedEmbeddedPDF2 = MergeAllAttachments
+        SaveAsAttachmentsPDF = MergeAllAttachments
+
+        ' 2 email and attachments as pages of one PDF (sticky: email + attachments into one PDF)
+        CombineAllIntoOnePDF = MergeAllAttachmentsAndEmail
+        CurrentEmailAndAttachmentsIntoOnePDF = MergeAllAttachmentsAndEmail
+        enCombineAllIntoOnePdf = MergeAllAttachmentsAndEmail
+        AttachmentsAndMessageBodyToSinglePDFEmbedPages = MergeAllAttachmentsAndEmail
+        MergedEmailAndAttachments = MergeAllAttachmentsAndEmail
+        msgOnePDF = MergeAllAttachmentsAndEmail
+        IndividualPDFWithNoAttachment = MergeAllAttachmentsAndEmail
+        enEmailFormatPDFPortfolio = MergeAllAttachmentsAndEmail
+        SeperateFilePerEmail = MergeAllAttachmentsAndEmail
+        TagBasedEmbeddedPDF3 = MergeAllAttachmentsAndEmail
+        AppendToEmbeddedPDF = MergeAllAttachmentsAndEmail
+        SaveAsRawAttachments = MergeAllAttachmentsAndEmail
+
+        ' 3 email as PDF with the original attachments embedded (PDF Portfolio)
+        PDFPortfolio = Portfolio
+        enSavePdfPortfolio = Portfolio
+        msgSaveAsPDFPortfolio = Portfolio
+        InMemory = Portfolio
+        MergeAttsSeparatedDontConvert = Portfolio
+        enPDFPortfolio = Portfolio
+        PdfAttachmentOnly1 = Portfolio
+
+        ' 4 email as PDF, original attachments saved / forwarded outside as files (enNoImageSub: naming flag only)
+        EmailWithOriginalAttachments = EmailToPdfWithOriginalAttachments
+        enCombineSeparateAttachmentsIntoEachPdf = EmailToPdfWithOriginalAttachments
+        CurrentEmailAsForwardAndAttachmentsIntoOnePDF = EmailToPdfWithOriginalAttachments
+        ConvertWithAutomaticNames = EmailToPdfWithOriginalAttachments
+        enWorkflow = EmailToPdfWithOriginalAttachments
+        PdfImagesAllInOne = EmailToPdfWithOriginalAttachments
+        enNoImageSub = EmailToPdfWithOriginalAttachments
+
+        ' 5 email as PDF without attachments (003 "pdfOnly" is this same identifier: VB ignores case)
+        MergedEmailWOAttachment = EmailToPdfWithoutAttachments
+        CurrentEmailAsForwardOnlyMsgAndAttachmentsIntoOnePDF = EmailToPdfWithoutAttachments
+        enCombineSeparateAttachmentsIntoEachPdfPlusEmailAsSeparateOne = EmailToPdfWithoutAttachments
+        PDFOnly = EmailToPdfWithoutAttachments
+        UserChoice = EmailToPdfWithoutAttachments
+        enPDFSinglePortfolio = EmailToPdfWithoutAttachments
+
+        ' 6 the email itself as an unconverted .msg/.eml file (append "As MSG", portfolio "Embed Email as MSG")
+        SaveAsMsgCompact = MSGfile
+        enPDFPages = MSGfile
+        PdfImagesPerEmail = MSGfile
+        SaveAsEML = MSGfile
+
+        ' 7 the original attachments embedded unconverted (append "As Original Attachments")
+        SaveAsMsgCompactAndOriginalAttachmentsOnly = EmbedAttachments
+        enSkipPDF = EmbedAttachments
+        SinglePdfPerImage = EmbedAttachments
+
+        ' 8 email (and emails) as PDF pages, original attachments embedded
+        AddSelectedOrigonalAttachmentsToExistingPdf = EmailBodyToPdfPageAndEmbedAttachments
+        EmailAttachmentsIntoOnePDF = EmailBodyToPdfPageAndEmbedAttachments
+        enCombineAllEmailAttachmentsIntoOnePdf = EmailBodyToPdfPageAndEmbedAttachments
+        enPDFAttachmentPortfolio = EmailBodyToPdfPageAndEmbedAttachments
+        PdfImagesText = EmailBodyToPdfPageAndEmbedAttachments
+
+        ' 9 attachments only, combined into one PDF, no email
+        AttachmentsOnlyMerged = MergeAllAttachmentsOnly
+        combineAttachments_C = MergeAllAttachmentsOnly
+        combineAttachments_F = MergeAllAttachmentsOnly
+        SaveAttachmentOnlyAtOnce = MergeAllAttachmentsOnly
+        stlPdfAttachmentsOnly = MergeAllAttachmentsOnly
+        enSinglePDFPagesExport = MergeAllAttachmentsOnly
+
+        ' 10 attachments only, each to its own PDF, no email
+        AttachmentsOnlyIndividual = AttachmentToIndividualPdfOnly
+        saveAttachmentsToOwnPDFs_F = AttachmentToIndividualPdfOnly
+        SaveAttachmentOnly = AttachmentToIndividualPdfOnly
+        odUnsupportedAttachmentsOnly = AttachmentToIndividualPdfOnly
+        PDF_INDIVIDUALLY_ONLY_AND_DELETE_ATTACHMENT = AttachmentToIndividualPdfOnly
+        enPDFAttachmentSinglePortfolio = AttachmentToIndividualPdfOnly
+
+        ' 11 new: several items / all files of a folder or zip merged into one PDF (001 merge/append fallback)
+        SinglePDF = 11
+        fileSinglePDF = SinglePDF
     End Enum
     Public Const STICKY_PDF_NAME_MERGED As String = "All_Attachments"
     Public Const STICKY_PDF_NAME_MERGED_EMAIL As String = "All_Attachments_and_Email"
@@ -113,4 +222,37 @@ ErrorHandle:
         mErrorHandling.subGlobalErrorHandler(Err.Description, Err.Number, Erl(), "MSOffice.GetForwardAsPdfQuickMode")
         Return Nothing
     End Function
+
+    ''' <summary>A checkbox setting: checked is stored as -1, unchecked as 0.</summary>
+    Public Enum enYesNo
+        eyNo = 0
+        eyYes = -1
+    End Enum
+
+    ''' <summary>intEmbedPdfsBOF / intEmbedPdfsEOF: whether the start or end PDF list is added.</summary>
+    Public Enum enPDFToEmbed
+        epteNone = 0
+        epteEmbed = -1
+    End Enum
+
+    ''' <summary>
+    ''' intEncryptedPdfPolicy, for a password-protected PDF attachment when merging: prompt for its
+    ''' password and merge its pages, embed it as an attachment, or leave it out.
+    ''' </summary>
+    Public Enum enPDFAttachmentPolicy
+        eapPromptPassword = 0
+        eapAlwaysAttach = 1
+        eapEmbedSecure = 2
+    End Enum
+
+    ''' <summary>FlattenFormFields, a checkbox setting.</summary>
+    Public Enum enApplyFlattenFormFields
+        enApplyFlattenFormFieldsNo = 0
+        enApplyFlattenFormFieldsYes = -1
+    End Enum
+
+    ''' <summary>The output format codes that the export routines take; 17 is PDF.</summary>
+    Public Enum enObjectCategory
+        ActionQuickSaveAsPDF = 17
+    End Enum
 End Module

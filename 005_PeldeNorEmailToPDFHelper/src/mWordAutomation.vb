@@ -508,11 +508,11 @@ L12:
             Case Page.PageSize.A5
                 x = 9
             Case Page.PageSize.In_11x17
-                x = 10
-            Case Page.PageSize.B4
-                x = 11
-            Case Page.PageSize.B5
                 x = wdPaperTabloid
+            Case Page.PageSize.B4
+                x = 10
+            Case Page.PageSize.B5
+                x = 11
             Case Else
                 x = wdPaperA4
         End Select

@@ -4,6 +4,7 @@ using System.Windows.Forms;
 using LorsaRix.Common.Gui;
 using LorsaRix.Licensing;
 using Microsoft.Win32;
+using TestHelpers;
 using Xunit;
 
 namespace CSharpTests

@@ -5,13 +5,13 @@ using System.Reflection;
 using System.Threading;
 using System.Windows.Forms;
 
-namespace CSharpTests
+namespace TestHelpers
 {
     /// <summary>
     /// Runs window code on a thread of its own, as a program's UI thread, and reads what the
     /// windows show.
     /// </summary>
-    internal static class Gui
+    public static class Gui
     {
         public static void Run(Action action)
         {
@@ -41,7 +41,7 @@ namespace CSharpTests
                 {
                     foreach (Form frm in Application.OpenForms.Cast<Form>().ToList())
                     {
-                        if (frm.Visible && seen.Add(frm)) onDialog(frm);
+                        if (frm.Visible && frm.Modal && seen.Add(frm)) onDialog(frm);
                     }
                 };
                 timer.Start();
@@ -74,6 +74,12 @@ namespace CSharpTests
         public static T Find<T>(Control parent, string text) where T : Control
         {
             return All(parent).OfType<T>().First(c => c.Text == text);
+        }
+
+        /// <summary>The control with the designer name given (its Name property).</summary>
+        public static T Named<T>(Control parent, string name) where T : Control
+        {
+            return All(parent).OfType<T>().First(c => c.Name == name);
         }
     }
 }

@@ -1,0 +1,74 @@
+''' <summary>
+''' The Redemption session that reads and writes messages without Outlook's security prompts, and
+''' the "safe" wrappers of Outlook items.
+''' </summary>
+Public Module mRedemption
+    Public objRdoSession As Object = Nothing
+
+    ''' <summary>
+    ''' Creates the session once; later calls reuse it. False when Redemption is not available.
+    ''' </summary>
+    Public Function StartRdoSession() As Boolean
+        On Error GoTo ErrorHandler
+        If objRdoSession Is Nothing Then objRdoSession = CreateObject("Redemption.RDOSession")
+        Return objRdoSession IsNot Nothing
+ErrorHandler:
+        objRdoSession = Nothing
+        Err.Clear()
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Logs the session off and releases it; blnGCCollect also collects the released objects.
+    ''' </summary>
+    Public Sub subShutdownRdoSession(blnGCCollect As Boolean)
+        On Error Resume Next
+        If objRdoSession Is Nothing Then Exit Sub
+        objRdoSession.Logoff()
+        ReleaseCOM(objRdoSession, blnGCCollect)
+        objRdoSession = Nothing
+        Err.Clear()
+    End Sub
+
+    ''' <summary>
+    ''' A Redemption SafeMailItem over the Outlook item; Nothing when none can be made.
+    ''' </summary>
+    Public Function GetSafeObject(objItem As Object) As Object
+        On Error GoTo ErrorHandler
+        Dim objSafeItem As Object = CreateObject("Redemption.SafeMailItem")
+        objSafeItem.Item = objItem
+        Return objSafeItem
+ErrorHandler:
+        Err.Clear()
+        Return Nothing
+    End Function
+
+    Public Function GetSafeBody(objSafeItem As Object) As String
+        On Error Resume Next
+        GetSafeBody = ""
+        GetSafeBody = objSafeItem.Body
+        Err.Clear()
+    End Function
+
+    ''' <summary>
+    ''' The plain text body when blnPlainText is True, else the HTML body; "" when it cannot be read.
+    ''' </summary>
+    Public Function GetSafeBodyFromOutlookItem(objItem As Object, blnPlainText As Boolean) As String
+        On Error Resume Next
+        GetSafeBodyFromOutlookItem = ""
+        Dim objSafeItem As Object = GetSafeObject(objItem)
+        If blnPlainText Then
+            GetSafeBodyFromOutlookItem = objSafeItem.Body
+        Else
+            GetSafeBodyFromOutlookItem = objSafeItem.HTMLBody
+        End If
+        Err.Clear()
+    End Function
+
+    Public Function GetSenderNameFromEmail(objItem As Object) As String
+        On Error Resume Next
+        GetSenderNameFromEmail = ""
+        GetSenderNameFromEmail = GetSafeObject(objItem).SenderName
+        Err.Clear()
+    End Function
+End Module

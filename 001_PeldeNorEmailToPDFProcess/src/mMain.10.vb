@@ -84,7 +84,7 @@ Partial Module mMain
 
 560:                If intChosenPDFStickyFile = mGlobal.enPDFExportMode.AppendToEmbeddedPDF Then
 570:                    strExportedMessage = mPDFMerger.fncClearEndSlash(strDestinationOutputFile) & "\" & GetValidNameEmbeddedPDF(mGlobal.enPDFExportMode.AppendToEmbeddedPDF, "")
-580:                    strExportedMessage = mPdfConversion.GemBoxDocumentToPdf(SourceFile, OriginDestinationFile, False, False, strEmailSubjectFromAddin)
+580:                    strExportedMessage = mPdfConversion.GemBoxDocumentToPdf(strDestinationFolderFiles, strExportedMessage, False, False, strEmailSubjectFromAddin)
                     End If
 600:                strAttachmentsAppended = ConvertAttachmentsToStickyPDF(strCapturedAttachments, strDestinationOutputFile, strExportedMessage, strRecipientsTo, strMsgRecipientsCc,
                                                                    BackgroundWorker1, e, i + 1, strConvertAttachmentsFileSuffix)

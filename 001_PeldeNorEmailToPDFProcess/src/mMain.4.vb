@@ -8,24 +8,6 @@ Imports PeldeNor.EmailToPDFHelper.mWordAutomation
 Imports PeldeNor.EmailToPDFHelper.mErrorHandling
 
 Partial Module mMain
-    Private blnAdvancedMode As Boolean
-    Private intOriginFileFormat As Integer
-    Public blnForward As Boolean
-    Public blnMergeItemsToPDF As Boolean
-    Private strXMLIndexFile As String
-    Private strXMLIndexContent As String
-    Private strEmailSubjectFromAddin As String
-    Private strAttachmentPrefix As String
-    Private intChosenPDFExportFile As enPDFExportMode
-    Public SourceFile As String
-    Private strAttachmentsTempFolderPath As String
-    Private EmailEntryID As String
-    Private EmailStoreID As String
-    Private blnAppendToExistingPDF As Boolean
-    ''' <summary>
-    ''' Holds either an output folder or an output file path. Both are handled below.
-    ''' </summary>
-    Private OriginDestinationFile As String
 
     ''' <summary>
     ''' Converts the attachments of one email to PDF and then, by export mode, embeds unsupported
@@ -483,6 +465,94 @@ L0:
         Exit Function
 L3:
         subGlobalErrorHandler(Err.Description, Err.Number, Erl, "DocumentProcess.AttachmentsToPDF")
+    End Function
+
+    ''' <summary>
+    ''' Converts the files of an e-mail's attachments folder to PDF with toPDF, in the order of its
+    ''' ReorderList.txt when it has one, reporting each on the inner progress bar and leaving the
+    ''' pictures listed in its ExtLst.txt as they are. Returns the PDFs, CRLF-joined, when
+    ''' blnOutputRawPDFOnly is set or each attachment is to be a PDF of its own; otherwise merges
+    ''' them: with the e-mail's PDF into that PDF (MergeAllAttachmentsAndEmail), into
+    ''' strEmailPDFFilePath itself in the attachments-only mode, else into "(e-mail PDF
+    ''' name)_Attachments.pdf" in the destination folder, and returns the merged PDF.
+    ''' strSourceFilesInFolder gets the bookmark titles, intConvertedPdfs the number converted.
+    ''' </summary>
+    Public Function ConvertAttachmentsToPDF(ByVal strAttachmentFolderPath As String,
+                                            ByVal strDestinationFolderPath As String,
+                                            ByVal strEmailPDFFilePath As String,
+                                            ByRef BackgroundWorker1 As BackgroundWorker,
+                                            ByRef e As DoWorkEventArgs,
+                                            ByVal intEmailCounter As Integer,
+                                            ByVal blnLocalForward As Boolean,
+                                            ByVal blnAdvancedMode As Boolean,
+                                            ByRef strSourceFilesInFolder As String,
+                                            ByVal blnOutputRawPDFOnly As Boolean,
+                                            ByRef intConvertedPdfs As Integer) As String
+#If Not Debug Then
+        On Error GoTo L0
+#End If
+        Dim strListFile As String = fncClearEndSlash(strAttachmentFolderPath) & "\" & REORDER_FILE
+        Dim strExemptedFile As String = fncClearEndSlash(strAttachmentFolderPath) & "\" & EXEMPTED_FILE
+        Dim dicExemptedList As New cSingleList
+        If My.Computer.FileSystem.FileExists(strExemptedFile) Then dicExemptedList.FromString(My.Computer.FileSystem.ReadAllText(strExemptedFile), vbNewLine)
+
+        Dim arrFiles() As String
+        If My.Computer.FileSystem.FileExists(strListFile) Then
+            arrFiles = Split(My.Computer.FileSystem.ReadAllText(strListFile), vbCrLf)
+        Else
+            arrFiles = GetAllFilesInArrayFromFolder(strAttachmentFolderPath)
+        End If
+
+        Dim strPDFs As String = ""
+        Dim strTitles As String = ""
+        Dim intCount As Integer = 0
+        intConvertedPdfs = 0
+        For Each strFile As String In arrFiles
+            If BackgroundWorker1.CancellationPending Then
+                e.Cancel = True
+                Exit For
+            End If
+            Dim objFile As New IO.FileInfo(strFile)
+            intCount = intCount + 1
+            If objFile.Exists And objFile.Name <> REORDER_FILE And objFile.Name <> EXEMPTED_FILE Then
+                BackgroundWorker1.ReportProgress(intCount, New ControlWithText(intCount & "/" & arrFiles.Length & " attachments converted to PDF. Working on '" & GetFileName50characters(objFile.Name) & "'", arrFiles.Length, True, ""))
+                Dim strPDF As String = toPDF(objFile, strDestinationFolderPath, dicExemptedList, blnAdvancedMode, blnOutputRawPDFOnly, intConvertedPdfs + 1)
+                If strPDF <> "" Then
+                    strPDFs = strPDFs & If(strPDFs = "", "", vbCrLf) & strPDF
+                    strTitles = strTitles & If(strTitles = "", "", vbCrLf) & "Attachment: " & objFile.Name
+                    intConvertedPdfs = intConvertedPdfs + 1
+                End If
+            End If
+        Next
+        strSourceFilesInFolder = strTitles
+
+        If strPDFs = "" Or blnOutputRawPDFOnly _
+           Or intChosenPDFExportFile = enPDFExportMode.IndividualPDF _
+           Or intChosenPDFExportFile = enPDFExportMode.AttachmentToIndividualPdfOnly Then
+            Return strPDFs
+        End If
+
+        ' A PDF attachment comes back marked ".PASSWORD"; the merge opens it, or embeds it whole when it cannot.
+        Dim lstPDFs As New List(Of String)(Split(Replace(strPDFs, ".PASSWORD", ""), vbCrLf))
+        Dim lstTitles As New List(Of String)(Split(strTitles, vbCrLf))
+        Dim strMergedPDF As String
+        Dim blnIntoEmailPDF As Boolean = intChosenPDFExportFile = enPDFExportMode.MergeAllAttachmentsAndEmail
+        If blnIntoEmailPDF Then
+            ' The e-mail's own PDF is the first part, or the last with intEmailAtEnd; the result replaces it.
+            strMergedPDF = strEmailPDFFilePath
+            Dim intAt As Integer = If(objGlobalSettings.intEmailAtEnd = 0, 0, lstPDFs.Count)
+            lstPDFs.Insert(intAt, strEmailPDFFilePath)
+            lstTitles.Insert(intAt, "Email: " & strEmailSubjectFromAddin)
+        ElseIf intChosenPDFExportFile = enPDFExportMode.MergeAllAttachmentsOnly Then
+            strMergedPDF = strEmailPDFFilePath
+        Else
+            strMergedPDF = fncClearEndSlash(strDestinationFolderPath) & "" & GetFileNameWithoutExtension(Replace(strEmailPDFFilePath, ".tmp", "")) & "_Attachments.pdf"
+        End If
+        If Not CombinePdfs(blnIntoEmailPDF, lstPDFs.ToArray(), lstTitles.ToArray(), strMergedPDF, False) Then Return ""
+        Return strMergedPDF
+        Exit Function
+L0:
+        subGlobalErrorHandler(Err.Description, Err.Number, Erl, "DocumentProcess.ConvertAttachmentsToPDF")
     End Function
 
     ''' <summary>

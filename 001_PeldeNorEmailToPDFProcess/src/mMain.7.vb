@@ -537,7 +537,7 @@ Partial Module mMain
                             If objGlobalSettings.intOpenOutputFolder <> 0 Then
 
                                 Dim strPDFSaveFolder As String = ""
-                                strPDFSaveFolder = fncGetFolderPath(strActualPDFOutput)
+                                strPDFSaveFolder = fncGetFolderPath(Split(strAllAttachments, vbCrLf)(0))
 
                                 If My.Computer.FileSystem.DirectoryExists(strPDFSaveFolder) Then
                                     System.Diagnostics.Process.Start(strPDFSaveFolder)

@@ -229,7 +229,6 @@ PROC_ERR:
 540:                            End If
 550:                        Else
 560:                            If LCase(GetExtensionNameWithoutDotFromFileName(objFile.Name)) = "pdf" Then
-570:                                If Not intChosenPDFStickyFile = enPDFExportMode.TagBasedEmbeddedPDF1 Then
 580:                                    If intChosenPDFStickyFile = enPDFExportMode.TagBasedEmbeddedPDF1 Then
 590:                                        strTempAttachmentFilePath = fncClearEndSlash(strDestinationFolderPath) & "\" & objFile.Name
 600:                                        If My.Computer.FileSystem.FileExists(strTempAttachmentFilePath) Then
@@ -247,7 +246,6 @@ PROC_ERR:
 720:                                    End If
 
 730:                                    strTempAttachmentFilePath = strTempAttachmentFilePath & ".PASSWORD"
-740:                                End If
 750:                            ElseIf LCase(GetExtensionNameWithoutDotFromFileName(objFile.Name)) = "zip" Then
 760:                                If objGlobalSettings.intExcludeZIPEmbed = 0 Then
 770:                                    boolIsZIPAttachment = True

@@ -31,7 +31,7 @@ Partial Module mMain
     ''' <summary>
     ''' Both export modes start as Unknown, while the sticky mode starts as None.
     ''' </summary>
-    Private intChosenPDFExportFile As mGlobal.enPDFExportMode = mGlobal.enPDFExportMode.Unknown
+    Friend intChosenPDFExportFile As mGlobal.enPDFExportMode = mGlobal.enPDFExportMode.Unknown
     Private intChosenPDFExportFileChild As mGlobal.enPDFExportMode = mGlobal.enPDFExportMode.Unknown
     Private intChosenPDFStickyFile As mGlobal.enPDFExportMode = mGlobal.enPDFExportMode.None
     Private AttachmentFileName As String = ""

@@ -16,10 +16,10 @@ Public Module mPDFMerger
     Private Const Page_End As String = " Pages)"
 
     ''' <summary>
-    ''' The command is pipe-separated: 0 inbox name, 1 source folder, 2 destination PDF, 3 ascending
-    ''' sort, 4 single folder, 5 keep original files, 6 merge mode, 7 CRLF list of PDFs or the word
-    ''' CORN, 8 MSG folder, 9 EML folder, 10 attachment encryption mode, 11 folder name index, 12
-    ''' CRLF list of display names. Returns the final PDF path. Returns Nothing when the command or
+    ''' The command is pipe-separated: 0 CRLF list of PDFs, 1 CRLF list of their display names, 2
+    ''' destination PDF, 3 ascending sort, 4 single folder, 5 keep original files, 6 merge mode, 7
+    ''' the word CORN or empty, 8 MSG folder (entry ID), 9 EML folder (store ID), 10 attachment
+    ''' encryption mode, 11 folder name index. Returns the final PDF path. Returns Nothing when the command or
     ''' destination is empty or an error reaches L1. correctPassword carries a password accepted in
     ''' one step into the later ones.
     ''' </summary>
@@ -80,10 +80,12 @@ Public Module mPDFMerger
             Err.Clear()
 
             On Error Resume Next
-            strPdfPdfFolder = mWordAutomation.DecodeFriendlyCommandParameter(arrIn(7))
+            ' Every caller sends the PDF list in field 0 and their display names in field 1.
+            strPdfPdfFolder = mWordAutomation.DecodeFriendlyCommandParameter(arrIn(0))
+            strMSGEMLFilesFolders = mWordAutomation.DecodeFriendlyCommandParameter(arrIn(1))
             ' The literal CORN selects the alternate order below and is also passed to CombinePdfs
             ' to keep the source files.
-            If strPdfPdfFolder = "CORN" Then
+            If arrIn(7) = "CORN" Then
                 blnPdfPdfCorn = True
             End If
             Err.Clear()
@@ -99,7 +101,6 @@ Public Module mPDFMerger
             strEMLFolder = arrIn(9)
             blnAttachmentEncryptionMode = CBool((arrIn(10)))
             strEmailOutlookFolderNameIndex = mWordAutomation.DecodeFriendlyCommandParameter(arrIn(11))
-            strMSGEMLFilesFolders = mWordAutomation.DecodeFriendlyCommandParameter(arrIn(12))
             Err.Clear()
         End If
         'reposition the attachments before the merge content
@@ -303,7 +304,7 @@ Public Module mPDFMerger
                 If Not strEMLFolder = "" And Not strMSGFolder = "" Then
                     ' Only the path of a temp text file is sent. The file holds the pipe-separated
                     ' details, ending in a pipe.
-                    strCustomeAttachmentStringsOfPdf_file = strDestinationPdfNameWithPath & "|" & strEMLFolder & "|" & strMSGFolder & "|" & strEmailOutlookFolderNameIndex & "|" & CInt(bIsAttachValid) & "|"
+                    strCustomeAttachmentStringsOfPdf_file = strDestinationPdfNameWithPath & "|" & strMSGFolder & "|" & strEMLFolder & "|" & strEmailOutlookFolderNameIndex & "|" & CInt(bIsAttachValid) & "|"
                     Dim strTextFileofAttachments As String = fncClearEndSlash(GetWindowsTempEpoFolder()) & "\" & GenerateRandomString(7) & ".txt"
                     On Error Resume Next
                     My.Computer.FileSystem.WriteAllText(strTextFileofAttachments, strCustomeAttachmentStringsOfPdf_file, False)
@@ -1045,7 +1046,7 @@ L0:
                     blnBatesOption = True
                 End If
 
-                If mGlobal.objGlobalSettings.intSecurityPdfForwarded Then
+                If mGlobal.objGlobalSettings.intSecurityPdfAppended Then
                     originalOption = True
                 End If
             Case ePdfMode.eConverted
@@ -1057,7 +1058,7 @@ L0:
                     blnBatesOption = True
                 End If
 
-                If mGlobal.objGlobalSettings.intSecurityPdfForwarded Then
+                If mGlobal.objGlobalSettings.intSecurityPdfConverted Then
                     originalOption = True
                 End If
             Case ePdfMode.eEmbed
@@ -1069,7 +1070,7 @@ L0:
                     blnBatesOption = True
                 End If
 
-                If mGlobal.objGlobalSettings.intSecurityPdfForwarded Then
+                If mGlobal.objGlobalSettings.intSecurityPdfEmbeded Then
                     originalOption = True
                 End If
         End Select

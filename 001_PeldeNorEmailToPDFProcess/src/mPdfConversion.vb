@@ -361,7 +361,7 @@ L0:
 
             'Handle Err message for Gembox 7 - out of memory
             If strErrMsg <> "" Then
-                If InStr(strErrMsg, "System.OutOfMemoryException" > 0) <> 0 Then
+                If InStr(strErrMsg, "System.OutOfMemoryException") > 0 Then
                     Err.Clear()
                     GoTo L25
                 End If
@@ -819,7 +819,7 @@ L0:
 
             'Handle Err message for Gembox 7 - out of memory
             If strErrMessage <> "" Then
-                If InStr(strErrMessage, "System.OutOfMemoryException" > 0) <> 0 Then
+                If InStr(strErrMessage, "System.OutOfMemoryException") > 0 Then
                     Err.Clear()
                     ' A partial PDF from the failed save is deleted first so automation writes a
                     ' fresh file. Delete errors are ignored.
@@ -983,7 +983,7 @@ L0:
 
             'Handle Err message for Gembox 7 - out of memory
             If errorMessagePPTtoPDFProcess <> "" Then
-                If InStr(errorMessagePPTtoPDFProcess, "System.OutOfMemoryException" > 0) <> 0 Then
+                If InStr(errorMessagePPTtoPDFProcess, "System.OutOfMemoryException") > 0 Then
                     Err.Clear()
                     GoTo L1
                 End If
@@ -1009,5 +1009,17 @@ L2:
         Exit Function
 L4:
         mErrorHandling.subGlobalErrorHandler(Err.Description, Err.Number, Erl, "mPdfConversion.SavePowerPointToPdf")
+    End Function
+
+    ''' <summary>One picture to a one-page PDF on the paper of the settings; True when the PDF was written.</summary>
+    Public Function ImageToPDF(strImagePath As String, strOutputFile As String, strImageName As String,
+                               intPaperSize As Integer, intPaperOrientation As Integer) As Boolean
+        Return New PdfManipulation2().ImageToPDF(strImagePath, strOutputFile, strImageName, 0, intPaperSize, intPaperOrientation) <> ""
+    End Function
+
+    ''' <summary>Each page of a TIFF to a page of one PDF on the paper of the settings; True when the PDF was written.</summary>
+    Public Function ConvertMultipageTifftoPdf(strTiffPath As String, strOutputFile As String, intPaperSize As Integer,
+                                              intPaperOrientation As Integer, strImageName As String) As Boolean
+        Return New PdfManipulation2().ConvertMultipageTifftoPdf(strTiffPath, strOutputFile, 0, intPaperSize, intPaperOrientation) <> ""
     End Function
 End Module

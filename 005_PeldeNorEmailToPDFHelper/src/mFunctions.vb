@@ -61,4 +61,48 @@ ErrorHandler:
         If intEnd = 0 Then Return ""
         Return Mid(strText, intStart, intEnd + Len(strEnd) - intStart)
     End Function
+
+    ''' <summary>The text after the first strPhrase, or "" when there is none.</summary>
+    Public Function GetContentAfterPhrase(strText As String, strPhrase As String) As String
+        Dim intPos As Integer = InStr(strText, strPhrase)
+        If intPos = 0 Then Return ""
+        Return Mid(strText, intPos + Len(strPhrase))
+    End Function
+
+    ''' <summary>The text before the first strPhrase, or "" when there is none.</summary>
+    Public Function GetContentBeforePhrase(strText As String, strPhrase As String) As String
+        Dim intPos As Integer = InStr(strText, strPhrase)
+        If intPos = 0 Then Return ""
+        Return Left(strText, intPos - 1)
+    End Function
+
+    ''' <summary>The text before the last strPhrase, or "" when there is none.</summary>
+    Public Function GetContentBeforePhraseRev(strText As String, strPhrase As String) As String
+        Dim intPos As Integer = InStrRev(strText, strPhrase)
+        If intPos = 0 Then Return ""
+        Return Left(strText, intPos - 1)
+    End Function
+
+    ''' <summary>
+    ''' The text between the last strEnd and the last strStart before it, both left out: "Report
+    ''' (3 Pages)" with "(" and " Pages)" gives "3". "" when either is missing.
+    ''' </summary>
+    Public Function GetContentBetweenTwoPhrasesRev(strText As String, strStart As String, strEnd As String) As String
+        Dim intEnd As Integer = InStrRev(strText, strEnd)
+        If intEnd = 0 Then Return ""
+        Dim intStart As Integer = InStrRev(strText, strStart, intEnd)
+        If intStart = 0 Then Return ""
+        Return Mid(strText, intStart + Len(strStart), intEnd - intStart - Len(strStart))
+    End Function
+
+    ''' <summary>True when the system's interface language is English.</summary>
+    Public Function IsEnglishOS() As Boolean
+        Return Globalization.CultureInfo.InstalledUICulture.TwoLetterISOLanguageName = "en"
+    End Function
+
+    ''' <summary>The full paths of the files in the folder (not its subfolders); none for a missing folder.</summary>
+    Public Function GetAllFilesInArrayFromFolder(strFolder As String) As String()
+        If Not IO.Directory.Exists(strFolder) Then Return New String() {}
+        Return IO.Directory.GetFiles(strFolder)
+    End Function
 End Module

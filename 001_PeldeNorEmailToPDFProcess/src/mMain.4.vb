@@ -471,7 +471,8 @@ L3:
     ''' Converts the files of an e-mail's attachments folder to PDF with toPDF, in the order of its
     ''' ReorderList.txt when it has one, reporting each on the inner progress bar and leaving the
     ''' pictures listed in its ExtLst.txt as they are. Returns the PDFs, CRLF-joined, when
-    ''' blnOutputRawPDFOnly is set or each attachment is to be a PDF of its own; otherwise merges
+    ''' blnOutputRawPDFOnly is set, or when each attachment is to be a PDF of its own and the e-mail
+    ''' is forwarded ("" when it is saved: the PDFs stay beside the e-mail's PDF); otherwise merges
     ''' them: with the e-mail's PDF into that PDF (MergeAllAttachmentsAndEmail), into
     ''' strEmailPDFFilePath itself in the attachments-only mode, else into "(e-mail PDF
     ''' name)_Attachments.pdf" in the destination folder, and returns the merged PDF.
@@ -526,10 +527,11 @@ L3:
         Next
         strSourceFilesInFolder = strTitles
 
-        If strPDFs = "" Or blnOutputRawPDFOnly _
-           Or intChosenPDFExportFile = enPDFExportMode.IndividualPDF _
+        If strPDFs = "" Or blnOutputRawPDFOnly Then Return strPDFs
+        ' PDFs of their own stay where toPDF wrote them; a forward attaches them too.
+        If intChosenPDFExportFile = enPDFExportMode.IndividualPDF _
            Or intChosenPDFExportFile = enPDFExportMode.AttachmentToIndividualPdfOnly Then
-            Return strPDFs
+            Return If(blnLocalForward, strPDFs, "")
         End If
 
         ' A PDF attachment comes back marked ".PASSWORD"; the merge opens it, or embeds it whole when it cannot.
@@ -546,7 +548,7 @@ L3:
         ElseIf intChosenPDFExportFile = enPDFExportMode.MergeAllAttachmentsOnly Then
             strMergedPDF = strEmailPDFFilePath
         Else
-            strMergedPDF = fncClearEndSlash(strDestinationFolderPath) & "" & GetFileNameWithoutExtension(Replace(strEmailPDFFilePath, ".tmp", "")) & "_Attachments.pdf"
+            strMergedPDF = fncClearEndSlash(strDestinationFolderPath) & "\" & GetFileNameWithoutExtension(Replace(strEmailPDFFilePath, ".tmp", "")) & "_Attachments.pdf"
         End If
         If Not CombinePdfs(blnIntoEmailPDF, lstPDFs.ToArray(), lstTitles.ToArray(), strMergedPDF, False) Then Return ""
         Return strMergedPDF

@@ -6,7 +6,8 @@
 //   PROGRAMHOST_LOG     the log file, one line a window
 //   PROGRAMHOST_SCRIPT  optional; lines "match|name=text|name=text|click=name": the first line whose
 //                       match is in the window's type or caption sets the named controls' texts (or
-//                       checks a check box or radio button with "true") and clicks the named button.
+//                       checks a check box or radio button with "true") and clicks the named button;
+//                       each line answers one window, so lines with the same match answer in turn.
 //                       A window no line matches is left to the program, except a message box,
 //                       which is closed with its default button.
 using System;
@@ -20,7 +21,7 @@ using System.Windows.Forms;
 internal static class ProgramHost
 {
     private static readonly HashSet<Form> Seen = new HashSet<Form>();
-    private static string[] script = new string[0];
+    private static List<string> script = new List<string>();
     private static string log;
 
     [STAThread]
@@ -29,7 +30,7 @@ internal static class ProgramHost
         string exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Environment.GetEnvironmentVariable("PROGRAMHOST_RUN"));
         log = Environment.GetEnvironmentVariable("PROGRAMHOST_LOG");
         string scriptFile = Environment.GetEnvironmentVariable("PROGRAMHOST_SCRIPT");
-        if (!string.IsNullOrEmpty(scriptFile)) script = File.ReadAllLines(scriptFile);
+        if (!string.IsNullOrEmpty(scriptFile)) script = File.ReadAllLines(scriptFile).ToList();
         new Thread(Watch) { IsBackground = true }.Start();
         return AppDomain.CurrentDomain.ExecuteAssembly(exe, args);
     }
@@ -67,6 +68,7 @@ internal static class ProgramHost
             if (messageField != null) form.Close();
             return;
         }
+        script.Remove(line);
         foreach (string step in line.Split('|').Skip(1))
         {
             string name = step.Substring(0, step.IndexOf('=')), value = step.Substring(step.IndexOf('=') + 1);

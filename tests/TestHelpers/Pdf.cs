@@ -19,9 +19,62 @@ namespace TestHelpers
             finally { reader.Close(); }
         }
 
-        public static string Text(string path)
+        /// <summary>The titles of the outline (bookmarks), depth first.</summary>
+        public static System.Collections.Generic.List<string> Bookmarks(string path)
         {
             var reader = new PdfReader(path);
+            try
+            {
+                var titles = new System.Collections.Generic.List<string>();
+                AddTitles(SimpleBookmark.GetBookmark(reader), titles);
+                return titles;
+            }
+            finally { reader.Close(); }
+        }
+
+        private static void AddTitles(System.Collections.Generic.IList<System.util.INullValueDictionary<string, object>> bookmarks, System.Collections.Generic.List<string> titles)
+        {
+            if (bookmarks == null) return;
+            foreach (var bookmark in bookmarks)
+            {
+                titles.Add((string)bookmark["Title"]);
+                AddTitles(bookmark["Kids"] as System.Collections.Generic.IList<System.util.INullValueDictionary<string, object>>, titles);
+            }
+        }
+
+        /// <summary>The names of the files embedded in the PDF (its EmbeddedFiles name tree).</summary>
+        public static System.Collections.Generic.List<string> EmbeddedFiles(string path)
+        {
+            var reader = new PdfReader(path);
+            try
+            {
+                var names = new System.Collections.Generic.List<string>();
+                PdfDictionary tree = reader.Catalog.GetAsDict(PdfName.Names)?.GetAsDict(PdfName.Embeddedfiles);
+                if (tree == null) return names;
+                foreach (PdfObject entry in PdfNameTree.ReadTree(tree).Values)
+                {
+                    var spec = (PdfDictionary)PdfReader.GetPdfObject(entry);
+                    names.Add((spec.GetAsString(PdfName.Uf) ?? spec.GetAsString(PdfName.F)).ToUnicodeString());
+                }
+                return names;
+            }
+            finally { reader.Close(); }
+        }
+
+        /// <summary>True when the PDF can be opened only with a password (the open password given opens it).</summary>
+        public static bool NeedsPassword(string path, string openPassword)
+        {
+            try { new PdfReader(path).Close(); return false; }
+            catch (BadPasswordException)
+            {
+                new PdfReader(path, System.Text.Encoding.ASCII.GetBytes(openPassword)).Close();
+                return true;
+            }
+        }
+
+        public static string Text(string path, string password = null)
+        {
+            var reader = password == null ? new PdfReader(path) : new PdfReader(path, System.Text.Encoding.ASCII.GetBytes(password));
             try
             {
                 var text = new StringBuilder();

@@ -1,0 +1,148 @@
+Imports System.IO
+Imports Microsoft.Win32
+Imports PeldeNor.EmailToPDFHelper
+Imports TestHelpers
+Imports Xunit
+
+' Part 001: the converter process, started with its command line as the add-in's launcher starts
+' it (fields encoded with EncodeFriendlyCommandParameter, paths as folder & "\" & name), inside the
+' test harness that logs its windows. The e-mails are handed over as the add-in saves them: the
+' message as .mht and its attachments in a folder. The test listens on the add-in's pipe.
+Public Class ConverterTests
+    Private Const CONVERTER As String = "PeldeNor.EmailToPDFProcess.exe"
+
+    Public Class Run
+        Public Windows As List(Of String)
+        Public Messages As List(Of String)
+    End Class
+
+    ''' <summary>Fresh settings (the product's key emptied) and a new test folder with Mail and Out in it.</summary>
+    Private Shared Function NewFolder() As String
+        Registry.CurrentUser.DeleteSubKeyTree("Software\PeldeNor\DEO", False)
+        SettingsDialogTests.ReadStoredSettings()
+        Dim strFolder As String = Files.NewFolder()
+        Directory.CreateDirectory(strFolder & "/Mail")
+        Directory.CreateDirectory(strFolder & "/Out")
+        Return strFolder
+    End Function
+
+    ''' <summary>Saves a test e-mail as the add-in does; returns its .mht and its attachments folder.</summary>
+    Private Shared Function SaveEmail(strFolder As String, strData As String, strName As String, Optional blnSticky As Boolean = False) As String()
+        StartRdoSession()
+        Dim objItem As Object = objRdoSession.GetMessageFromMsgFile(Files.Data(strData))
+        Dim strMht As String = strFolder & "\Mail\" & strName & ".mht"
+        objItem.SaveAs(strMht, 10)
+        Dim strAttachments As String
+        If blnSticky Then
+            strAttachments = subSaveAttachmentsToFolderStickyPDF(objItem, strFolder & "\Mail", strName & "_att")
+        Else
+            strAttachments = subSaveAttachmentsToFolder(objItem, strFolder & "\Mail", strName & "_att")
+        End If
+        Return {strMht, strAttachments}
+    End Function
+
+    Private Shared Function Convert(strCommand As String, Optional lstScript As IEnumerable(Of String) = Nothing) As Run
+        Using objPipe As New PipeListener("PeldeNor.EPO")
+            Dim intExit As Integer
+            Dim objRun As New Run With {.Windows = Programs.Run(CONVERTER, lstScript, 180, intExit, If(strCommand = "", {}, {strCommand}))}
+            Assert.Equal(0, intExit)
+            Threading.Thread.Sleep(500)
+            objRun.Messages = objPipe.Messages
+            Assert.DoesNotContain(objRun.Messages, Function(m) m.StartsWith("SHOW_EXCEPTION"))
+            Return objRun
+        End Using
+    End Function
+
+    Private Shared Function Encode(strText As String) As String
+        Return EncodeFriendlyCommandParameter(strText)
+    End Function
+
+    ''' <summary>The command of one e-mail: source|destination|format|forward|export mode|attachments|advanced|subject|auto|prefix|entry ID|store ID.</summary>
+    Private Shared Function SingleCommand(strFolder As String, arrEmail() As String, intMode As Integer, Optional blnForward As Boolean = False) As String
+        Return Encode(arrEmail(0)) & "|" & Encode(strFolder & "\Out\Quarterly report") & "|17|" & If(blnForward, 1, 0) & "|" & intMode & "|" &
+               Encode(arrEmail(1)) & "|0|Quarterly[WS]report|0||ENTRY-1|STORE-1"
+    End Function
+
+    ''' <summary>The lines of the index file a pipe message names.</summary>
+    Private Shared Function ReadIndex(strMessage As String, strKind As String) As String
+        Assert.StartsWith(strKind & "|", strMessage)
+        Return File.ReadAllText(strMessage.Split("|"c)(1).Replace("\", "/"))
+    End Function
+
+    <Fact>
+    Public Sub OneEmailMergedWithItsAttachmentsIsSavedOrForwarded()
+        Dim strFolder As String = NewFolder()
+        Dim objRun As Run = Convert(SingleCommand(strFolder, SaveEmail(strFolder, "quarterly.msg", "Quarterly report"), enPDFExportMode.MergeAllAttachmentsAndEmail))
+        Dim strPdf As String = strFolder & "/Out/Quarterly report.pdf"
+        Assert.Equal(4, Pdf.PageCount(strPdf))
+        Assert.Equal({"Email: Quarterly report", "Attachment: notes.txt", "Attachment: Inner mail subject.msg", "Attachment: figures.zip", "figures.txt"}, Pdf.Bookmarks(strPdf))
+        Dim strText As String = Pdf.Text(strPdf)
+        For Each strExpected As String In {"HTMLWORLD", "ATTACHMENT TEXT CONTENT", "INNERBODY", "ZIPPED FIGURES TEXT"}
+            Assert.Contains(strExpected, strText)
+        Next
+        Assert.Equal("DOC_GENERATED|PDF|" & strFolder & "\Out\Quarterly report.pdf||", objRun.Messages.Single())
+        Assert.Contains("fOutlookAlert|", objRun.Windows.Single())
+
+        strFolder = NewFolder()
+        objRun = Convert(SingleCommand(strFolder, SaveEmail(strFolder, "quarterly.msg", "Quarterly report"), enPDFExportMode.MergeAllAttachmentsAndEmail, True))
+        Dim arrIndex() As String = ReadIndex(objRun.Messages.Single(), "ATTACH_PDFS_TO_FORWARD_MAIL").Split("|"c)
+        Assert.Equal(strFolder & "\Out\Quarterly report.pdf", arrIndex(0))
+        Assert.Equal({"Quarterly report", "ENTRY-1", "STORE-1"}, arrIndex.Skip(2).Take(3))
+        Assert.Equal(4, Pdf.PageCount(strPdf))
+    End Sub
+
+    <Fact>
+    Public Sub OneEmailsAttachmentsAsPdfsOfTheirOwnMergedApartOrEmbedded()
+        Dim strFolder As String = NewFolder()
+        Convert(SingleCommand(strFolder, SaveEmail(strFolder, "quarterly.msg", "Quarterly report"), enPDFExportMode.IndividualPDF))
+        Assert.Equal({"Inner mail subject.msg.pdf", "Quarterly report.pdf", "figures.zip---figures.txt.pdf", "notes.txt.pdf"},
+                     Directory.GetFiles(strFolder & "/Out/Quarterly report_PDFs").Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal))
+        Assert.Contains("ATTACHMENT TEXT CONTENT", Pdf.Text(strFolder & "/Out/Quarterly report_PDFs/notes.txt.pdf"))
+
+        strFolder = NewFolder()
+        Convert(SingleCommand(strFolder, SaveEmail(strFolder, "quarterly.msg", "Quarterly report"), enPDFExportMode.MergeAllAttachments))
+        Assert.Equal(1, Pdf.PageCount(strFolder & "/Out/Quarterly report_PDFs/Quarterly report.pdf"))
+        Assert.Equal(3, Pdf.PageCount(strFolder & "/Out/Quarterly report_PDFs/Quarterly report_Attachments.pdf"))
+
+        strFolder = NewFolder()
+        Convert(SingleCommand(strFolder, SaveEmail(strFolder, "quarterly.msg", "Quarterly report"), enPDFExportMode.MergeAttsSeparatedDontConvert))
+        Assert.Equal(1, Pdf.PageCount(strFolder & "/Out/Quarterly report.pdf"))
+        Assert.Contains("notes.txt", Pdf.EmbeddedFiles(strFolder & "/Out/Quarterly report.pdf"))
+        Assert.Contains("figures.zip", Pdf.EmbeddedFiles(strFolder & "/Out/Quarterly report.pdf"))
+    End Sub
+
+    <Fact>
+    Public Sub TheCommandIsReadFromTheParametersFileWhenTheCommandLineIsEmpty()
+        Dim strFolder As String = NewFolder()
+        File.WriteAllText(fncClearEndSlash(GetWindowsTempEpoFolder()).Replace("\", "/") & "/parameters.txt",
+                          SingleCommand(strFolder, SaveEmail(strFolder, "statement.eml", "Statement"), enPDFExportMode.MergeAllAttachmentsAndEmail))
+        Dim objRun As Run = Convert("")
+        Assert.Contains("EMLHTMLBODY", Pdf.Text(strFolder & "/Out/Quarterly report.pdf"))
+        Assert.Contains("EML ATTACHMENT TEXT", Pdf.Text(strFolder & "/Out/Quarterly report.pdf"))
+        Assert.StartsWith("DOC_GENERATED|", objRun.Messages.Single())
+    End Sub
+
+    <Fact>
+    Public Sub WithNoCommandAtAllTheConverterSaysTheCommandIsInvalid()
+        NewFolder()
+        File.Delete(fncClearEndSlash(GetWindowsTempEpoFolder()).Replace("\", "/") & "/parameters.txt")
+        Dim objRun As Run = Convert("")
+        Assert.Equal("MessageBoxForm|Email to PDF for Outlook (Process)|Invalid command! Parameter File Exist Not", objRun.Windows.Single())
+    End Sub
+
+    <Fact>
+    Public Sub TheAttachmentsOnlyAsPdfsOfTheirOwnOrMergedIntoOne()
+        Dim strFolder As String = NewFolder()
+        Dim arrEmail() As String = SaveEmail(strFolder, "quarterly.msg", "Quarterly report")
+        Convert("ATTACHMENTSONLY|" & Encode(strFolder & "\Out\Quarterly report") & "|17|0|" & CInt(enPDFExportMode.AttachmentToIndividualPdfOnly) & "|" & Encode(arrEmail(1)) & "|0|Quarterly[WS]report|0||ENTRY-1|STORE-1")
+        Assert.Equal({"Inner mail subject.msg.pdf", "figures.zip---figures.txt.pdf", "notes.txt.pdf"},
+                     Directory.GetFiles(strFolder & "/Out").Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal))
+
+        strFolder = NewFolder()
+        arrEmail = SaveEmail(strFolder, "quarterly.msg", "Quarterly report")
+        Dim objRun As Run = Convert("ATTACHMENTSONLY|" & Encode(strFolder & "\Out\Quarterly report") & "|17|0|" & CInt(enPDFExportMode.MergeAllAttachmentsOnly) & "|" & Encode(arrEmail(1)) & "|0|Quarterly[WS]report|0||ENTRY-1|STORE-1")
+        Assert.Equal({"Attachment: notes.txt", "Attachment: Inner mail subject.msg", "Attachment: figures.zip", "figures.txt"}, Pdf.Bookmarks(strFolder & "/Out/Quarterly report.pdf"))
+        Assert.DoesNotContain("HTMLWORLD", Pdf.Text(strFolder & "/Out/Quarterly report.pdf"))
+        Assert.StartsWith("DOC_GENERATED|", objRun.Messages.Single())
+    End Sub
+End Class

@@ -145,4 +145,63 @@ Public Class ConverterTests
         Assert.DoesNotContain("HTMLWORLD", Pdf.Text(strFolder & "/Out/Quarterly report.pdf"))
         Assert.StartsWith("DOC_GENERATED|", objRun.Messages.Single())
     End Sub
+    ''' <summary>
+    ''' Writes the batch XML that the add-in's batch export writes for the e-mails (PDFFilePath is
+    ''' the merged or appended PDF without extension) and returns the batch command:
+    ''' xml|forward|export mode|merge|append|auto|advanced|child mode|.
+    ''' </summary>
+    Private Shared Function BatchCommand(strFolder As String, lstEmails As IEnumerable(Of String()), strFlags As String) As String
+        Dim strXml As String = "<DocumentProcess><PDFFilePath>" & strFolder & "\Out\Binder</PDFFilePath>"
+        For Each arrEmail As String() In lstEmails
+            strXml &= "<ConvertFile><Format>17</Format><SourceFile>" & arrEmail(0) & "</SourceFile><DestinationFile>" & strFolder & "\Out\" &
+                      Path.GetFileNameWithoutExtension(arrEmail(0).Replace("\", "/")) & "</DestinationFile><AttachmentTempFolder>" & arrEmail(1) &
+                      "</AttachmentTempFolder><AttachmentPrefix></AttachmentPrefix></ConvertFile>"
+        Next
+        File.WriteAllText(strFolder & "/Mail/job.xml", strXml & "</DocumentProcess>")
+        Return Encode(strFolder & "\Mail\job.xml") & "|" & strFlags
+    End Function
+
+    Private Shared Function TwoEmails(strFolder As String) As List(Of String())
+        Return New List(Of String()) From {SaveEmail(strFolder, "quarterly.msg", "Quarterly report"), SaveEmail(strFolder, "statement.eml", "Statement")}
+    End Function
+
+    <Fact>
+    Public Sub ABatchMakesAPdfAnEmailOrMergesThemWithTheStartAndEndPdfs()
+        Dim strFolder As String = NewFolder()
+        Convert(BatchCommand(strFolder, TwoEmails(strFolder), "0|2|0|0|0|0|0|"))
+        Assert.Equal(4, Pdf.PageCount(strFolder & "/Out/Quarterly report.pdf"))
+        Assert.Contains("EML ATTACHMENT TEXT", Pdf.Text(strFolder & "/Out/Statement.pdf"))
+        Assert.False(File.Exists(strFolder & "/Out/Binder.pdf"))
+
+        strFolder = NewFolder()
+        File.WriteAllText(strFolder & "/cover.txt", "COVER PAGE OF THE BINDER")
+        Dim strCover As String = WordAppToPdf(strFolder & "\cover.txt", strFolder & "\Cover")
+        objGlobalSettings.intEmbedPdfsBOF = enPDFToEmbed.epteEmbed
+        objGlobalSettings.dicBofList.FromString(strCover, vbNewLine)
+        objGlobalSettings.WriteSettings()
+        Dim objRun As Run = Convert(BatchCommand(strFolder, TwoEmails(strFolder), "0|2|1|0|0|0|0|"))
+        Dim strBinder As String = strFolder & "/Out/Binder.pdf"
+        Assert.Equal(8, Pdf.PageCount(strBinder))
+        Dim strText As String = Pdf.Text(strBinder)
+        Assert.StartsWith("COVER PAGE OF THE BINDER", strText)
+        Assert.True(strText.IndexOf("HTMLWORLD") < strText.IndexOf("EMLHTMLBODY"))
+        Assert.Contains("Attachment: doc.txt", Pdf.Bookmarks(strBinder))
+        Assert.Equal("PDF_GENERATED|" & strFolder & "\Out\Binder.pdf||", objRun.Messages.Single())
+    End Sub
+
+    <Fact>
+    Public Sub ABatchMakesAPdfPortfolioOrIsAppendedToAnExistingPdf()
+        Dim strFolder As String = NewFolder()
+        Convert(BatchCommand(strFolder, TwoEmails(strFolder), "0|" & CInt(enPDFExportMode.Portfolio) & "|1|0|0|0|0|"))
+        Assert.Equal({"Quarterly report.pdf", "Statement.pdf"}, Pdf.EmbeddedFiles(strFolder & "/Out/Binder.pdf"))
+
+        strFolder = NewFolder()
+        File.WriteAllText(strFolder & "/cover.txt", "EXISTING BINDER PAGE")
+        WordAppToPdf(strFolder & "\cover.txt", strFolder & "\Out\Binder")
+        Convert(BatchCommand(strFolder, TwoEmails(strFolder), "0|2|1|1|0|0|0|"))
+        Dim strText As String = Pdf.Text(strFolder & "/Out/Binder.pdf")
+        Assert.Equal(8, Pdf.PageCount(strFolder & "/Out/Binder.pdf"))
+        Assert.Contains("EXISTING BINDER PAGE", strText)
+        Assert.Contains("EMLHTMLBODY", strText)
+    End Sub
 End Class

@@ -204,4 +204,66 @@ Public Class ConverterTests
         Assert.Contains("EXISTING BINDER PAGE", strText)
         Assert.Contains("EMLHTMLBODY", strText)
     End Sub
+    ''' <summary>The PDF files and the other fields of the index that an ATTACH_FILES_TO_ORIGINAL_MAIL message names.</summary>
+    Private Shared Function StickyIndex(strMessage As String) As String()
+        Dim arrIndex() As String = ReadIndex(strMessage, "ATTACH_FILES_TO_ORIGINAL_MAIL").Split("|"c)
+        arrIndex(0) = arrIndex(0).Replace("\", "/")
+        Return arrIndex
+    End Function
+
+    <Fact>
+    Public Sub StickyPdfOfOneEmailSendsItsAttachmentsOrTheMergedPdfBackToTheEmail()
+        Dim strFolder As String = NewFolder()
+        Dim arrEmail() As String = SaveEmail(strFolder, "quarterly.msg", "Quarterly report", True)
+        Dim arrIndex() As String = StickyIndex(Convert(Encode(arrEmail(0)) & "|StickyPDF|ENTRY-1|STORE-1|" & CInt(enPDFExportMode.TagBasedEmbeddedPDF1) & "|" & Encode(arrEmail(1)) & "|Quarterly[WS]report").Messages.Single())
+        Assert.Equal("notes.pdf", Path.GetFileName(arrIndex(0)))
+        Assert.Contains("ATTACHMENT TEXT CONTENT", Pdf.Text(arrIndex(0)))
+        Assert.Equal({"ENTRY-1", "STORE-1"}, arrIndex.Skip(1).Take(2))
+        Assert.Equal({"Inner mail subject.msg", "figures.zip", "notes.txt"}, arrIndex(3).Split({vbCrLf}, StringSplitOptions.None).OrderBy(Function(f) f, StringComparer.Ordinal))
+
+        strFolder = NewFolder()
+        arrEmail = SaveEmail(strFolder, "quarterly.msg", "Quarterly report", True)
+        arrIndex = StickyIndex(Convert(Encode(arrEmail(0)) & "|StickyPDF|ENTRY-1|STORE-1|" & CInt(enPDFExportMode.TagBasedEmbeddedPDF2) & "|" & Encode(arrEmail(1)) & "|Quarterly[WS]report").Messages.Single())
+        Assert.Equal("All_Attachments(1).pdf", Path.GetFileName(arrIndex(0)))
+        Assert.Contains("ATTACHMENT TEXT CONTENT", Pdf.Text(arrIndex(0)))
+
+        strFolder = NewFolder()
+        arrEmail = SaveEmail(strFolder, "quarterly.msg", "Quarterly report", True)
+        arrIndex = StickyIndex(Convert(Encode(arrEmail(0)) & "|StickyPDF|ENTRY-1|STORE-1|" & CInt(enPDFExportMode.TagBasedEmbeddedPDF3) & "|" & Encode(arrEmail(1)) & "|Quarterly[WS]report").Messages.Single())
+        Assert.Equal("All_Attachments_and_Email(1).pdf", Path.GetFileName(arrIndex(0)))
+        Assert.Equal({"ENTRY-1", "STORE-1"}, arrIndex.Skip(1).Take(2))
+        Assert.Equal({"Email: Quarterly report", "Attachment: notes.txt"}, Pdf.Bookmarks(arrIndex(0)))
+        Assert.Contains("HTMLWORLD", Pdf.Text(arrIndex(0)))
+    End Sub
+
+    ''' <summary>
+    ''' Runs a sticky batch of the two e-mails (ConvertFile children by position: mode, e-mail,
+    ''' To and Cc, which the add-in fills with the entry and store IDs, attachments folder, subject)
+    ''' and returns the index of each message sent.
+    ''' </summary>
+    Private Shared Function StickyBatch(intMode As enPDFExportMode) As List(Of String())
+        Dim strFolder As String = NewFolder()
+        Dim strXml As String = "<DocumentProcess>"
+        Dim intEmail As Integer = 0
+        For Each arrEmail As String() In {SaveEmail(strFolder, "quarterly.msg", "Quarterly report", True), SaveEmail(strFolder, "statement.eml", "Statement", True)}
+            strXml &= "<ConvertFile><Mode>0</Mode><File>" & arrEmail(0) & "</File><To>ENTRY-" & intEmail & "</To><Cc>STORE-1</Cc><Attachments>" &
+                      arrEmail(1) & "</Attachments><Subject>Mail " & intEmail & "</Subject></ConvertFile>"
+            intEmail += 1
+        Next
+        File.WriteAllText(strFolder & "/Mail/job.xml", strXml & "</DocumentProcess>")
+        Return Convert(Encode(strFolder & "\Mail\job.xml") & "|StickyPDF|" & CInt(intMode)).Messages.Select(Function(m) StickyIndex(m)).ToList()
+    End Function
+
+    <Fact>
+    Public Sub StickyPdfOfABatchSendsEachEmailsPdfsBack()
+        Dim lstIndexes As List(Of String()) = StickyBatch(enPDFExportMode.NeitherSaveNorAttach)
+        Assert.Equal({"notes.pdf", "doc.pdf"}, lstIndexes.Select(Function(a) Path.GetFileName(a(0))))
+        Assert.Equal({"ENTRY-1", "STORE-1"}, lstIndexes(1).Skip(1).Take(2))
+        Assert.Contains("EML ATTACHMENT TEXT", Pdf.Text(lstIndexes(1)(0)))
+
+        lstIndexes = StickyBatch(enPDFExportMode.AppendToEmbeddedPDF)
+        Assert.Equal(2, lstIndexes.Count)
+        Assert.Contains("EMLHTMLBODY", Pdf.Text(lstIndexes(1)(0)))
+        Assert.Contains("EML ATTACHMENT TEXT", Pdf.Text(lstIndexes(1)(0)))
+    End Sub
 End Class

@@ -72,6 +72,18 @@ namespace TestHelpers
             }
         }
 
+        /// <summary>The names of the signature fields whose signature covers the whole document and verifies.</summary>
+        public static System.Collections.Generic.List<string> ValidSignatures(string path, string password)
+        {
+            var reader = new PdfReader(path, System.Text.Encoding.ASCII.GetBytes(password));
+            try
+            {
+                AcroFields fields = reader.AcroFields;
+                return new System.Collections.Generic.List<string>(fields.GetSignatureNames()).FindAll(name => fields.SignatureCoversWholeDocument(name) && fields.VerifySignature(name).Verify());
+            }
+            finally { reader.Close(); }
+        }
+
         public static string Text(string path, string password = null)
         {
             var reader = password == null ? new PdfReader(path) : new PdfReader(path, System.Text.Encoding.ASCII.GetBytes(password));

@@ -1,5 +1,6 @@
 Imports System.IO
 Imports Microsoft.Win32
+Imports System.Windows.Forms
 Imports PeldeNor.EmailToPDFHelper
 Imports TestHelpers
 Imports Xunit
@@ -145,6 +146,7 @@ Public Class ConverterTests
         Assert.DoesNotContain("HTMLWORLD", Pdf.Text(strFolder & "/Out/Quarterly report.pdf"))
         Assert.StartsWith("DOC_GENERATED|", objRun.Messages.Single())
     End Sub
+
     ''' <summary>
     ''' Writes the batch XML that the add-in's batch export writes for the e-mails (PDFFilePath is
     ''' the merged or appended PDF without extension) and returns the batch command:
@@ -184,7 +186,7 @@ Public Class ConverterTests
         Assert.Equal(8, Pdf.PageCount(strBinder))
         Dim strText As String = Pdf.Text(strBinder)
         Assert.StartsWith("COVER PAGE OF THE BINDER", strText)
-        Assert.True(strText.IndexOf("HTMLWORLD") < strText.IndexOf("EMLHTMLBODY"))
+        Assert.Matches("HTMLWORLD[\s\S]*EMLHTMLBODY", strText)
         Assert.Contains("Attachment: doc.txt", Pdf.Bookmarks(strBinder))
         Assert.Equal("PDF_GENERATED|" & strFolder & "\Out\Binder.pdf||", objRun.Messages.Single())
     End Sub
@@ -265,5 +267,78 @@ Public Class ConverterTests
         Assert.Equal(2, lstIndexes.Count)
         Assert.Contains("EMLHTMLBODY", Pdf.Text(lstIndexes(1)(0)))
         Assert.Contains("EML ATTACHMENT TEXT", Pdf.Text(lstIndexes(1)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub AnAttachmentFileOrFolderBecomesAPdfForTheOriginalEmail()
+        Dim strFolder As String = NewFolder()
+        File.WriteAllText(strFolder & "/Mail/notes.txt", "LOOSE NOTES TEXT")
+        Dim arrIndex() As String = StickyIndex(Convert("StickyPDF|" & Encode(strFolder & "\Mail\notes.txt") & "|ENTRY-1|STORE-1|0|notes.txt").Messages.Single())
+        Assert.Contains("LOOSE NOTES TEXT", Pdf.Text(arrIndex(0)))
+        Assert.Equal({"ENTRY-1", "STORE-1"}, arrIndex.Skip(1).Take(2))
+        Assert.False(Directory.Exists(strFolder & "/Mail"))
+
+        strFolder = NewFolder()
+        File.WriteAllText(strFolder & "/Mail/first.txt", "FIRST FILE TEXT")
+        File.WriteAllText(strFolder & "/Mail/second.txt", "SECOND FILE TEXT")
+        File.WriteAllText(strFolder & "/Mail/ReorderList.txt", strFolder & "\Mail\second.txt" & vbNewLine & strFolder & "\Mail\first.txt")
+        ' The merger reports the merged PDF first; the index for the e-mail comes last.
+        arrIndex = StickyIndex(Convert("StickyPDF|" & Encode(strFolder & "\Mail") & "|ENTRY-1|STORE-1|" & CInt(enPDFExportMode.SinglePDF) & "|Files").Messages.Last())
+        Assert.Equal("Files.pdf", Path.GetFileName(arrIndex(0)))
+        Dim strText As String = Pdf.Text(arrIndex(0))
+        Assert.Matches("SECOND FILE TEXT[\s\S]*FIRST FILE TEXT", strText)
+    End Sub
+
+    <Fact>
+    Public Sub TheSettingsAddPageNumbersCaptionProfilesIdentifierPasswordsAndSignature()
+        Dim strFolder As String = NewFolder()
+        ProfileEditorTests.ClickInSettings({"cbNewWatermark"}, "Confidential",
+                                           Sub(frmEditor)
+                                               Gui.Named(Of RadioButton)(frmEditor, "optText").Checked = True
+                                               Gui.Named(Of TextBox)(frmEditor, "tbTexts").Text = "CONFIDENTIAL"
+                                           End Sub)
+        ProfileEditorTests.ClickInSettings({"cbNewSecurity"}, "Locked",
+                                           Sub(frmEditor)
+                                               Gui.Named(Of CheckBox)(frmEditor, "chkRequireOpenPassword").Checked = True
+                                               Gui.Named(Of TextBox)(frmEditor, "tbOpenPassword").Text = "open-sesame"
+                                               Gui.Named(Of CheckBox)(frmEditor, "chkRestrictPDF").Checked = True
+                                               Gui.Named(Of TextBox)(frmEditor, "tbPermissionsPassword").Text = "owner-only"
+                                           End Sub)
+        ProfileEditorTests.ClickInSettings({"cbNewBates"}, "Exhibits",
+                                           Sub(frmEditor)
+                                               Gui.Named(Of TextBox)(frmEditor, "tbDigits").Text = "6"
+                                               Gui.Named(Of TextBox)(frmEditor, "tbStart").Text = "100"
+                                               Gui.Named(Of TextBox)(frmEditor, "tbPrefix").Text = "EX-"
+                                           End Sub)
+        With objGlobalSettings
+            .intAddPageNumber = 1
+            .intAddTitleCaption = 1
+            .strTitleCaption = "CASE FILE 42"
+            .DefaultTemplateWatermark1 = "Confidential"
+            .DefaultTemplateSecurity1 = "Locked"
+            .DefaultTemplateBates1 = "Exhibits"
+            .intWatermarkPdfFileSystem = 1
+            .intBatesPdfFileSystem = 1
+            .intSecurityPdfFileSystem = 1
+            .EmbedUniqueIdentifierToPdf = 1
+            .IdentifierPrefix = "UID-"
+            .IdentifierDigits = 4
+            .IdentifierStartAt = 7
+            .IdentifierFontName = "Arial"
+            .IdentifierFontSize = 8
+            .intAddSignature = 1
+            .intSignaturePdfFileSystem = 1
+            .strSignaturePath = Files.Data("signer.pfx")
+            .strSignaturePassword = "signpass"
+            .WriteSettings()
+        End With
+        Convert(SingleCommand(strFolder, SaveEmail(strFolder, "statement.eml", "Statement"), enPDFExportMode.MergeAllAttachmentsAndEmail))
+        Dim strPdf As String = strFolder & "/Out/Quarterly report.pdf"
+        Assert.True(Pdf.NeedsPassword(strPdf, "open-sesame"))
+        Dim strText As String = Pdf.Text(strPdf, "owner-only")
+        For Each strExpected As String In {"EMLHTMLBODY", "Page 1 of 3", "Page 3 of 3", "CASE FILE 42", "CONFIDENTIAL", "EX-000100", "EX-000102", "UID-0007"}
+            Assert.Contains(strExpected, strText)
+        Next
+        Assert.Single(Pdf.ValidSignatures(strPdf, "owner-only"))
     End Sub
 End Class

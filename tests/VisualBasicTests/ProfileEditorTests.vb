@@ -13,7 +13,7 @@ Public Class ProfileEditorTests
     ''' Shows the settings dialog and clicks each of the buttons given, answering the profile-name box
     ''' with strProfile and handing every editor that opens to onEditor.
     ''' </summary>
-    Private Shared Sub ClickInSettings(arrButtons() As String, strProfile As String, onEditor As Action(Of Form))
+    Friend Shared Sub ClickInSettings(arrButtons() As String, strProfile As String, onEditor As Action(Of Form))
         SettingsDialogTests.ReadStoredSettings()
         Gui.Run(Sub()
                     Using frm As New fSettings

@@ -8,6 +8,7 @@
 //                       match is in the window's type or caption sets the named controls' texts (or
 //                       checks a check box or radio button with "true") and clicks the named button;
 //                       each line answers one window, so lines with the same match answer in turn.
+//                       A step "wait=text" holds the line (and the log) until a control shows text.
 //                       A window no line matches is left to the program, except a message box,
 //                       which is closed with its default button.
 using System;
@@ -57,19 +58,21 @@ internal static class ProgramHost
 
     private static void Answer(Form form)
     {
+        string line = script.FirstOrDefault(l => l.Length > 0 && (form.GetType().Name + "|" + form.Text).Contains(l.Split('|')[0]));
+        string wait = line?.Split('|').FirstOrDefault(step => step.StartsWith("wait="));
+        if (wait != null && !All(form).Any(c => c.Text.Contains(wait.Substring(5)))) return;
         Seen.Add(form);
         FieldInfo messageField = form.GetType().GetField("msgbox_text", BindingFlags.Instance | BindingFlags.NonPublic);
-        string text = messageField != null ? (string)messageField.GetValue(form) : string.Join(" / ", All(form).Select(c => c.Text).Where(t => t != ""));
+        string text = messageField != null ? (string)messageField.GetValue(form) : string.Join(" / ", All(form).Select(c => c is ProgressBar ? ((ProgressBar)c).Value + "/" + ((ProgressBar)c).Maximum : c.Text).Where(t => t != ""));
         File.AppendAllText(log, form.GetType().Name + "|" + form.Text + "|" + text.Replace("\r", "").Replace("\n", " ") + Environment.NewLine);
 
-        string line = script.FirstOrDefault(l => l.Length > 0 && (form.GetType().Name + "|" + form.Text).Contains(l.Split('|')[0]));
         if (line == null)
         {
             if (messageField != null) form.Close();
             return;
         }
         script.Remove(line);
-        foreach (string step in line.Split('|').Skip(1))
+        foreach (string step in line.Split('|').Skip(1).Where(step => step != wait))
         {
             string name = step.Substring(0, step.IndexOf('=')), value = step.Substring(step.IndexOf('=') + 1);
             if (name == "click")

@@ -84,6 +84,18 @@ namespace TestHelpers
             finally { reader.Close(); }
         }
 
+        /// <summary>Writes a copy of the PDF that opens only with the password.</summary>
+        public static void Lock(string path, string lockedPath, string password)
+        {
+            var reader = new PdfReader(path);
+            try
+            {
+                using (var output = System.IO.File.Create(lockedPath))
+                    PdfEncryptor.Encrypt(reader, output, Encoding.ASCII.GetBytes(password), Encoding.ASCII.GetBytes(password), PdfWriter.AllowPrinting, true);
+            }
+            finally { reader.Close(); }
+        }
+
         public static string Text(string path, string password = null)
         {
             var reader = password == null ? new PdfReader(path) : new PdfReader(path, System.Text.Encoding.ASCII.GetBytes(password));

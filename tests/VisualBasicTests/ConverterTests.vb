@@ -341,4 +341,31 @@ Public Class ConverterTests
         Next
         Assert.Single(Pdf.ValidSignatures(strPdf, "owner-only"))
     End Sub
+
+    <Fact>
+    Public Sub APasswordProtectedPdfAmongTheAttachmentsIsOpenedWithThePasswordTheUserGives()
+        Dim strFolder As String = NewFolder()
+        Dim arrEmail() As String = SaveEmail(strFolder, "statement.eml", "Statement")
+        File.WriteAllText(strFolder & "/contract.txt", "SIGNED CONTRACT TEXT")
+        Pdf.Lock(WordAppToPdf(strFolder & "\contract.txt", strFolder & "\contract").Replace("\", "/"), arrEmail(1).Replace("\", "/") & "/contract.pdf", "letmein")
+        File.AppendAllText(arrEmail(1).Replace("\", "/") & "/" & REORDER_FILE, vbCrLf & arrEmail(1) & "\contract.pdf")
+        Dim objRun As Run = Convert(SingleCommand(strFolder, arrEmail, enPDFExportMode.MergeAllAttachmentsAndEmail),
+                                    {"frmPassword|tbPassword=guess|click=cmdOK", "frmPassword|tbPassword=letmein|click=cmdOK"})
+        Assert.Equal(2, objRun.Windows.Where(Function(w) w.StartsWith("frmPassword|")).Count())
+        Assert.Contains(objRun.Windows, Function(w) w.Contains("The password is incorrect"))
+        Dim strText As String = Pdf.Text(strFolder & "/Out/Quarterly report.pdf")
+        Assert.Contains("SIGNED CONTRACT TEXT", strText)
+        Assert.Contains("EMLHTMLBODY", strText)
+    End Sub
+
+    <Fact>
+    Public Sub TheProgressWindowShowsBothBarsAndCancelStopsTheBatch()
+        Dim strFolder As String = NewFolder()
+        Dim lstEmails As List(Of String()) = TwoEmails(strFolder)
+        lstEmails.Insert(1, SaveEmail(strFolder, "quarterly.msg", "Second report"))
+        Dim objRun As Run = Convert(BatchCommand(strFolder, lstEmails, "0|2|0|0|0|0|0|"), {"fOutlookAlert|wait=Emails : 2 of 3|click=cmdCancel"})
+        ' The outer bar at the second e-mail of three, the inner one at the attachments.
+        Assert.Matches("^fOutlookAlert\|Progress Status \(67 %\)\|Emails : 2 of 3 / 2/3 / \d+/\d+ / \d+/\d+ attachments converted to PDF", objRun.Windows.Single())
+        Assert.Equal({"Quarterly report.pdf", "Second report.pdf"}, Directory.GetFiles(strFolder & "/Out").Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal))
+    End Sub
 End Class

@@ -93,7 +93,7 @@ Public Class ConverterTests
     End Sub
 
     <Fact>
-    Public Sub OneEmailsAttachmentsAsPdfsOfTheirOwnMergedApartOrEmbedded()
+    Public Sub OneEmailsAttachmentsAsPdfsOfTheirOwnMergedApartEmbeddedOrCopied()
         Dim strFolder As String = NewFolder()
         Convert(SingleCommand(strFolder, SaveEmail(strFolder, "quarterly.msg", "Quarterly report"), enPDFExportMode.IndividualPDF))
         Assert.Equal({"Inner mail subject.msg.pdf", "Quarterly report.pdf", "figures.zip---figures.txt.pdf", "notes.txt.pdf"},
@@ -110,6 +110,12 @@ Public Class ConverterTests
         Assert.Equal(1, Pdf.PageCount(strFolder & "/Out/Quarterly report.pdf"))
         Assert.Contains("notes.txt", Pdf.EmbeddedFiles(strFolder & "/Out/Quarterly report.pdf"))
         Assert.Contains("figures.zip", Pdf.EmbeddedFiles(strFolder & "/Out/Quarterly report.pdf"))
+
+        strFolder = NewFolder()
+        Convert(SingleCommand(strFolder, SaveEmail(strFolder, "quarterly.msg", "Quarterly report"), enPDFExportMode.EmailToPdfWithOriginalAttachments))
+        Assert.Equal(1, Pdf.PageCount(strFolder & "/Out/Quarterly report_PDFs/Quarterly report.pdf"))
+        Assert.Equal("ATTACHMENT TEXT CONTENT", File.ReadAllText(strFolder & "/Out/Quarterly report_PDFs/notes.txt"))
+        Assert.True(File.Exists(strFolder & "/Out/Quarterly report_PDFs/figures.zip"))
     End Sub
 
     <Fact>

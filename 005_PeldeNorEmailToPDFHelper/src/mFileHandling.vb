@@ -634,7 +634,7 @@ Err_Handler:
 30:
     For i = Len(strFilePath) To 0 Step -1
 40:
-      If Mid(strFilePath, i, 1) = "\" Then
+      If Mid(strFilePath, i, 1) = "\" Or Mid(strFilePath, i, 1) = "/" Then
 50:
         Exit For
 60:

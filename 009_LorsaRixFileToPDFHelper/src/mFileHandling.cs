@@ -5,7 +5,7 @@ using System.IO;
 
 namespace LorsaRix.FileToPDFHelper
 {
-	static partial class mFileHandling
+	public partial class mFileHandling
 	{
 		public struct ControlWithText
 		{

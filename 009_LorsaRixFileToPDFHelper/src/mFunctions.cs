@@ -4,7 +4,7 @@ using System;
 
 namespace LorsaRix.FileToPDFHelper
 {
-	static class mFunctions
+	public partial class mFunctions
 	{
 		/// <summary>
 		/// Result lies between Lowerbound and Upperbound - 1; for example, bounds 1 and 10 give 1

@@ -5,7 +5,7 @@ using Microsoft.VisualBasic;
 
 namespace LorsaRix.FileToPDFHelper
 {
-	static partial class mGenericLang
+	public partial class mGenericLang
 	{
 		public static Dictionary<string, cPhrase> objPhrases = new Dictionary<string, cPhrase>();
 		private static string strPreviousLanguage;

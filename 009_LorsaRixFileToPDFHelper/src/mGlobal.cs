@@ -2,7 +2,7 @@ using Microsoft.VisualBasic;
 
 namespace LorsaRix.FileToPDFHelper
 {
-	static class mGlobal
+	public partial class mGlobal
 	{
 		public const string APP_TITLE = "LorsaRix PDF Converter";
 		public const string APP_TITLE_OLD = "File to PDF";
@@ -16,7 +16,20 @@ namespace LorsaRix.FileToPDFHelper
 			None = -1,
 			IndividualPDF,
 			MergeAll, // Merge all to single PDF
-			Portfolio
+			Portfolio,
+			// The converter's own names for these modes. No mode, or no override of the job's mode:
+			none = None, enFailure = None, ePDF_None = None, enModeNone = None, zipInPlace = None, pdfOriginalName = None,
+			// Each file to its own PDF.
+			OnePDFPerFile = IndividualPDF, ePDF_1File_from_1File = IndividualPDF, enSeperateFilesSaveToMatchingPDF = IndividualPDF, PDFEachFileZip = IndividualPDF, SingleTIFFSingleFolder = IndividualPDF,
+			// All files merged into one PDF.
+			OnePDFForAllFiles = MergeAll, OnePDF = MergeAll, Combined = MergeAll, ePDF_1File_from_nFiles = MergeAll, enBulkFilesSaveToSinglePDF = MergeAll, AllFilesTogetherInOne = MergeAll,
+			PDFAllFileZip = MergeAll, enCombineMode = MergeAll, enModeFile = MergeAll, zipIndividualFilesToSeparatePDF = MergeAll, MultiTIFFSingleFiles = MergeAll, AllAttachmentsPrintFile = MergeAll,
+			// The original files embedded in one PDF portfolio.
+			Separate = Portfolio, PortfolioDocument = Portfolio, AllFilesTogetherInSeparatePDFs = Portfolio, enModeFolder = Portfolio, zipInSecondaryFolders = Portfolio, PDFCombine1stLevelZip = Portfolio,
+			// Appending to a PDF: the file alone, without the files inside an archive or e-mail.
+			NoAttachmentsPrintFile = 3,
+			// A zip job whose mode is chosen after extraction: ExtractZipFile registers the extracted files in PDFParameters.dicFiles.
+			Undefined = 4
 		}
 
 		public const string CONST_MERGED_DOCUMENTS_TITLE = "MergedDocuments.pdf";

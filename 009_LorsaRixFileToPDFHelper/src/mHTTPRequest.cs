@@ -7,7 +7,7 @@ using System.Text;
 
 namespace LorsaRix.FileToPDFHelper
 {
-	static class mHTTPRequest
+	public partial class mHTTPRequest
 	{
 		/// <summary>
 		/// Returns the body, read as UTF-8, only for 200 OK. Any other status, and every network

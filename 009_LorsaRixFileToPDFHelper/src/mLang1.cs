@@ -2,7 +2,7 @@ using Microsoft.VisualBasic;
 
 namespace LorsaRix.FileToPDFHelper
 {
-	static class mLang1
+	public partial class mLang1
 	{
 		/// <summary>
 		/// Default English interface texts, held in mutable fields so another language can replace

@@ -6,7 +6,7 @@ using Microsoft.VisualBasic;
 
 namespace LorsaRix.FileToPDFHelper
 {
-	static partial class mListViewFunctions
+	public partial class mListViewFunctions
 	{
 		/// <summary>
 		/// Sorts groups by header text using the culture-aware string comparison, reversing the

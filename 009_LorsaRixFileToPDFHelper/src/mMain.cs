@@ -5,7 +5,7 @@ using System.Windows.Forms;
 
 namespace LorsaRix.FileToPDFHelper
 {
-	static class mMain
+	public partial class mMain
 	{
 		public const string TOOLBARNAME = "PDF Converter for Windows";
 

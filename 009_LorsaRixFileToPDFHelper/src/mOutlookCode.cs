@@ -1,6 +1,6 @@
 namespace LorsaRix.FileToPDFHelper
 {
-	static class mOutlookCode
+	public partial class mOutlookCode
 	{
 		public static object oua;
 		public static object ounCurrNameSpace;

@@ -1,6 +1,6 @@
 namespace LorsaRix.FileToPDFHelper
 {
-	static class mPowerPointAutomation
+	public partial class mPowerPointAutomation
 	{
 	/// <summary>
 	/// Late-bound automation object; null until PowerPoint is started.

@@ -1,6 +1,6 @@
 namespace LorsaRix.FileToPDFHelper
 {
-	static class mRedemption
+	public partial class mRedemption
 	{
 		public static object objRdoSession = null;
 

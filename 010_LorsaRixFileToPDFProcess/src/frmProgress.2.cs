@@ -43,40 +43,41 @@ namespace LorsaRix.FileToPDFProcess
                 // dialog still completes with OK.
                 switch (mSettings.ActionType)
                 {
+                    default:
                     case enActionType.enPDF:
                         {
                             // A property cannot be passed by ref, so the worker goes through a
                             // local and is written back through the setter.
                             var argworker = BackgroundWorker1;
-                            ToPDF(worker: ref argworker, e: ref e, lblStatusInner);
+                            ToPDF(BackgroundWorker1: ref argworker, e: ref e, lblStatusInner);
                             BackgroundWorker1 = argworker;
                             break;
                         }
                     case enActionType.enMerge:
                         {
                             var argworker1 = BackgroundWorker1;
-                            ToPDFAppend(worker: ref argworker1, e: ref e, lblStatus: lblStatusInner);
+                            ToPDFAppend(BackgroundWorker1: ref argworker1, e: ref e, lbl: lblStatusInner);
                             BackgroundWorker1 = argworker1;
                             break;
                         }
                     case enActionType.enPDFA:
                         {
                             var argworker2 = BackgroundWorker1;
-                            ToPDF(worker: ref argworker2, e: ref e, lblStatusInner);
+                            ToPDF(BackgroundWorker1: ref argworker2, e: ref e, lblStatusInner);
                             BackgroundWorker1 = argworker2;
                             break;
                         }
                     case enActionType.enOptimize:
                         {
                             var argworker3 = BackgroundWorker1;
-                            ToPDF(worker: ref argworker3, e: ref e, lblStatusInner);
+                            ToPDF(BackgroundWorker1: ref argworker3, e: ref e, lblStatusInner);
                             BackgroundWorker1 = argworker3;
                             break;
                         }
                     case enActionType.enPureImage:
                         {
                             var argworker4 = BackgroundWorker1;
-                            ToPDF(worker: ref argworker4, e: ref e, lblStatusInner);
+                            ToPDF(BackgroundWorker1: ref argworker4, e: ref e, lblStatusInner);
                             BackgroundWorker1 = argworker4;
                             break;
                         }
@@ -84,7 +85,7 @@ namespace LorsaRix.FileToPDFProcess
                     case enActionType.enPeldeNor:
                         {
                             var argworker5 = BackgroundWorker1;
-                            ToPDF(worker: ref argworker5, e: ref e, lblStatusInner);
+                            ToPDF(BackgroundWorker1: ref argworker5, e: ref e, lblStatusInner);
                             BackgroundWorker1 = argworker5;
                             break;
                         }

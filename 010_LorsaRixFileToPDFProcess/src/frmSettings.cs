@@ -12,20 +12,6 @@ namespace LorsaRix.FileToPDFProcess
         /// released when the container is disposed, so they share the form's lifetime.
         /// </summary>
         private IContainer components;
-        private System.Windows.Forms.Button _cmdSave;
-        private System.Windows.Forms.Button _cmdExit;
-        private System.Windows.Forms.CheckBox _chkShowContextMenuQuickPDF;
-        private System.Windows.Forms.CheckBox _chkShowContextMenuEmailPDF;
-        private System.Windows.Forms.Button _cbRemoveWatermark;
-        private System.Windows.Forms.Button _cbNewWatermark;
-        private System.Windows.Forms.Button _cbEditWatermark;
-        private System.Windows.Forms.Button _cbRemoveSecurity;
-        private System.Windows.Forms.Button _cbNewSecurity;
-        private System.Windows.Forms.Button _cbEditSecurity;
-        private System.Windows.Forms.CheckBox _chkZipFileToPDFSubfolder;
-        private System.Windows.Forms.CheckBox _chkAddFooterCaption;
-        private System.Windows.Forms.CheckBox _chkAddPageNumber;
-        private System.Windows.Forms.LinkLabel _lblLearnAttachmentTypes;
         private System.Windows.Forms.LinkLabel _lblLearnPDFPortfolio;
         private System.Windows.Forms.Button _cmdRemove;
         private System.Windows.Forms.Button _cmdEdit;
@@ -48,74 +34,22 @@ namespace LorsaRix.FileToPDFProcess
         /// page-number position, orientation, optimization) relies on having its own panel or group
         /// box. Moving a button to another parent merges or splits the groups.
         /// </summary>
-        private System.Windows.Forms.RadioButton _OptionAppendNewFile;
-        private System.Windows.Forms.RadioButton _OptionAppendExisting;
         private System.Windows.Forms.Panel _Panel3;
-        private System.Windows.Forms.RadioButton _optMsgOnePDF;
-        private System.Windows.Forms.RadioButton _optMsgOwnPDFs;
-        private System.Windows.Forms.Label _Label2;
         private System.Windows.Forms.Panel _Panel2;
-        private System.Windows.Forms.RadioButton _optZipOnePDF;
-        private System.Windows.Forms.RadioButton _optZipOwnPDFs;
-        private System.Windows.Forms.Panel _panelConvertToPDFAndEmail;
-        private System.Windows.Forms.RadioButton _optEmailOnePDF;
-        private System.Windows.Forms.RadioButton _optEmailOwnPDFs;
-        private System.Windows.Forms.Label _Label3;
-        private System.Windows.Forms.TextBox _tbEmailOnePDFName;
         /// <summary>
         /// One shared file dialog serves every browse action on the form, so each caller sets its
         /// own filter and title before showing it.
         /// </summary>
-        private System.Windows.Forms.OpenFileDialog _OFD;
         /// <summary>
         /// Two image lists are kept, at two sizes; controls refer to images by index, so reordering
         /// a list changes the icons shown.
         /// </summary>
-        private System.Windows.Forms.ImageList _il17;
-        private System.Windows.Forms.Panel _Panel4;
-        private System.Windows.Forms.Label _Label8;
-        private System.Windows.Forms.Label _Label4;
         /// <summary>
         /// Settings are split across tab pages; controls on tabs that have not been shown still
         /// exist and hold their values, so they can be read on save.
         /// </summary>
-        private System.Windows.Forms.TabControl _TabControl1;
-        private System.Windows.Forms.TabPage _tabGeneral;
-        private System.Windows.Forms.Label _Label13;
-        private System.Windows.Forms.ComboBox _cboTemplatesSecurity;
-        private System.Windows.Forms.Label _Label14;
-        private System.Windows.Forms.ComboBox _cboTemplatesWatermark;
-        private System.Windows.Forms.TabPage _tabShell;
-        private System.Windows.Forms.Label _Label21;
-        private System.Windows.Forms.CheckBox _chkShowContextMenuAppendPDF;
-        private System.Windows.Forms.TabPage _tabWatermark;
-        private System.Windows.Forms.TabPage _tabSecurity;
-        private System.Windows.Forms.TabPage _tabPageSetup;
-        private System.Windows.Forms.Label _Label22;
-        private System.Windows.Forms.ListBox _lbTemplatesWatermark;
-        private System.Windows.Forms.Label _Label23;
-        private System.Windows.Forms.ListBox _lbTemplatesSecurity;
-        private System.Windows.Forms.RadioButton _optMsgNone;
-        private System.Windows.Forms.Label _Label25;
         private System.Windows.Forms.Panel _Panel5;
-        private System.Windows.Forms.RadioButton _optTiFFOnePDF;
-        private System.Windows.Forms.RadioButton _optTiFFOwnPDFs;
-        private System.Windows.Forms.Label _Label1;
-        private System.Windows.Forms.CheckBox _chkZipFileToPDFOpenFolder;
-        private System.Windows.Forms.CheckBox _chkIgnorePassword;
-        private System.Windows.Forms.TabPage _tabOthers;
-        private System.Windows.Forms.GroupBox _gbHeader;
-        private System.Windows.Forms.TextBox _tbFooterCaption;
-        private System.Windows.Forms.GroupBox _gbPageNumber;
-        private System.Windows.Forms.RadioButton _optLeft;
-        private System.Windows.Forms.RadioButton _optRight;
-        private System.Windows.Forms.RadioButton _optBottom;
-        private System.Windows.Forms.RadioButton _optTop;
-        private System.Windows.Forms.CheckBox _chkAddBookmark;
-        private System.Windows.Forms.CheckBox _chkFilterFileExtension;
         private System.Windows.Forms.ImageList _il16;
-        private System.Windows.Forms.RadioButton _optMsgPortfolio;
-        private System.Windows.Forms.RadioButton _optZipPortfolio;
         private System.Windows.Forms.Label _Label5;
         private System.Windows.Forms.TextBox _tbEmailPortfolioName;
         private System.Windows.Forms.RadioButton _optEmailPortfolio;

@@ -15,7 +15,6 @@ using Microsoft.VisualBasic.CompilerServices;
 
 namespace LorsaRix.FileToPDFProcess
 {
-	[DesignerGenerated()]
 	public partial class frmShellOptions : Form
 	{
 

@@ -223,7 +223,7 @@ namespace LorsaRix.FileToPDFProcess
                             }
 
                             CurrentLine = 860;
-                            strInputFilePath = mWordAutomation.ExtractMSGFile3(strInputFilePath, ref strTempOutputFolder, HelperMain.PDFParameters.PDFExportMode, false, lngTotalItemCount, mGlobal.enPDFExportMode.ePDF_None, true); // extract email body and attachments
+                            strInputFilePath = mWordAutomation.ExtractMSGFile3(strInputFilePath, ref strTempOutputFolder, HelperMain.PDFParameters.PDFExportMode, false, ref lngTotalItemCount, mGlobal.enPDFExportMode.ePDF_None, true); // extract email body and attachments
 
                             CurrentLine = 870;
                             if (mGlobal.objGlobalSettings.intMSGChoice != 2)
@@ -262,7 +262,7 @@ namespace LorsaRix.FileToPDFProcess
                             }
 
                             CurrentLine = 970;
-                            strInputFilePath = mWordAutomation.ExtractEmlFile3(strInputFilePath, strTempOutputFolder, HelperMain.PDFParameters.PDFExportMode, false, lngTotalItemCount, mGlobal.enPDFExportMode.ePDF_None, true); // extract email body and attachments
+                            strInputFilePath = mWordAutomation.ExtractEmlFile3(strInputFilePath, strTempOutputFolder, HelperMain.PDFParameters.PDFExportMode, false, ref lngTotalItemCount, mGlobal.enPDFExportMode.ePDF_None, true); // extract email body and attachments
 
                             CurrentLine = 980;
                             if (mGlobal.objGlobalSettings.intMSGChoice != 2)
@@ -851,7 +851,7 @@ namespace LorsaRix.FileToPDFProcess
                 if (result)
                 {
                     CurrentLine = 3020;
-                    if (chkShowOutput.Visible)
+                    if (chkShowOutput.Checked)
                     {
                         CurrentLine = 3030;
                         if (Operators.CompareString(strPdfOutputFolder, "", false) != 0)

@@ -25,53 +25,29 @@ namespace LorsaRix.FileToPDFProcess
 		private string _companyName;
 
 		private int _trialDays;
-		private System.Windows.Forms.RadioButton _optSingleSameFolder;
 
-		private System.Windows.Forms.RadioButton _optSingleAsEmailAttachment;
 
-		private System.Windows.Forms.RadioButton _optMultipleOnePDFSameFolder;
 
-		private System.Windows.Forms.Button _cmdExit;
 
-		private System.Windows.Forms.Button _cmdSave;
 
-		private System.Windows.Forms.RadioButton _optSingleConvertedSubFolder;
 
-		private System.Windows.Forms.RadioButton _optMultipleOnePDFEmailAttachment;
 
-		private System.Windows.Forms.RadioButton _optMultipleSeparateEmailAttachment;
 
-		private System.Windows.Forms.RadioButton _optMultipleOnePDFConvertedSubfolder;
 
-		private System.Windows.Forms.RadioButton _optSingleXSubFolder;
 
-		private System.Windows.Forms.ListView _lvFiles;
 
-		private System.Windows.Forms.Button _cbAdd;
 
-		private System.Windows.Forms.Button _cbRemove;
 
-		private System.Windows.Forms.Button _cbDown;
 
-		private System.Windows.Forms.Button _cbUp;
 
-		private System.Windows.Forms.RadioButton _optMultipleOnePDFEmailAttachmentZIP;
 
-		private System.Windows.Forms.RadioButton _optMultipleSeparateEmailAttachmentZIP;
 
-		private System.Windows.Forms.RadioButton _optMultipleOnePDFXSubfolderZIP;
 
-		private System.Windows.Forms.RadioButton _optMultipleOnePDFSameFolderZIP;
 
-		private System.Windows.Forms.Button _cmdSecurity;
 
-		private System.Windows.Forms.Button _cmdWatermark;
 
-		private System.Windows.Forms.RadioButton _optMultipleOnePDFEmailAttachmentTIFF;
 
-		private System.Windows.Forms.RadioButton _optMultipleSeparateEmailAttachmentTIFF;
 
-		private System.Windows.Forms.RadioButton _optMultipleOnePDFXSubfolderTIFF;
 
 		private System.Windows.Forms.RadioButton _optMultipleOnePDFSameFolderTIFF;
 

@@ -6,7 +6,7 @@ using LorsaRix.FileToPDFHelper;
 
 namespace LorsaRix.FileToPDFProcess
 {
-    public static partial class mMain
+    public partial class mMain
     {
 
         #region "FUNCTIONS & SUBROUTINES"

@@ -8,7 +8,7 @@ using LorsaRix.FileToPDFProcess.My;
 
 namespace LorsaRix.FileToPDFProcess
 {
-    static public partial class mMain
+    public partial class mMain
     {
         static public bool blnCancelProcessing = false;
         static public LorsaRix.FileToPDFHelper.cUISettings objUISettings = new LorsaRix.FileToPDFHelper.cUISettings();

@@ -286,9 +286,9 @@ namespace LorsaRix.FileToPDFProcess
 						if (mGlobal.objGlobalSettings.intEmailChoice == 0 || mGlobal.objGlobalSettings.intEmailChoice == 1)
 						{
 							ModuleName = "";
-							// text is still "" in this branch, so the path starts at "\" followed
-							// by the file name.
-							text2 = mPDFMerger.fncClearEndSlash(text) + '\\' + mFileHandling.GetFileNameWithoutExtension(strSourceFile) + ".pdf.tmp";
+							// The PDF goes into the temp folder passed in, named after the source
+							// file.
+							text2 = mPDFMerger.fncClearEndSlash(strTempFolder) + '\\' + mFileHandling.GetFileNameWithoutExtension(strSourceFile) + ".pdf.tmp";
 							if (mWordAutomation.IsMsgFile(strSourceFile) || mWordAutomation.IsEmlFile(strSourceFile))
 							{
 								FileInfo.IsMsgEml = true;
@@ -347,10 +347,39 @@ namespace LorsaRix.FileToPDFProcess
 
 		private static void ShowLicenseForm()
 		{
+			try
+			{
+				// The same licence as the Explorer-mode dialog's License... button: the product code
+				// carries only the major version, for example "FileToPDFProcess64-V1".
+				LorsaRix.Licensing.LicensingLibrary objLic = new LorsaRix.Licensing.LicensingLibrary("FileToPDFProcess64-V" + System.Reflection.Assembly.GetExecutingAssembly().GetName().Version.Major.ToString(), "lorsaRix FileToPDFProcess64", "http://lorsarix.example/", string.Empty, string.Empty);
+				objLic.TrialDays = 14;
+				new LorsaRix.Common.Gui.frmRegistration(objLic).ShowDialog();
+			}
+			catch (Exception ex)
+			{
+				ProjectData.SetProjectError(ex);
+				mErrorHandling.subGlobalErrorHandler(Information.Err().Description, Information.Err().Number, Information.Erl(), "FileToPDFMain.ShowLicenseForm");
+				ProjectData.ClearProjectError();
+			}
 		}
 
 		private static void ShowAboutForm()
 		{
+			try
+			{
+				// As the Explorer-mode dialog's About... button: the caption shows major.minor.
+				Version objVersion = System.Reflection.Assembly.GetExecutingAssembly().GetName().Version;
+				LorsaRix.Licensing.LicensingLibrary objLic = new LorsaRix.Licensing.LicensingLibrary("FileToPDFProcess64-V" + objVersion.Major.ToString(), "lorsaRix FileToPDFProcess64", "http://lorsarix.example/", string.Empty, string.Empty);
+				objLic.TrialDays = 14;
+				objLic.CheckLicense();
+				new LorsaRix.Common.Gui.frmAbout("lorsaRix FileToPDFProcess64", "lorsaRix FileToPDFProcess64 " + objVersion.Major.ToString() + "." + objVersion.Minor.ToString(), "LorsaRix", "http://lorsarix.example/", "info@vendor.example", "support@vendor.example", objLic.AdditionalInfo).ShowDialog();
+			}
+			catch (Exception ex)
+			{
+				ProjectData.SetProjectError(ex);
+				mErrorHandling.subGlobalErrorHandler(Information.Err().Description, Information.Err().Number, Information.Erl(), "FileToPDFMain.ShowAboutForm");
+				ProjectData.ClearProjectError();
+			}
 		}
 	}
 }

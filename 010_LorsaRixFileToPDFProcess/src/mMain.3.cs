@@ -154,7 +154,7 @@ namespace LorsaRix.FileToPDFProcess
                         {
                             exportMode = FileToPDFHelper.mGlobal.enPDFExportMode.zipInSecondaryFolders;
                         }
-                        str = FileToPDFHelper.mWordAutomation.ExtractMSGFile3(str, ref str8, FileToPDFHelper.mMain.PDFParameters.PDFExportMode, false, num2, exportMode, true);
+                        str = FileToPDFHelper.mWordAutomation.ExtractMSGFile3(str, ref str8, FileToPDFHelper.mMain.PDFParameters.PDFExportMode, false, ref num2, exportMode, true);
                         // The attachments folder is recorded only when intMSGChoice is not 3 and
                         // num2 is positive.
                         if ((FileToPDFHelper.mGlobal.objGlobalSettings.intMSGChoice != 3) && (num2 > 0))
@@ -189,7 +189,7 @@ namespace LorsaRix.FileToPDFProcess
                         {
                             exportMode = FileToPDFHelper.mGlobal.enPDFExportMode.zipInSecondaryFolders;
                         }
-                        str = FileToPDFHelper.mWordAutomation.ExtractEmlFile3(str, str8, FileToPDFHelper.mMain.PDFParameters.PDFExportMode, false, num2, exportMode, true);
+                        str = FileToPDFHelper.mWordAutomation.ExtractEmlFile3(str, str8, FileToPDFHelper.mMain.PDFParameters.PDFExportMode, false, ref num2, exportMode, true);
                         if ((FileToPDFHelper.mGlobal.objGlobalSettings.intMSGChoice != 2) && (num2 > 0))
                         {
                             Value.AttachmentsFolder = str8;

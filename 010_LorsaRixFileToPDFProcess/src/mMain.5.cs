@@ -8,7 +8,7 @@ using static LorsaRix.FileToPDFHelper.mErrorHandling;
 namespace LorsaRix.FileToPDFProcess
 {
 
-    public static partial class mMain
+    public partial class mMain
     {
         /// <summary>
         /// Runs on the BackgroundWorker thread and reports progress through it; the UI is updated

@@ -15,7 +15,7 @@ using LorsaRix.Common;
 
 namespace LorsaRix.FileToPDFProcess
 {
-    public static partial class mMain
+    public partial class mMain
     {
 
         /// <summary>

@@ -7,7 +7,7 @@ using FileSystem = Microsoft.VisualBasic.FileIO.FileSystem;
 
 namespace LorsaRix.FileToPDFProcess;
 
-public static class mMain
+public partial class mMain
 {
     public static string fncConvertImageToPDF(string imageName, string strImagePath, string strOutputFile)
     {

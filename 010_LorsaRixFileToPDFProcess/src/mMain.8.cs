@@ -14,7 +14,6 @@ using System.Runtime.CompilerServices;
 using System.Runtime.Versioning;
 using System.Windows.Forms;
 using static LorsaRix.FileToPDFHelper.mGlobal;
-using static LorsaRix.FileToPDFHelper.mLogSystem;
 using static LorsaRix.FileToPDFHelper.mMain;
 
 namespace LorsaRix.FileToPDFProcess {
@@ -161,7 +160,7 @@ namespace LorsaRix.FileToPDFProcess {
 							LineOfCode = 490;
 							sPDFTempFile = mPDFMerger.fncClearEndSlash(mFileHandling.GetTempSubFolder());
 							LineOfCode = 500;
-							sFilePath = mWordAutomation.ExtractMSGFile3(sFilePath, ref sPDFTempFile, enPDFExportMode.AllAttachmentsPrintFile, false, intMSGEMLCount);
+							sFilePath = mWordAutomation.ExtractMSGFile3(sFilePath, ref sPDFTempFile, enPDFExportMode.AllAttachmentsPrintFile, false, ref intMSGEMLCount);
 							LineOfCode = 510;
 							// The attachments folder is attached only when intMSGChoice is not 2
 							// and the count is above zero. Otherwise the file is queued without
@@ -191,7 +190,7 @@ namespace LorsaRix.FileToPDFProcess {
 							LineOfCode = 570;
 							sPDFTempFile = mPDFMerger.fncClearEndSlash(mFileHandling.GetTempSubFolder());
 							LineOfCode = 580;									
-							sFilePath = mWordAutomation.ExtractEmlFile3(sFilePath, sPDFTempFile, enPDFExportMode.AllAttachmentsPrintFile, false, intMSGEMLCount);
+							sFilePath = mWordAutomation.ExtractEmlFile3(sFilePath, sPDFTempFile, enPDFExportMode.AllAttachmentsPrintFile, false, ref intMSGEMLCount);
 							LineOfCode = 590;
 							if (objGlobalSettings.intMSGChoice != 2 && intMSGEMLCount > 0)
                             {

@@ -9,7 +9,7 @@ using Microsoft.VisualBasic.CompilerServices;
 namespace LorsaRix.FileToPDFProcess
 {
     [StandardModule]
-    public sealed class mMain
+    public sealed partial class mMain
     {
         public const string TOOLBARNAME = "LorsaRix PDF Converter Process";
 

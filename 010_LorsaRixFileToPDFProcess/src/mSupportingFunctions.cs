@@ -104,31 +104,31 @@ namespace LorsaRix.FileToPDFProcess
                     case 2:
                         {
 
-                            functionReturnValue = PageSize.LETTER;
+                            functionReturnValue = PageSize.Letter;
                             break;
                         }
                     case 23:
                         {
 
-                            functionReturnValue = PageSize.TABLOID;
+                            functionReturnValue = PageSize.Tabloid;
                             break;
                         }
                     case 19:
                         {
 
-                            functionReturnValue = PageSize.LEDGER;
+                            functionReturnValue = PageSize.Ledger;
                             break;
                         }
                     case 4:
                         {
 
-                            functionReturnValue = PageSize.LEGAL;
+                            functionReturnValue = PageSize.Legal;
                             break;
                         }
                     case 5:
                         {
 
-                            functionReturnValue = PageSize.EXECUTIVE;
+                            functionReturnValue = PageSize.Executive;
                             break;
                         }
                     case 6:
@@ -165,7 +165,7 @@ namespace LorsaRix.FileToPDFProcess
                     case 20:
                         {
 
-                            functionReturnValue = PageSize.NOTE;
+                            functionReturnValue = PageSize.Note;
                             break;
                         }
 

@@ -54,7 +54,7 @@ namespace LorsaRix.FileToPDFProcess
                     if (!Information.IsNothing(strFileContent))
                     {
 
-                        if (Strings.Compare(strFileContent, Constants.vbNullString, CompareMethod.Text) != 0)
+                        if (Strings.StrComp(strFileContent, Constants.vbNullString, CompareMethod.Text) != 0)
                         {
                             arrVersionInfo = Strings.Split(strFileContent, "|");
 
@@ -84,7 +84,7 @@ namespace LorsaRix.FileToPDFProcess
                             {
                                 tmpRecentVersion = true;
 
-                                if (Strings.Compare(strFeatures, Constants.vbNullString, CompareMethod.Text) == 0)
+                                if (Strings.StrComp(strFeatures, Constants.vbNullString, CompareMethod.Text) == 0)
                                 {
                                     result = Interaction.MsgBox(Strings.Replace(Strings.Replace(mLanguages.CONST_NEW_VERSION_AVAILABLE, "[DATE]", "Build: " + strVersion + " (" + strDate + ")", 1, -1, CompareMethod.Binary), "[LF]", Constants.vbCrLf + Constants.vbCrLf, 1, -1, CompareMethod.Binary), (MsgBoxStyle)(MsgBoxStyle.YesNo | MsgBoxStyle.Question), "LorsaRix PDF Converter Process");
 
@@ -171,7 +171,7 @@ namespace LorsaRix.FileToPDFProcess
 
                 foreach (string strContentTemp in arrContent)
                 {
-                    if (Strings.Compare(Strings.Trim(strContentTemp), Constants.vbNullString, CompareMethod.Text) != 0)
+                    if (Strings.StrComp(Strings.Trim(strContentTemp), Constants.vbNullString, CompareMethod.Text) != 0)
                     {
                         strContent = strContent + "<li><i>" + WebUtility.HtmlEncode(strContentTemp) + "</i></li>";
                     }

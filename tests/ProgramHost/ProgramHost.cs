@@ -6,7 +6,8 @@
 //   PROGRAMHOST_LOG     the log file, one line a window
 //   PROGRAMHOST_SCRIPT  optional; lines "match|name=text|name=text|click=name": the first line whose
 //                       match is in the window's type or caption sets the named controls' texts (or
-//                       checks a check box or radio button with "true") and clicks the named button;
+//                       checks a check box or radio button with "true") and clicks the named button
+//                       (a control is named by its Name, or by the text it shows);
 //                       each line answers one window, so lines with the same match answer in turn.
 //                       A step "wait=text" holds the line (and the log) until a control shows text.
 //                       A window no line matches is left to the program, except a message box,
@@ -77,10 +78,11 @@ internal static class ProgramHost
             string name = step.Substring(0, step.IndexOf('=')), value = step.Substring(step.IndexOf('=') + 1);
             if (name == "click")
             {
-                ((Button)All(form).First(c => c.Name == value || c.Text == value)).PerformClick();
+                // Queued, so that a dialog the click opens does not hold up the watcher.
+                form.BeginInvoke((Action)((Button)All(form).First(c => c.Name == value || c.Text == value)).PerformClick);
                 continue;
             }
-            Control control = All(form).First(c => c.Name == name);
+            Control control = All(form).First(c => c.Name == name || c.Text == name);
             if (control is CheckBox) ((CheckBox)control).Checked = value == "true";
             else if (control is RadioButton) ((RadioButton)control).Checked = value == "true";
             else control.Text = value;

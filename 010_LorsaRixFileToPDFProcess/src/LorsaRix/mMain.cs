@@ -180,7 +180,7 @@ namespace LorsaRix
                                     emailExportMode = mGlobal.enPDFExportMode.enModeFolder;
                                 }
 
-                                strDestinationFile = mWordAutomation.ExtractMSGFile3(strDestinationFile, ref strEmailFilePath, FileToPDFHelper.mMain.PDFParameters.PDFExportMode, false, intPageCounter, emailExportMode, true);
+                                strDestinationFile = mWordAutomation.ExtractMSGFile3(strDestinationFile, ref strEmailFilePath, FileToPDFHelper.mMain.PDFParameters.PDFExportMode, false, ref intPageCounter, emailExportMode, true);
 
                                 // intPageCounter is passed by value and stays 0 in this method, so
                                 // as shown this condition is never true and AttachmentsFolder is
@@ -214,7 +214,7 @@ namespace LorsaRix
                                     emailExportMode = mGlobal.enPDFExportMode.enModeFolder;
                                 }
 
-                                strDestinationFile = mWordAutomation.ExtractEmlFile3(strDestinationFile, strEmailFilePath, FileToPDFHelper.mMain.PDFParameters.PDFExportMode, false, intPageCounter, emailExportMode, true);
+                                strDestinationFile = mWordAutomation.ExtractEmlFile3(strDestinationFile, strEmailFilePath, FileToPDFHelper.mMain.PDFParameters.PDFExportMode, false, ref intPageCounter, emailExportMode, true);
 
 
                                 // As in the .msg branch, intPageCounter is 0 here, so this

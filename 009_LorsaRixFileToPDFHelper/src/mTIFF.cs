@@ -29,7 +29,11 @@ namespace LorsaRix.FileToPDFHelper
 					{
 						objTiff.SelectActiveFrame(FrameDimension.Page, intFrame);
 						string strPageFile = mFileHandling.fncClearEndSlash(strOutputFolder) + "\\" + strName + "_" + (intFrame + 1).ToString("000") + ".tif";
-						objTiff.Save(strPageFile.Replace('\\', System.IO.Path.DirectorySeparatorChar), ImageFormat.Tiff);
+						// A copy holds the active page alone; the TIFF itself would be written with all its pages.
+						using (Bitmap objPage = new Bitmap(objTiff))
+						{
+							objPage.Save(strPageFile.Replace('\\', System.IO.Path.DirectorySeparatorChar), ImageFormat.Tiff);
+						}
 						intPages += 1;
 					}
 				}

@@ -450,17 +450,15 @@ namespace LorsaRix.FileToPDFHelper
 		}
 
 		/// <summary>
-		/// Replaces the archive or e-mail by its contents in the same folder: an archive's files go
-		/// into a folder named after it, an e-mail's body page and attachments beside it.
+		/// Replaces the archive or e-mail by its contents in the same folder (which the caller lists):
+		/// an archive's files, or an e-mail's body page and attachments, beside it.
 		/// </summary>
 		private static void UnpackInnerFile(string strFile, mGlobal.enPDFExportMode intPDFType, mGlobal.enPDFExportMode intLocalPDFType)
 		{
 			string strFolder = mFileHandling.fncClearEndSlash(mFileHandling.fncGetFolderPath(strFile));
 			if (IsZipFile(strFile))
 			{
-				string strZipFolder = strFolder + "\\" + mFileHandling.GetFileNameWithoutExtension(strFile);
-				CreateFolder(strZipFolder);
-				ExtractZipFile3(strFile, strZipFolder, intPDFType, false, intLocalPDFType);
+				ExtractZipFile3(strFile, strFolder, intPDFType, false, intLocalPDFType);
 			}
 			else
 			{

@@ -7,8 +7,11 @@
 //   PROGRAMHOST_SCRIPT  optional; lines "match|name=text|name=text|click=name": the first line whose
 //                       match is in the window's type or caption sets the named controls' texts (or
 //                       checks a check box or radio button with "true") and clicks the named button
-//                       (a control is named by its Name, or by the text it shows);
-//                       each line answers one window, so lines with the same match answer in turn.
+//                       (a control is named by its Name or by the text it shows; in Mono's file
+//                       dialogs, by the field of the dialog that holds it, e.g. fileNameComboBox);
+//                       each line answers one window, so lines with the same match answer in turn
+//                       (the same window again once the dialog its click opened has closed). A list
+//                       view's "name=text" selects the item showing text.
 //                       A step "wait=text" holds the line (and the log) until a control shows text.
 //                       A window no line matches is left to the program, except a message box,
 //                       which is closed with its default button.
@@ -22,7 +25,7 @@ using System.Windows.Forms;
 
 internal static class ProgramHost
 {
-    private static readonly HashSet<Form> Seen = new HashSet<Form>();
+    private static readonly HashSet<Form> Seen = new HashSet<Form>(), Busy = new HashSet<Form>();
     private static List<string> script = new List<string>();
     private static string log;
 
@@ -49,7 +52,9 @@ internal static class ProgramHost
             {
                 try
                 {
-                    if (!form.IsHandleCreated || !form.Visible || Seen.Contains(form)) continue;
+                    lock (Busy) if (!form.IsHandleCreated || !form.Visible || Busy.Contains(form)) continue;
+                    // A window already logged is visited again only while a script line may answer it.
+                    if (Seen.Contains(form) && Match(form) == null) continue;
                     form.Invoke((Action)(() => Answer(form)));
                 }
                 catch (Exception) { }
@@ -57,36 +62,64 @@ internal static class ProgramHost
         }
     }
 
+    /// <summary>
+    /// Logs a window the first time it is seen and answers it with the next script line that matches
+    /// it. A window whose click is still running (it opened a dialog) waits; after that, a further
+    /// line may answer it again.
+    /// </summary>
     private static void Answer(Form form)
     {
-        string line = script.FirstOrDefault(l => l.Length > 0 && (form.GetType().Name + "|" + form.Text).Contains(l.Split('|')[0]));
+        string line = Match(form);
         string wait = line?.Split('|').FirstOrDefault(step => step.StartsWith("wait="));
         if (wait != null && !All(form).Any(c => c.Text.Contains(wait.Substring(5)))) return;
-        Seen.Add(form);
-        FieldInfo messageField = form.GetType().GetField("msgbox_text", BindingFlags.Instance | BindingFlags.NonPublic);
-        string text = messageField != null ? (string)messageField.GetValue(form) : string.Join(" / ", All(form).Select(c => c is ProgressBar ? ((ProgressBar)c).Value + "/" + ((ProgressBar)c).Maximum : c.Text).Where(t => t != ""));
-        File.AppendAllText(log, form.GetType().Name + "|" + form.Text + "|" + text.Replace("\r", "").Replace("\n", " ") + Environment.NewLine);
-
-        if (line == null)
+        if (Seen.Add(form))
         {
-            if (messageField != null) form.Close();
-            return;
+            FieldInfo messageField = form.GetType().GetField("msgbox_text", BindingFlags.Instance | BindingFlags.NonPublic);
+            string text = messageField != null ? (string)messageField.GetValue(form) : string.Join(" / ", All(form).Select(c => c is ProgressBar ? ((ProgressBar)c).Value + "/" + ((ProgressBar)c).Maximum : c.Text).Where(t => t != ""));
+            File.AppendAllText(log, form.GetType().Name + "|" + form.Text + "|" + text.Replace("\r", "").Replace("\n", " ") + Environment.NewLine);
+            if (line == null && messageField != null) form.Close();
         }
-        script.Remove(line);
+        if (line == null) return;
+        lock (script) script.Remove(line);
         foreach (string step in line.Split('|').Skip(1).Where(step => step != wait))
         {
             string name = step.Substring(0, step.IndexOf('=')), value = step.Substring(step.IndexOf('=') + 1);
             if (name == "click")
             {
                 // Queued, so that a dialog the click opens does not hold up the watcher.
-                form.BeginInvoke((Action)((Button)All(form).First(c => c.Name == value || c.Text == value)).PerformClick);
+                var button = (Button)All(form).First(c => c.Name == value || c.Text == value);
+                lock (Busy) Busy.Add(form);
+                form.BeginInvoke((Action)(() =>
+                {
+                    button.PerformClick();
+                    lock (Busy) Busy.Remove(form);
+                }));
                 continue;
             }
-            Control control = All(form).First(c => c.Name == name || c.Text == name);
+            Control control = All(form).FirstOrDefault(c => c.Name == name || c.Text == name) ?? OwnersField(form, name);
             if (control is CheckBox) ((CheckBox)control).Checked = value == "true";
             else if (control is RadioButton) ((RadioButton)control).Checked = value == "true";
+            else if (control is ListView) foreach (ListViewItem item in ((ListView)control).Items) item.Selected = item.Text == value;
             else control.Text = value;
         }
+    }
+
+    /// <summary>The first script line whose match is in the window's type or caption.</summary>
+    private static string Match(Form form)
+    {
+        lock (script) return script.FirstOrDefault(l => l.Length > 0 && (form.GetType().Name + "|" + form.Text).Contains(l.Split('|')[0]));
+    }
+
+    /// <summary>The control that the window's owner (Mono's file dialog behind its window) holds in the named field.</summary>
+    private static Control OwnersField(Form form, string name)
+    {
+        object owner = form.GetType().GetField("owner", BindingFlags.Instance | BindingFlags.NonPublic)?.GetValue(form);
+        for (Type type = owner?.GetType(); type != null; type = type.BaseType)
+        {
+            FieldInfo field = type.GetField(name, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.DeclaredOnly);
+            if (field != null) return (Control)field.GetValue(owner);
+        }
+        throw new InvalidOperationException(form.Text + " has no control " + name);
     }
 
     private static IEnumerable<Control> All(Control parent)

@@ -820,13 +820,14 @@ AddNext:
                 For Each strFile In PdfFiles
                     blnDeleteFile = False
                     If LCase(strFile) <> LCase(OnePdfOutputFile) And LCase(strFile) <> LCase(strFinalOutputFile) Then
+                        ' blnDeleteFile ends up True for a start or end PDF of the user's lists, which stays.
                         If mGlobal.objGlobalSettings.intEmbedPdfsBOF <> enPDFToEmbed.epteNone Then
-                            If mGlobal.objGlobalSettings.dicBofList.dicList.ContainsKey(LCase(strFile)) = False Then
+                            If mGlobal.objGlobalSettings.dicBofList.dicList.ContainsKey(LCase(strFile)) = True Then
                                 blnDeleteFile = True
                             End If
                         End If
                         If mGlobal.objGlobalSettings.intEmbedPdfsEOF <> enPDFToEmbed.epteNone Then
-                            If mGlobal.objGlobalSettings.dicEofList.dicList.ContainsKey(LCase(strFile)) = False Then
+                            If mGlobal.objGlobalSettings.dicEofList.dicList.ContainsKey(LCase(strFile)) = True Then
                                 blnDeleteFile = True
                             End If
                         End If
@@ -1769,6 +1770,9 @@ L0:
 
                                                          Do
                                                              If strPassword = "" Then
+                                                                 ' This runs on the worker thread: the prompt is shown by
+                                                                 ' the thread of the alert window, which owns the windows.
+                                                                 Dim subAskPassword As Action = Sub()
                                                                  ' The alert window is taken off top so the password
                                                                  ' dialog is not hidden behind it.
                                                                  If Not frmOutlookAlert Is Nothing Then
@@ -1787,6 +1791,8 @@ L0:
                                                                      frm.Close()
                                                                  End If
                                                                  frm = Nothing
+                                                                 End Sub
+                                                                 If frmOutlookAlert Is Nothing OrElse Not frmOutlookAlert.InvokeRequired Then subAskPassword() Else frmOutlookAlert.Invoke(subAskPassword)
                                                              End If
 
                                                              ' Cancel or an empty entry ends the loop without
@@ -1823,7 +1829,7 @@ L0:
                 ' Topmost is restored only after a successful load.
                 If Not frmOutlookAlert Is Nothing Then
                     step_error = 350
-                    frmOutlookAlert.TopMost = True
+                    If frmOutlookAlert.InvokeRequired Then frmOutlookAlert.Invoke(Sub() frmOutlookAlert.TopMost = True) Else frmOutlookAlert.TopMost = True
                     step_error = 360
                 End If
                 step_error = 370

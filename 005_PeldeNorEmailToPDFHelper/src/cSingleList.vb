@@ -24,7 +24,7 @@ ErrorHandler:
     ''' </summary>
     Public Sub FromListView(ByRef lv As ListView)
         On Error GoTo ErrorHandler
-        dicList = New Dictionary(Of String, String)
+        dicList = New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         For Each objItem As ListViewItem In lv.Items
             If Trim(objItem.Name) <> "" And Not dicList.ContainsKey(Trim(objItem.Name)) Then dicList.Add(Trim(objItem.Name), Trim(objItem.Name))
         Next

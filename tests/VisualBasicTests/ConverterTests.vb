@@ -195,6 +195,8 @@ Public Class ConverterTests
         Assert.Matches("HTMLWORLD[\s\S]*EMLHTMLBODY", strText)
         Assert.Contains("Attachment: doc.txt", Pdf.Bookmarks(strBinder))
         Assert.Equal("PDF_GENERATED|" & strFolder & "\Out\Binder.pdf||", objRun.Messages.Single())
+        ' The start PDF is the user's own file: it stays where it is.
+        Assert.True(File.Exists(strCover.Replace("\", "/")))
     End Sub
 
     <Fact>

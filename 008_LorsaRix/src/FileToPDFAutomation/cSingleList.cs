@@ -20,13 +20,14 @@ namespace LorsaRix.FileToPDFAutomation
     {
         /// <summary>
         /// Public field that FromArray and FromListBox replace with a new dictionary, so a
-        /// reference taken earlier will not see entries loaded later.
+        /// reference taken earlier will not see entries loaded later. Keys (paths, extensions) are
+        /// compared without regard to case, as the callers look them up lower-cased.
         /// </summary>
         public Dictionary<string, string> dicList;
         public string ListName;
         public cSingleList()
         {
-            this.dicList = new Dictionary<string, string>();
+            this.dicList = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
         }
 
         /// <summary>
@@ -218,7 +219,7 @@ namespace LorsaRix.FileToPDFAutomation
                 // The new dictionary is assigned before enumeration starts. If enumeration fails,
                 // for example on a null argument, the list is left empty or partly filled and the
                 // old entries are lost.
-                this.dicList = new Dictionary<string, string>();
+                this.dicList = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
                 IEnumerator enumerator = ((IEnumerable)ArrayToSplit).GetEnumerator();
                 while (enumerator.MoveNext())
                 {
@@ -416,7 +417,7 @@ namespace LorsaRix.FileToPDFAutomation
         {
             try
             {
-                this.dicList = new Dictionary<string, string>();
+                this.dicList = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
                 IEnumerator enumerator = Lb.Items.GetEnumerator();
                 while (enumerator.MoveNext())
                 {

@@ -8,7 +8,7 @@ Imports GemBox.Email
 
 #End Region ' Imports
 
-Partial Module mMain
+Partial Public Module mMain
 #Region "Constants"
 
     Public Const TOOLBARNAME As String = "Email to PDF for Outlook (Process)"

@@ -1,6 +1,6 @@
-Imports PeldeNor.MsgToPdfHelper.mErrorHandling
-Imports PeldeNor.MsgToPdfHelper.mFileHandling
-Imports PeldeNor.MsgToPdfHelper.mGlobal
+Imports PeldeNor.EmailToPDFHelper.mErrorHandling
+Imports PeldeNor.EmailToPDFHelper.mFileHandling
+Imports PeldeNor.EmailToPDFHelper.mGlobal
 
 ''' <summary>
 ''' Dialog that edits the PDFs placed before (BOF) and after (EOF) the merged document. Each row's

@@ -1,4 +1,4 @@
-Imports PeldeNor.MsgToPdfHelper
+Imports PeldeNor.EmailToPDFHelper
 Imports System.ComponentModel
 
 Public Class fProgress

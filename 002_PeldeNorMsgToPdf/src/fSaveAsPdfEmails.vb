@@ -1,6 +1,6 @@
 Option Compare Text
 
-Imports PeldeNor.MsgToPdfHelper
+Imports PeldeNor.EmailToPDFHelper
 
 ''' <summary>
 ''' Dialog that collects the batch PDF export choices and saves them to the global and UI settings.
@@ -60,7 +60,7 @@ ErrorHandler:
 130:    mGlobal.objGlobalSettings.DefaultTemplateWatermark1 = Me.cboTemplatesWatermark1.Text
 140:    mGlobal.objGlobalSettings.DefaultTemplateSecurity1 = Me.cboTemplatesSecurity1.Text
         ' This must be set before WriteSettings, or the Bates choice is not stored.
-        mGlobal.objGlobalSettings.DefaultTemplateBates = Me.cboTemplatesBates1.Text
+        mGlobal.objGlobalSettings.DefaultTemplateBates1 = Me.cboTemplatesBates1.Text
 150:    mGlobal.objGlobalSettings.WriteSettings()
 
 160:    Dim intOption As Integer = 0
@@ -279,8 +279,8 @@ ErrorHandler:
 720:        Me.cboTemplatesSecurity1.Text = mGlobal.objGlobalSettings.DefaultTemplateSecurity1
 730:    End If
 
-7101:   If Trim(mGlobal.objGlobalSettings.DefaultTemplateBates) <> "" Then
-7201:       Me.cboTemplatesBates1.Text = mGlobal.objGlobalSettings.DefaultTemplateBates
+7101:   If Trim(mGlobal.objGlobalSettings.DefaultTemplateBates1) <> "" Then
+7201:       Me.cboTemplatesBates1.Text = mGlobal.objGlobalSettings.DefaultTemplateBates1
 7301:   End If
 
 

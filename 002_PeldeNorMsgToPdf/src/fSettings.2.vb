@@ -1,5 +1,5 @@
 Option Compare Text
-Imports PeldeNor.MsgToPdfHelper
+Imports PeldeNor.EmailToPDFHelper
 
 Partial Public Class fSettings
     Inherits Form
@@ -138,7 +138,7 @@ Partial Public Class fSettings
         objGlobalSettings.DefaultTemplateWatermark1 = cboTemplatesWatermark1.Text
 610:
         objGlobalSettings.DefaultTemplateSecurity1 = cboTemplatesSecurity1.Text
-        objGlobalSettings.DefaultTemplateBates = cboTemplatesBates.Text
+        objGlobalSettings.DefaultTemplateBates1 = cboTemplatesBates.Text
 620:
         objGlobalSettings.intAddPageNumber = chkAddPageNumber.Checked
 630:
@@ -172,9 +172,9 @@ Partial Public Class fSettings
 730:
         objGlobalSettings.intPageNumberLocation = intLocation
 740:
-        objGlobalSettings.intAddFooterCaption = chkAddFooterCaption.Checked
+        objGlobalSettings.intAddTitleCaption = chkAddFooterCaption.Checked
 750:
-        objGlobalSettings.strFooterCaption = tbFooterCaption.Text
+        objGlobalSettings.strTitleCaption = tbFooterCaption.Text
 760:
         objGlobalSettings.intPDFACompliant = chkPDFACompliant.Checked
 770:
@@ -377,9 +377,9 @@ Err_Handler:
 570:
         End If
 5501:
-        If Trim(objGlobalSettings.DefaultTemplateBates) <> "" Then
+        If Trim(objGlobalSettings.DefaultTemplateBates1) <> "" Then
 5601:
-            cboTemplatesBates.Text = objGlobalSettings.DefaultTemplateBates
+            cboTemplatesBates.Text = objGlobalSettings.DefaultTemplateBates1
 5701:
         End If
 760:
@@ -402,7 +402,7 @@ Err_Handler:
         objGlobalSettings.DefaultTemplateWatermark1 = cboTemplatesWatermark1.Text
 40:
         objGlobalSettings.DefaultTemplateSecurity1 = cboTemplatesSecurity1.Text
-        objGlobalSettings.DefaultTemplateBates = cboTemplatesBates.Text
+        objGlobalSettings.DefaultTemplateBates1 = cboTemplatesBates.Text
 140:
         Exit Sub
 

@@ -1,6 +1,6 @@
 Option Compare Text
 
-Imports PeldeNor.MsgToPdfHelper
+Imports PeldeNor.EmailToPDFHelper
 
 Partial Public Class fSettings
     Inherits System.Windows.Forms.Form

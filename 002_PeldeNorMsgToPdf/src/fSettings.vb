@@ -1,4 +1,4 @@
-Imports PeldeNor.MsgToPdfHelper
+Imports PeldeNor.EmailToPDFHelper
 
 Partial Public Class fSettings
     Inherits System.Windows.Forms.Form
@@ -9,7 +9,7 @@ Partial Public Class fSettings
     ''' selection as it was. Integer settings are put straight into Checked, so any nonzero value
     ''' ticks the box.
     ''' </summary>
-    Private Sub fSettings_Load(sender As System.Object, e As System.EventArgs)
+    Private Sub fSettings_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
 10:     On Error GoTo ErrorHandler
 
@@ -81,8 +81,8 @@ Partial Public Class fSettings
 620:    LoadComboTaskFields(Me.cboTask4)
 630:    LoadComboTaskFields(Me.cboTask5)
 
-640:    LoadComboSeparatorAttachment(Me.cboSeparatorAttachment)
-650:    LoadComboSeparatorAttachment(Me.cboSeparatorAttachment2)
+640:    LoadComboSeparator(Me.cboSeparatorAttachment)
+650:    LoadComboSeparator(Me.cboSeparatorAttachment2)
 660:    LoadComboSeparator(Me.cboSeparatorMail)
 670:    LoadComboSeparator(Me.cboSeparatorMail2)
 680:    LoadComboSeparator(Me.cboSeparatorMail3)
@@ -182,8 +182,8 @@ Partial Public Class fSettings
 1420:       Case 3
 1430:           Me.optRight.Checked = True
 1440:   End Select
-1450:   Me.chkAddFooterCaption.Checked = objGlobalSettings.intAddFooterCaption
-1460:   Me.tbFooterCaption.Text = objGlobalSettings.strFooterCaption
+1450:   Me.chkAddFooterCaption.Checked = objGlobalSettings.intAddTitleCaption
+1460:   Me.tbFooterCaption.Text = objGlobalSettings.strTitleCaption
 
 1470:   Me.tbFooterCaption.Enabled = chkAddFooterCaption.Checked
 1480:   Me.gbPageNumber.Enabled = chkAddPageNumber.Checked

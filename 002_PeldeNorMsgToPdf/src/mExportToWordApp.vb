@@ -2,9 +2,9 @@ Option Compare Text
 
 Imports System.ComponentModel
 Imports System.IO
-Imports PeldeNor.MsgToPdfHelper
-Imports PeldeNor.MsgToPdfHelper.mFileHandling
-Imports PeldeNor.MsgToPdfHelper.mGlobal
+Imports PeldeNor.EmailToPDFHelper
+Imports PeldeNor.EmailToPDFHelper.mFileHandling
+Imports PeldeNor.EmailToPDFHelper.mGlobal
 
 ''' <summary>
 ''' Module-level state read here: objGlobalSettings, intAttachmentType, strAttachmentPrefix and
@@ -45,13 +45,13 @@ Public Module mExportToWordApp
 310:            If Not intAttachmentType = enPDFExportMode.SaveAsEML Then
 
 320:                strGUID = GenerateGUID()
-330:                strTempPath = fncClearEndSlash(fncGetTempPath)
+330:                strTempPath = fncClearEndSlash(GetWindowsTempEpoFolder)
 340:                blnUseRelativePath = True
 350:                blnSaveLargeImages = False
 
 360:                blnDeleteAttachmentFolderIfExists = True
 
-370:                strAttachmentsTempFolder = subSaveAttachmentsToFolder(ouiItem, strTempPath, strGUID, blnUseRelativePath, blnSaveLargeImages, False, blnDeleteAttachmentFolderIfExists, strHTMLTempPathForEmail, False)
+370:                strAttachmentsTempFolder = subSaveAttachmentsToFolder(ouiItem, strTempPath, strGUID, False, blnDeleteAttachmentFolderIfExists, False, False, intAttachmentType)
 380:                If strAttachmentsTempFolder = "0" Then
                         ' subSaveAttachmentsToFolder reports failure as the string "0". It is
                         ' passed on as is so the caller can test the same value, and
@@ -407,12 +407,12 @@ L0:
 110:                strtoPDF = fncClearEndSlash(strDestinationFolderPath) & "\" & strPDFFilePath
 120:                strtoPDF = strtoPDF & ".pdf"
 130:            Else
-140:                strtoPDF = fncClearEndSlash(fncGetTempPath()) & "\" & GetFileNameWithoutExtension(objFile.Name) & "_" & GetRandom(111111, 999999)
+140:                strtoPDF = fncClearEndSlash(GetWindowsTempEpoFolder()) & "\" & GetFileNameWithoutExtension(objFile.Name) & "_" & GetRandom(111111, 999999)
 150:            End If
 
 160:            If IsExcelDocs(objFile.Name) Then
 
-170:                strtoPDF = fncConvertExcelDocumentsToPDF(objFile.FullName, strtoPDF, 17, True)
+170:                strtoPDF = ExcelAppToPdf(objFile.FullName, strtoPDF)
 
 180:            ElseIf IsPowerPointDocs(objFile.Name) Then
 
@@ -453,7 +453,7 @@ L0:
 440:                    End If
 450:                End If
 
-460:                strtoPDF = fncConvertRTF2WordDocuments(objFile.FullName, strtoPDF, False, True, 0, 0)
+460:                strtoPDF = WordAppToPdf(objFile.FullName, strtoPDF)
 470:            End If
 
 480:        Else
@@ -469,7 +469,7 @@ L0:
 550:                    strtoPDF = fncClearEndSlash(strDestinationFolderPath) & "\" & strPDFFilePath & ".pdf"
 
 560:                    If My.Computer.FileSystem.FileExists(strtoPDF) Then
-570:                        Dim strTempPath As String : strTempPath = fncGetTempPath()
+570:                        Dim strTempPath As String : strTempPath = GetWindowsTempEpoFolder()
 
 580:                        If InStr(UCase(strtoPDF), UCase(strTempPath), CompareMethod.Text) > 0 Then
 590:                            On Error Resume Next
@@ -545,7 +545,7 @@ L1:
 120:    strOutputFile = GetFileNamePathWithoutOverwriting(strOutputFile)
 
 130:    If IsTiffFile(strImagePath) Then
-140:        Dim objPdfManipulation2 As New PeldeNor.MsgToPdfHelper.PdfManipulation2
+140:        Dim objPdfManipulation2 As New PeldeNor.EmailToPDFHelper.PdfManipulation2
 150:        strOutputFile = objPdfManipulation2.ConvertMultipageTifftoPdf(strImagePath, strOutputFile, objGlobalSettings.intUseImageOriginalSize, intPaperSize, intPaperOrientation)
 160:        objPdfManipulation2 = Nothing
 170:        Return strOutputFile
@@ -556,7 +556,7 @@ L1:
         ' to the HTML route instead of returning a missing path.
         If IsiTextSupportedImageFormat(strImagePath) Then
 
-190:        Dim objPdfManipulation2 As New PeldeNor.MsgToPdfHelper.PdfManipulation2
+190:        Dim objPdfManipulation2 As New PeldeNor.EmailToPDFHelper.PdfManipulation2
 200:        strOutputFile = objPdfManipulation2.ImageToPDF(strImagePath, strOutputFile, imageName, objGlobalSettings.intUseImageOriginalSize, intPaperSize, intPaperOrientation)
 210:        objPdfManipulation2 = Nothing
 
@@ -604,7 +604,7 @@ L1:
 
         Dim strHTMLContent As String
 
-30:     strTempFile = fncClearEndSlash(GetWindowsTempFolder()) & "\" & GenerateGUID() & ".htm"
+30:     strTempFile = fncClearEndSlash(GetWindowsTempEpoFolder()) & "\" & GenerateGUID() & ".htm"
 
 50:     strHTMLContent = "<html>"
 60:     strHTMLContent = strHTMLContent & vbCrLf & "<head>"
@@ -627,7 +627,7 @@ L1:
 210:    If Not strTempFile = "" Then
 220:        If My.Computer.FileSystem.FileExists(strTempFile) Then
 
-280:            strDoc = fncConvertRTF2WordDocuments(strTempFile, strOutputFile, False, True, bestFitWidth, bestFitHeight)
+280:            strDoc = WordAppToPdf(strTempFile, strOutputFile, False, bestFitWidth, bestFitHeight)
 290:        End If
 300:    End If
 

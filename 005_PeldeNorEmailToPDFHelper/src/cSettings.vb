@@ -117,6 +117,10 @@ Public Class cSettings
     Public strTitleCaption As String = ""
     Public intTitleCaptionLocation As Integer = 0
     Public AddEmailBodyToIndividualPDFAttachment As Integer
+    ''' <summary>The options of the batch program's (002) settings dialog.</summary>
+    Public intUseImageOriginalSize, intIgnorePassword, intIgnoreStylesInHTMLAttachment, intIncludeMarkup As Integer
+    Public intPDFACompliant, intPDFGrayscale, intPDFOptimizedFor, intDiscardEmailAddresses, intEmbedPasswordProtectedPdfs As Integer
+    Public strDefaultNameAttachment1, strDefaultNameAttachment2, strDefaultNameSeparatorAttachment, strDefaultNameSeparatorAttachment2 As String
     Public intAddPageNumberToAppendedPDF As Integer
     Public intAddPagesCountInBookmark As Integer
     Public intConvertNewAttachmentToPdf As Integer
@@ -358,6 +362,19 @@ WriteRegLicense_Error:
         WriteSettingToRegistry("", "intEmbedUnsupportedAttachmentsInOriginalFormat", CStr(intEmbedUnsupportedAttachmentsInOriginalFormat))
         WriteSettingToRegistry("", "RetainExistingBookmarksInCombinedPdf", CStr(RetainExistingBookmarksInCombinedPdf))
         WriteSettingToRegistry("", "intUseMemoFirstPageEmailInPdf", CStr(intUseMemoFirstPageEmailInPdf))
+        WriteSettingToRegistry("", "intUseImageOriginalSize", CStr(intUseImageOriginalSize))
+        WriteSettingToRegistry("", "intIgnorePassword", CStr(intIgnorePassword))
+        WriteSettingToRegistry("", "intIgnoreStylesInHTMLAttachment", CStr(intIgnoreStylesInHTMLAttachment))
+        WriteSettingToRegistry("", "intIncludeMarkup", CStr(intIncludeMarkup))
+        WriteSettingToRegistry("", "intPDFACompliant", CStr(intPDFACompliant))
+        WriteSettingToRegistry("", "intPDFGrayscale", CStr(intPDFGrayscale))
+        WriteSettingToRegistry("", "intPDFOptimizedFor", CStr(intPDFOptimizedFor))
+        WriteSettingToRegistry("", "intDiscardEmailAddresses", CStr(intDiscardEmailAddresses))
+        WriteSettingToRegistry("", "intEmbedPasswordProtectedPdfs", CStr(intEmbedPasswordProtectedPdfs))
+        WriteSettingToRegistry("", "strDefaultNameAttachment1", strDefaultNameAttachment1)
+        WriteSettingToRegistry("", "strDefaultNameAttachment2", strDefaultNameAttachment2)
+        WriteSettingToRegistry("", "strDefaultNameSeparatorAttachment", strDefaultNameSeparatorAttachment)
+        WriteSettingToRegistry("", "strDefaultNameSeparatorAttachment2", strDefaultNameSeparatorAttachment2)
 
         WriteSettingToRegistry("", "intWatermarkPdfFileSystem", CStr(intWatermarkPdfFileSystem))
         WriteSettingToRegistry("", "intWatermarkPdfForwarded", CStr(intWatermarkPdfForwarded))
@@ -611,6 +628,19 @@ WriteSettings_Error:
         intEmbedUnsupportedAttachmentsInOriginalFormat = CInt(ReadSettingFromRegistry("", "intEmbedUnsupportedAttachmentsInOriginalFormat", "1"))
         RetainExistingBookmarksInCombinedPdf = CInt(ReadSettingFromRegistry("", "RetainExistingBookmarksInCombinedPdf", "0"))
         intUseMemoFirstPageEmailInPdf = CInt(ReadSettingFromRegistry("", "intUseMemoFirstPageEmailInPdf", "0"))
+        intUseImageOriginalSize = CInt(ReadSettingFromRegistry("", "intUseImageOriginalSize", "0"))
+        intIgnorePassword = CInt(ReadSettingFromRegistry("", "intIgnorePassword", "0"))
+        intIgnoreStylesInHTMLAttachment = CInt(ReadSettingFromRegistry("", "intIgnoreStylesInHTMLAttachment", "0"))
+        intIncludeMarkup = CInt(ReadSettingFromRegistry("", "intIncludeMarkup", "0"))
+        intPDFACompliant = CInt(ReadSettingFromRegistry("", "intPDFACompliant", "0"))
+        intPDFGrayscale = CInt(ReadSettingFromRegistry("", "intPDFGrayscale", "0"))
+        intPDFOptimizedFor = CInt(ReadSettingFromRegistry("", "intPDFOptimizedFor", "0"))
+        intDiscardEmailAddresses = CInt(ReadSettingFromRegistry("", "intDiscardEmailAddresses", "0"))
+        intEmbedPasswordProtectedPdfs = CInt(ReadSettingFromRegistry("", "intEmbedPasswordProtectedPdfs", "0"))
+        strDefaultNameAttachment1 = ReadSettingFromRegistry("", "strDefaultNameAttachment1", "")
+        strDefaultNameAttachment2 = ReadSettingFromRegistry("", "strDefaultNameAttachment2", "")
+        strDefaultNameSeparatorAttachment = ReadSettingFromRegistry("", "strDefaultNameSeparatorAttachment", "")
+        strDefaultNameSeparatorAttachment2 = ReadSettingFromRegistry("", "strDefaultNameSeparatorAttachment2", "")
 
         ' Bates, watermark, security and signature defaults are on only for the FileSystem output
         ' (and for Bates and watermark also for Forwarded). The other targets default to off.

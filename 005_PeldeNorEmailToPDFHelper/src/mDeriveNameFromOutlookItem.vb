@@ -12,6 +12,8 @@ Public Module mDeriveNameFromOutlookItem
     Private ReadOnly arrTaskFields() As String = {"", "Subject", "Owner", "Status", "Start Date", "Due Date", "Categories",
         "Folder Name"}
     Private ReadOnly arrSeparators() As String = {"None", "Space", "-", "_", ".", ",", "+", "~", "#"}
+    ''' <summary>The e-mail's fields that can name the PDFs of its attachments (GetDefaultNameForAttachment).</summary>
+    Private ReadOnly arrAttachmentFields() As String = {"", "Subject", "Sender Name"}
 
     Public Sub LoadComboMailFields(cboFields As ComboBox)
         LoadCombo(cboFields, arrMailFields)
@@ -28,6 +30,52 @@ Public Module mDeriveNameFromOutlookItem
     Public Sub LoadComboSeparator(cboSeparators As ComboBox)
         LoadCombo(cboSeparators, arrSeparators)
     End Sub
+
+    Public Sub LoadComboAttachmentFields(cboFields As ComboBox)
+        LoadCombo(cboFields, arrAttachmentFields)
+    End Sub
+
+    ''' <summary>
+    ''' The name that the attachment naming of the settings builds from the e-mail: its 1st part, the
+    ''' separator and its 2nd part, then the 2nd separator, to stand before the names of the PDFs of
+    ''' its attachments ("Report - notes.pdf"). "" when no part is chosen or the fields are empty.
+    ''' </summary>
+    Public Function GetDefaultNameForAttachment(objItem As Object) As String
+        On Error GoTo ErrorHandler
+        Dim strName As String = GetItemField(objItem, objGlobalSettings.strDefaultNameAttachment1)
+        Dim strPart2 As String = GetItemField(objItem, objGlobalSettings.strDefaultNameAttachment2)
+        If strName <> "" And strPart2 <> "" Then strName = strName & GetSeparatorText(objGlobalSettings.strDefaultNameSeparatorAttachment)
+        strName = strName & strPart2
+        If strName = "" Then Return ""
+        Return GetValidWindowsFileName(strName) & GetSeparatorText(objGlobalSettings.strDefaultNameSeparatorAttachment2)
+ErrorHandler:
+        subGlobalErrorHandler(Err.Description, Err.Number, Erl(), "mDeriveNameFromOutlookItem.GetDefaultNameForAttachment")
+        Return ""
+    End Function
+
+    Private Function GetItemField(objItem As Object, strField As String) As String
+        On Error Resume Next
+        GetItemField = ""
+        Select Case strField
+            Case "Subject"
+                GetItemField = Trim(objItem.Subject & "")
+            Case "Sender Name"
+                GetItemField = Trim(objItem.SenderName & "")
+        End Select
+        Err.Clear()
+    End Function
+
+    ''' <summary>The text a separator of the list stands for: "None" none, "Space" a space.</summary>
+    Private Function GetSeparatorText(strSeparator As String) As String
+        Select Case strSeparator
+            Case "", "None"
+                Return ""
+            Case "Space"
+                Return " "
+            Case Else
+                Return strSeparator
+        End Select
+    End Function
 
     Private Sub LoadCombo(cboList As ComboBox, arrItems() As String)
         cboList.Items.Clear()

@@ -68,4 +68,35 @@ Public Module mFileFormats
     Public Function IsGDIPlusSupportedImageFormat(strFile As String) As Boolean
         Return HasExtension(strFile, "bmp gif jpg jpeg png tif tiff ico wmf emf")
     End Function
+
+    ''' <summary>Images that the PDF writer (iTextSharp) places as they are.</summary>
+    Public Function IsiTextSupportedImageFormat(strFile As String) As Boolean
+        Return HasExtension(strFile, "bmp gif jpg jpeg png tif tiff wmf")
+    End Function
+
+    Public Function IsHTMLDocs(strFile As String) As Boolean
+        Return HasExtension(strFile, "htm html mht mhtml")
+    End Function
+
+    ''' <summary>
+    ''' The body page that the attachment extraction (ExtractMSGFile) writes for an attached e-mail,
+    ''' "name.msg.mhtml".
+    ''' </summary>
+    Public Function IsOriginalMsgFile(strFile As String) As Boolean
+        Return LCase(Right(strFile, Len(".msg.mhtml"))) = ".msg.mhtml"
+    End Function
+
+    ''' <summary>The body page of an attached .eml file, "name.eml.mhtml".</summary>
+    Public Function IsOriginalEmlFile(strFile As String) As Boolean
+        Return LCase(Right(strFile, Len(".eml.mhtml"))) = ".eml.mhtml"
+    End Function
+
+    ''' <summary>The attached e-mail's own name from its body page: "mail.msg.mhtml" gives "mail.msg".</summary>
+    Public Function GetMSGFileNameFromHTM(strFile As String) As String
+        Return Left(strFile, InStrRev(strFile, ".") - 1)
+    End Function
+
+    Public Function GetEMLFileNameFromHTM(strFile As String) As String
+        Return Left(strFile, InStrRev(strFile, ".") - 1)
+    End Function
 End Module

@@ -228,6 +228,11 @@ Err_Handler:
     subGlobalErrorHandler(Err().Description, Err().Number, Erl(), "FileModule.GetFileName50characters")
   End Function
 
+  ''' <summary>The first 30 characters of the name, for a progress line; the extension can be cut off.</summary>
+  Public Function GetFileName30characters(strFileName As String) As String
+    Return Left(strFileName, 30)
+  End Function
+
   Public Function GetCuluturedDate(strDateString As String) As Date
 10:
     On Error GoTo Err_Handler

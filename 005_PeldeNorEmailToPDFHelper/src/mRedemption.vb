@@ -71,4 +71,34 @@ ErrorHandler:
         GetSenderNameFromEmail = GetSafeObject(objItem).SenderName
         Err.Clear()
     End Function
+
+    ''' <summary>
+    ''' Saves the e-mail as an HTML page (strHTMLFilePath, or a new page in the temp folder when it is
+    ''' "") whose inline pictures, the "cid:" references to attachments with a content id, point at
+    ''' copies saved in the folder "(page)_files" beside it, so that Word shows them. Returns the
+    ''' page's path; "" when the e-mail cannot be saved.
+    ''' </summary>
+    Public Function ReplaceinlineImageCIDToFilePath(objItem As Object, strHTMLFilePath As String) As String
+        On Error GoTo ErrorHandler
+        If strHTMLFilePath = "" Then strHTMLFilePath = fncClearEndSlash(GetWindowsTempEpoFolder()) & "\" & GenerateGUID() & ".htm"
+        objItem.SaveAs(strHTMLFilePath, 5)
+        Dim strHTML As String = My.Computer.FileSystem.ReadAllText(strHTMLFilePath)
+        Dim strImagesFolder As String = GetFilePathWithoutExtensionGeneric(strHTMLFilePath) & "_files"
+        Dim blnReplaced As Boolean = False
+        For Each objAttachment As Object In GetSafeObject(objItem).Attachments
+            Dim strContentId As String = Trim(objAttachment.Fields(&H3712001E) & "")
+            If strContentId <> "" And InStr(strHTML, "cid:" & strContentId) > 0 Then
+                Dim strImagePath As String = strImagesFolder & "\" & GetValidWindowsFileName(objAttachment.FileName)
+                My.Computer.FileSystem.CreateDirectory(strImagesFolder)
+                objAttachment.SaveAsFile(strImagePath)
+                strHTML = Replace(strHTML, "cid:" & strContentId, strImagePath)
+                blnReplaced = True
+            End If
+        Next
+        If blnReplaced Then My.Computer.FileSystem.WriteAllText(strHTMLFilePath, strHTML, False)
+        Return strHTMLFilePath
+ErrorHandler:
+        subGlobalErrorHandler(Err.Description, Err.Number, Erl(), "mRedemption.ReplaceinlineImageCIDToFilePath")
+        Return ""
+    End Function
 End Module

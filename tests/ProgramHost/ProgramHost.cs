@@ -11,7 +11,7 @@
 //                       dialogs, by the field of the dialog that holds it, e.g. fileNameComboBox);
 //                       each line answers one window, so lines with the same match answer in turn
 //                       (the same window again once the dialog its click opened has closed). A list
-//                       view's "name=text" selects the item showing text.
+//                       view's "name=text" selects the item showing text, a tab control's the page.
 //                       A step "wait=text" holds the line (and the log) until a control shows text.
 //                       A window no line matches is left to the program, except a message box,
 //                       which is closed with its default button.
@@ -100,6 +100,7 @@ internal static class ProgramHost
             if (control is CheckBox) ((CheckBox)control).Checked = value == "true";
             else if (control is RadioButton) ((RadioButton)control).Checked = value == "true";
             else if (control is ListView) foreach (ListViewItem item in ((ListView)control).Items) item.Selected = item.Text == value;
+            else if (control is TabControl) ((TabControl)control).SelectedTab = ((TabControl)control).TabPages.Cast<TabPage>().First(page => page.Text == value);
             else control.Text = value;
         }
     }

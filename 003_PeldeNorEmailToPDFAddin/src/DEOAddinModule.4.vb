@@ -101,7 +101,7 @@ ErrorHandler:
         ' Set before the timer is enabled, so the first tick comes 200 ms after enabling.
         fSilent.timerStartup.Interval = 200
 
-50:         If IsEnterpriseSetup() Then
+50:         If IsEnterpriseSetup Then
 70:             fSilent.Hide()
 80:         End If
 

@@ -563,7 +563,7 @@ L3:
 
                     xFile1 = objRootElement.AppendChild(objXML.CreateElement("XmlPageFiles"))
 
-                    For Each val In objXMLFilePath.Values
+                    For Each val As String In objXMLFilePath.Values
                         xFile2 = xFile1.AppendChild(objXML.CreateElement("XmlPageFile"))
                         xFile2.InnerText = val
                     Next

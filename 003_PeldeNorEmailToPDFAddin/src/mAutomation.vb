@@ -142,7 +142,7 @@ L0:
 
 30:     CutDate = DateAdd(DateInterval.Day, -intDays, Now)
 
-40:     fncOldDaysDate = Year(CutDate) & "-" & GetLeadingZeroFormat(Month(CutDate)) & "-" & GetLeadingZeroFormat(Day(CutDate)) & " " & "00:00"
+40:     fncOldDaysDate = Year(CutDate) & "-" & GetLeadingZeroFormat(Month(CutDate)) & "-" & GetLeadingZeroFormat(DateAndTime.Day(CutDate)) & " " & "00:00"
 
 50:     Exit Function
 L0:

@@ -330,7 +330,7 @@ Err_Handler:
     Dim folder As String
     folder = System.Reflection.Assembly.GetExecutingAssembly.CodeBase
 30:
-    folder = Replace(folder, "file:///", "")
+    folder = New Uri(folder).LocalPath
 40:
     folder = Replace(folder, "/", "\")
 50:

@@ -101,4 +101,18 @@ ErrorHandler:
         subGlobalErrorHandler(Err.Description, Err.Number, Erl(), "mRedemption.ReplaceinlineImageCIDToFilePath")
         Return ""
     End Function
+
+    ''' <summary>
+    ''' Redemption objects made when asked for: MAPITable runs an SQL query (ExecSQL) over the
+    ''' items it is given. Nothing when Redemption is not available.
+    ''' </summary>
+    Public Class RedemptionLoaded
+        Public Shared ReadOnly Property MAPITable As Object
+            Get
+                On Error Resume Next
+                MAPITable = CreateObject("Redemption.MAPITable")
+                Err.Clear()
+            End Get
+        End Property
+    End Class
 End Module

@@ -19,4 +19,9 @@ Public Module mUrl
     Public Sub CompanyUrl()
         ExecuteShell(VENDOR_SITE)
     End Sub
+
+    ''' <summary>The validity of the support subscription of a licence.</summary>
+    Public Sub SupportSubscriptionUrl(strEmail As String, strKey As String)
+        ExecuteShell(VENDOR_SITE & "email-to-pdf-for-outlook/support-subscription/?Email=" & Uri.EscapeDataString(strEmail & "") & "&Key=" & Uri.EscapeDataString(strKey & ""))
+    End Sub
 End Module

@@ -1,7 +1,8 @@
 // Stands in for the enumerations of Microsoft.Office.Interop.Outlook (Outlook's object model) that the
 // project names: the members it names and those the stand-in hands back, no more. The numbers follow what
 // the project's code shows (body-format and recurrence-state texts in mOutlookCode, save-as types that
-// Redemption shares, default-folder numbers as Redemption is given them).
+// Redemption shares, default-folder numbers as Redemption is given them; item types, attachment types,
+// inspector-close modes and flag states as the add-in 003 passes and tests them).
 namespace Microsoft.Office.Interop.Outlook
 {
     public enum OlDefaultFolders
@@ -35,5 +36,32 @@ namespace Microsoft.Office.Interop.Outlook
     {
         olOutlookContactAddressEntry = 10,
         olSmtpAddressEntry = 30,
+    }
+
+    public enum OlItemType
+    {
+        olMailItem = 0,
+        olAppointmentItem = 1,
+        olTaskItem = 3,
+        olPostItem = 6,
+    }
+
+    public enum OlAttachmentType
+    {
+        olByValue = 1,
+        olEmbeddeditem = 5,
+    }
+
+    public enum OlInspectorClose
+    {
+        olSave = 0,
+        olDiscard = 1,
+    }
+
+    public enum OlFlagStatus
+    {
+        olNoFlag = 0,
+        olFlagComplete = 1,
+        olFlagMarked = 2,
     }
 }

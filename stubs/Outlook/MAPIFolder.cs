@@ -43,6 +43,23 @@ namespace Microsoft.Office.Interop.Outlook
             }
         }
 
+        /// <summary>The kind of item the folder holds, by its name: appointments in Calendar, tasks in Tasks, else mail.</summary>
+        public OlItemType DefaultItemType
+        {
+            get
+            {
+                switch (Name.ToLowerInvariant())
+                {
+                    case "calendar": return OlItemType.olAppointmentItem;
+                    case "tasks": return OlItemType.olTaskItem;
+                    default: return OlItemType.olMailItem;
+                }
+            }
+        }
+
+        /// <summary>The items (.msg and .eml files) in the folder.</summary>
+        public Items Items => new Items(_directory, _session);
+
         public Folders Folders => new Folders(Directory.GetDirectories(_directory)
             .OrderBy(d => d, StringComparer.OrdinalIgnoreCase)
             .Select(d => new MAPIFolder(d, _session)));

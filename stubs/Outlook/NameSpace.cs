@@ -21,6 +21,9 @@ namespace Microsoft.Office.Interop.Outlook
         /// <summary>The stores, each as its top folder.</summary>
         public Folders Folders => new Folders(MailStore.Stores().Select(store => new MAPIFolder(store, this)));
 
+        /// <summary>The mail accounts: one for each store, named as the store.</summary>
+        public Accounts Accounts => new Accounts(MailStore.Stores().Select(store => new Account(Path.GetFileName(store))));
+
         public MAPIFolder GetDefaultFolder(OlDefaultFolders FolderType)
         {
             return new MAPIFolder(MailStore.DefaultFolder((int)FolderType), this);

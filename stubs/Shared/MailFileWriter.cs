@@ -28,6 +28,10 @@ namespace Stubs.Shared
         public const int RdoRfc822 = 1031;
         public const int RdoHtml = 1033;
 
+        /// <summary>Headers in which the stand-in keeps Outlook's flag status and billing information.</summary>
+        public const string FlagStatusHeader = "X-Flag-Status";
+        public const string BillingInformationHeader = "X-Billing-Information";
+
         /// <summary>Writes the message to path in the form the save-as type names.</summary>
         public static void Save(MailMessage message, string path, int type)
         {
@@ -203,6 +207,10 @@ namespace Stubs.Shared
             DateTime date = message.SentOn ?? message.CreationTime;
             mime.Append("Date: ").Append(date.ToUniversalTime().ToString("ddd, dd MMM yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)).Append(" +0000\r\n");
             mime.Append("X-Message-Class: ").Append(message.MessageClass).Append("\r\n");
+            if (message.FlagStatus != 0)
+                mime.Append(FlagStatusHeader).Append(": ").Append(message.FlagStatus).Append("\r\n");
+            if (!string.IsNullOrEmpty(message.BillingInformation))
+                mime.Append(BillingInformationHeader).Append(": ").Append(EncodeHeader(message.BillingInformation)).Append("\r\n");
             mime.Append("MIME-Version: 1.0\r\n");
             mime.Append("Content-Type: multipart/mixed; boundary=\"").Append(mixed).Append("\"\r\n\r\n");
 

@@ -39,6 +39,10 @@ namespace Stubs.Shared
         public string BodyRtf { get; set; }
         public List<MailAttachment> Attachments { get; } = new List<MailAttachment>();
 
+        /// <summary>Outlook's follow-up flag (0 none, 1 complete, 2 marked) and billing text, kept in X- headers.</summary>
+        public int FlagStatus { get; set; }
+        public string BillingInformation { get; set; } = "";
+
         /// <summary>Security flags as MAPI keeps them: 1 encrypted, 2 signed.</summary>
         public int SecurityFlags { get; set; }
 
@@ -172,6 +176,9 @@ namespace Stubs.Shared
             };
             message.ReceivedOn = message.SentOn;
             message.CreationTime = message.SentOn ?? default(DateTime);
+            if (int.TryParse(headers.UnknownHeaders[MailFileWriter.FlagStatusHeader], out int flagStatus))
+                message.FlagStatus = flagStatus;
+            message.BillingInformation = headers.UnknownHeaders[MailFileWriter.BillingInformationHeader] ?? "";
             if (string.IsNullOrEmpty(message.SenderName))
                 message.SenderName = message.SenderEmail;
             message.To.AddRange(headers.To.Select(Display));
@@ -266,6 +273,8 @@ namespace Stubs.Shared
             Attachments.Clear();
             Attachments.AddRange(other.Attachments);
             SecurityFlags = other.SecurityFlags;
+            FlagStatus = other.FlagStatus;
+            BillingInformation = other.BillingInformation;
             AppointmentStart = other.AppointmentStart;
             IsRecurring = other.IsRecurring;
         }

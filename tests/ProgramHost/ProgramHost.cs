@@ -12,7 +12,8 @@
 //                       each line answers one window, so lines with the same match answer in turn
 //                       (the same window again once the dialog its click opened has closed). A list
 //                       view's "name=text" selects the item showing text, a tab control's the page.
-//                       A step "wait=text" holds the line (and the log) until a control shows text.
+//                       A step "wait=text" holds the line (and the log) until a control shows text;
+//                       a step "close=" closes the window (its title bar's close box).
 //                       A window no line matches is left to the program, except a message box,
 //                       which is closed with its default button.
 using System;
@@ -94,6 +95,11 @@ internal static class ProgramHost
                     button.PerformClick();
                     lock (Busy) Busy.Remove(form);
                 }));
+                continue;
+            }
+            if (name == "close")
+            {
+                form.BeginInvoke((Action)form.Close);
                 continue;
             }
             Control control = All(form).FirstOrDefault(c => c.Name == name || c.Text == name) ?? OwnersField(form, name);

@@ -150,7 +150,7 @@ L0:
             .optNamingGeneric.Enabled = blnEnable
             .optNamingMetadata.Enabled = blnEnable
             If blnEnable Then
-                If .optNamingGeneric.Enabled Then
+                If .optNamingGeneric.Checked Then
                     .txtGenericName.Enabled = True
                 End If
             End If

@@ -14,19 +14,36 @@ namespace LorsaRix.FileToPDFHelper
 
 		/// <summary>
 		/// Opens a new Outlook e-mail with the files attached (one path a line, CRLF between), its
-		/// subject naming them, for the user to address and send. Paths of files that are not there
-		/// are left out; with none left no e-mail is made.
+		/// subject naming them, for the user to address and send. A folder's line stands for the PDFs
+		/// in it (ToPDF hands on the output folders of several files). Paths that are not there are
+		/// left out; with none left no e-mail is made.
 		/// </summary>
 		public static void AttachPDFsToMail(string strFiles)
 		{
 			try
 			{
 				List<string> lstFiles = new List<string>();
-				foreach (string strFile in Strings.Split(strFiles, "\r\n"))
+				foreach (string strLine in Strings.Split(strFiles, "\r\n"))
 				{
-					if (Operators.CompareString(Strings.Trim(strFile), "", false) != 0 && My.MyProject.Computer.FileSystem.FileExists(Strings.Trim(strFile)))
+					// ToPDF hands on a PDF's working name (x.pdf.tmp) after renaming it to the finished x.pdf.
+					string strFile = Strings.Trim(strLine);
+					if (!My.MyProject.Computer.FileSystem.FileExists(strFile) && Strings.LCase(Strings.Right(strFile, 8)) == ".pdf.tmp")
 					{
-						lstFiles.Add(Strings.Trim(strFile));
+						strFile = Strings.Left(strFile, strFile.Length - 4);
+					}
+					if (Operators.CompareString(strFile, "", false) != 0 && My.MyProject.Computer.FileSystem.FileExists(strFile))
+					{
+						lstFiles.Add(strFile);
+					}
+					else if (Operators.CompareString(strFile, "", false) != 0 && My.MyProject.Computer.FileSystem.DirectoryExists(strFile))
+					{
+						foreach (string strPdf in My.MyProject.Computer.FileSystem.GetFiles(strFile, Microsoft.VisualBasic.FileIO.SearchOption.SearchTopLevelOnly, "*.pdf"))
+						{
+							if (!lstFiles.Contains(strPdf))
+							{
+								lstFiles.Add(strPdf);
+							}
+						}
 					}
 				}
 				if (lstFiles.Count == 0)

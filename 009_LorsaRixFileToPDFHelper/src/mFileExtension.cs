@@ -25,11 +25,12 @@ namespace LorsaRix.FileToPDFHelper
 
 		/// <summary>
 		/// A file the converter can make a PDF of, or take as it is (PDF, archive, e-mail); an
-		/// existing folder counts as well.
+		/// existing folder counts as well, and so does a folder's title page (the HTML ".folder"
+		/// file that the converter writes itself), which Word turns into a page.
 		/// </summary>
 		public static bool IsSupportedSourceFileFormat(string strFile)
 		{
-			return FileToPDFExtension.mRegistry.IsSupportedFileFormat(strFile);
+			return FileToPDFExtension.mRegistry.IsSupportedFileFormat(strFile) || GetExtension(strFile) == "folder";
 		}
 
 		/// <summary>

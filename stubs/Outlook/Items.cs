@@ -1,7 +1,7 @@
 // Stands in for Outlook's item types in Microsoft.Office.Interop.Outlook (MailItem, PostItem, MeetingItem,
 // AppointmentItem, TaskItem, ContactItem, JournalItem, RecurrencePattern). An item is a .msg or .eml file
 // read with MsgReader; its type follows the message class; its EntryID is the file's full path. A new item
-// (Application.CreateItem) has no file until Save puts it into Drafts; Send files it in Sent Items; a
+// (Application.CreateItem) has no file until Save or Display puts it into Drafts; Send files it in Sent Items; a
 // changed item is saved as MIME (.eml form) into its own file.
 using System;
 using System.IO;
@@ -158,10 +158,15 @@ namespace Microsoft.Office.Interop.Outlook
             MailFileWriter.Save(Message, FilePaths.Normalize(Path), Type == null ? MailFileWriter.OlMsg : Convert.ToInt32(Type));
         }
 
-        /// <summary>Opens the item's window: it becomes the active inspector (nothing is drawn).</summary>
+        /// <summary>
+        /// Opens the item's window: it becomes the active inspector (nothing is drawn). A new item is kept in
+        /// Drafts, as Outlook keeps an open window's item after the program that opened it has ended.
+        /// </summary>
         public void Display(object Modal = null)
         {
             Session.Application.Inspectors.Open(new Inspector(this));
+            if (_file == null)
+                Save();
         }
 
         /// <summary>Writes the item into its file; a new item goes into the default store's Drafts.</summary>

@@ -4,6 +4,7 @@ using System.Drawing;
 using System.Drawing.Imaging;
 using System.IO;
 using System.IO.Compression;
+using System.IO.Pipes;
 using System.Linq;
 using LorsaRix.FileToPDFHelper;
 using Microsoft.Win32;
@@ -42,6 +43,19 @@ namespace CSharpTests
             Assert.Equal(0, intExit);
             Assert.DoesNotContain(lstWindows, w => w.StartsWith("frmErrorReport"));
             return lstWindows;
+        }
+
+        /// <summary>A value the converter wrote under its settings key (read through a key closed again, so not cached).</summary>
+        private static string Setting(string strName, string strKey = @"Software\LorsaRix\FPW")
+        {
+            using (RegistryKey objKey = Registry.CurrentUser.OpenSubKey(strKey)) return objKey?.GetValue(strName) as string;
+        }
+
+        /// <summary>The draft that the Outlook stand-in keeps for the new mail with this subject.</summary>
+        private static string Draft(string strSubject)
+        {
+            string strDrafts = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Outlook", "Personal Folders", "Drafts");
+            return Directory.GetFiles(strDrafts, "*.eml").Select(File.ReadAllText).Single(t => t.Contains("Subject: " + strSubject + "\r\n"));
         }
 
         /// <summary>Explorer mode for one file: the dialog, the output choice, Continue.</summary>
@@ -177,6 +191,200 @@ namespace CSharpTests
             finally
             {
                 Registry.CurrentUser.DeleteSubKeyTree(strTrialKey, false);
+            }
+        }
+
+        [Fact]
+        public void AppendAddsTheFilesToTheChosenPdfAndRefusesAPdfInUse()
+        {
+            string strFolder = NewFolder();
+            string strExisting = Path.Combine(strFolder, "ledger.pdf");
+            Convert(new string[0], TextFile(strFolder, "ledger.txt", "LEDGER FIRST PAGE"), "1");
+            string[] arrPick = { "DialogForm|fileNameComboBox=" + strExisting + "|click=Open" };
+            Convert(arrPick, TextFile(strFolder, "entry1.txt", "ENTRY ONE TEXT"), "3");
+            Convert(arrPick, TextFile(strFolder, "entry2.txt", "ENTRY TWO TEXT"), TextFile(strFolder, "entry3.txt", "ENTRY THREE TEXT"), "3");
+            Assert.Equal(4, Pdf.PageCount(strExisting));
+            Assert.Matches("LEDGER FIRST PAGE[\\s\\S]*ENTRY ONE TEXT[\\s\\S]*ENTRY TWO TEXT[\\s\\S]*ENTRY THREE TEXT", Pdf.Text(strExisting));
+
+            // A PDF that cannot be opened for writing (immutable, so even for root) is in use: the
+            // automation service is told, and the PDF stays as it was.
+            System.Diagnostics.Process.Start("chattr", "+i \"" + strExisting + "\"").WaitForExit();
+            try
+            {
+                using (var objService = new PipeListener("LorsaRix.FPW"))
+                {
+                    Convert(arrPick, TextFile(strFolder, "late.txt", "LATE ENTRY TEXT"), "3");
+                    Assert.Contains("The chosen PDF file '" + strExisting + "' is already in used by another process. Close the program using it and try again.|", objService.Messages);
+                }
+                Assert.Equal(4, Pdf.PageCount(strExisting));
+            }
+            finally
+            {
+                System.Diagnostics.Process.Start("chattr", "-i \"" + strExisting + "\"").WaitForExit();
+            }
+        }
+
+        [Fact]
+        public void EmailAsPdfOpensAMailWithAPdfEachOneMergedPdfOrAPortfolio()
+        {
+            string strFolder = NewFolder();
+            string[] arrFiles = { TextFile(strFolder, "invoice7.txt", "INVOICE SEVEN"), TextFile(strFolder, "receipt7.txt", "RECEIPT SEVEN") };
+            Convert(new string[0], arrFiles.Concat(new[] { "4" }).ToArray());
+            string strMail = Draft("Emailing: invoice7.pdf, receipt7.pdf");
+            Assert.Contains("filename=\"invoice7.pdf\"", strMail);
+            Assert.Contains("filename=\"receipt7.pdf\"", strMail);
+
+            new cSettings { intEmailChoice = 1, EmailOnePDFName = "Bundle7" }.WriteSettings();
+            Convert(new string[0], arrFiles.Concat(new[] { "4" }).ToArray());
+            Assert.Contains("filename=\"Bundle7.pdf\"", Draft("Emailing: Bundle7.pdf"));
+
+            new cSettings { intEmailChoice = 2, EmailPortfolioName = "Folio7" }.WriteSettings();
+            Convert(new string[0], arrFiles.Concat(new[] { "4" }).ToArray());
+            Assert.Contains("filename=\"Folio7.pdf\"", Draft("Emailing: Folio7.pdf"));
+        }
+
+        [Fact]
+        public void AutomaticPdfOfAFileInAWatchedFolderGoesToItsOutputFolder()
+        {
+            string strFolder = NewFolder();
+            string strWatched = Directory.CreateDirectory(Path.Combine(strFolder, "Inbox")).FullName;
+            string strOutput = Directory.CreateDirectory(Path.Combine(strFolder, "Outbox")).FullName;
+            var objSettings = new cSettings { intNamingScheme = 1 };
+            objSettings.objAutomationList.dicList.Add(strWatched, new cAutomation { SourceFolder = strWatched, OutputFolder = strOutput, IsActive = true });
+            objSettings.WriteSettings();
+            Convert(new string[0], TextFile(strWatched, "order.txt", "AUTOMATIC ORDER TEXT"), "6");
+            Assert.Contains("AUTOMATIC ORDER TEXT", Pdf.Text(Path.Combine(strOutput, "order.txt.pdf")));
+
+            List<string> lstWindows = Convert(new string[0], TextFile(strFolder, "stray.txt", "STRAY TEXT"), "6");
+            Assert.Empty(lstWindows);
+            Assert.Equal(new[] { "order.txt.pdf" }, Directory.GetFiles(strOutput).Select(Path.GetFileName));
+            Assert.False(File.Exists(Path.Combine(strFolder, "stray.pdf")));
+        }
+
+        [Fact]
+        public void AFolderIsQueuedWithoutBannedFilesWithItsSubfoldersByTheSettingAndTitlePages()
+        {
+            string strFolder = NewFolder();
+            string strSource = Directory.CreateDirectory(Path.Combine(strFolder, "Reports", "Annex")).Parent.FullName;
+            TextFile(strSource, "summary.txt", "SUMMARY TEXT");
+            TextFile(strSource, "notes.txt", "NOTES TEXT");
+            TextFile(strSource, "setup.bat", "BATCH COMMANDS");
+            TextFile(Path.Combine(strSource, "Annex"), "annex.txt", "ANNEX TEXT");
+            string strCombined = Path.Combine(strFolder, "Reports.pdf");
+            string[] arrSave = { "DialogForm|fileNameComboBox=" + strCombined + "|click=Save" };
+
+            new cSettings { intIncludeSubFolders = -1, intInsertFolderTitlePage = -1 }.WriteSettings();
+            Convert(arrSave, strSource, "2");
+            string strText = Pdf.Text(strCombined);
+            Assert.Matches("Folder: Reports[\\s\\S]*SUMMARY TEXT[\\s\\S]*Folder: Annex[\\s\\S]*ANNEX TEXT", strText);
+            Assert.Contains("NOTES TEXT", strText);
+            Assert.DoesNotContain("BATCH COMMANDS", strText);
+
+            File.Delete(strCombined);
+            new cSettings().WriteSettings();
+            Convert(arrSave, strSource, "2");
+            strText = Pdf.Text(strCombined);
+            Assert.Contains("NOTES TEXT", strText);
+            Assert.DoesNotContain("ANNEX TEXT", strText);
+            Assert.DoesNotContain("Folder:", strText);
+        }
+
+        [Fact]
+        public void SettingsLoadAndSaveEveryTabAndTheWatchedFoldersStartOrStopTheService()
+        {
+            string strFolder = NewFolder();
+            string strRunKey = @"SOFTWARE\Microsoft\Windows\CurrentVersion\Run";
+            // Windows always has the Run key; a fresh Mono registry does not.
+            Registry.CurrentUser.CreateSubKey(strRunKey).Close();
+            new cSettings { intMSGChoice = 2, intTiFFChoice = 1, intEmailChoice = 1, EmailOnePDFName = "Binder", intNamingScheme = 3, DateFormatToUse = "yyyy-MM-dd", intAddPageNumber = -1, intShowContextMenuEmailPDF = 0, intPaperOrientation = 1 }.WriteSettings();
+            string strWatched = Directory.CreateDirectory(Path.Combine(strFolder, "In")).FullName;
+            string strOutput = Directory.CreateDirectory(Path.Combine(strFolder, "Out")).FullName;
+            string strOther = Directory.CreateDirectory(Path.Combine(strFolder, "Other")).FullName;
+            try
+            {
+                Convert(new[]
+                {
+                    "frmSettings|TabControl1=Auto PDF|chkEnableAutomation=true|click=cmdAdd",
+                    "frmNewFolder|tbSourceFolder=" + strWatched + "|tbOutputFolder=" + strWatched + "|click=cmdSave",
+                    "frmNewFolder|wait=cannot be the same|tbOutputFolder=" + strOutput + "|txtNewExtension=txt|click=cmdAddNewExtension",
+                    "frmNewFolder|click=cmdSave",
+                    "frmSettings|lvFolders=" + strWatched + "|click=cmdEdit",
+                    "frmNewFolder|tbOutputFolder=" + strOther + "|click=cmdSave",
+                    "frmSettings|click=cmdSave",
+                }, "5");
+                Assert.Equal("2|1|1|Binder|3|yyyy-MM-dd|-1|0|1", string.Join("|", new[] { "intMSGChoice", "intTiFFChoice", "intEmailChoice", "EmailOnePDFName", "intNamingScheme", "DateFormatToUse", "intAddPageNumber", "intShowContextMenuEmailPDF", "intPaperOrientation" }.Select(n => Setting(n))));
+                Assert.Equal(strWatched + "\ttxt\t" + strOther + "\t-1", Setting("AutomationsList"));
+                Assert.Equal(Path.Combine(Programs.BinFolder, "LorsaRix.FileToPDFAutomation.exe"), Setting("LorsaRixPDFAutomationService", strRunKey));
+            }
+            finally
+            {
+                // The service that Save started answers on its pipe; it is told to end.
+                using (var objPipe = new NamedPipeClientStream(".", "LorsaRix.FPW", PipeDirection.Out))
+                {
+                    objPipe.Connect(30000);
+                    using (var objWriter = new StreamWriter(objPipe)) objWriter.WriteLine("SHUTDOWN|");
+                }
+            }
+
+            System.Threading.Thread.Sleep(3000);
+            using (var objService = new PipeListener("LorsaRix.FPW"))
+            {
+                Convert(new[] { "frmSettings|TabControl1=Auto PDF|chkEnableAutomation=false|lvFolders=" + strWatched + "|click=cmdRemove", "MessageBoxForm|click=Yes", "frmSettings|click=cmdSave" }, "5");
+                Assert.Equal(new[] { "SHUTDOWN|", "UPDATE_SETTINGS|" }, objService.Messages);
+            }
+            Assert.Equal("", Setting("AutomationsList"));
+            Assert.Null(Setting("LorsaRixPDFAutomationService", strRunKey));
+        }
+
+        [Fact]
+        public void WatermarkAndSecurityProfilesAreMadeInSettingsUsedInTheDialogAndRemoved()
+        {
+            string strFolder = NewFolder();
+            string strTemplates = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "LorsaRix PDF Converter", "Templates");
+            Convert(new[]
+            {
+                "frmSettings|TabControl1=Watermark|click=cbNewWatermark",
+                "frmWatermark|tbTemplateName=Stamp|optText=true|tbTexts=STAMPED COPY|cboSize=40|click=cmdSave",
+                "frmSettings|TabControl1=Security|click=cbNewSecurity",
+                "frmSecurity|tbTemplateName=Locked|chkRequireOpenPassword=true|tbOpenPassword=pw-locked|click=cmdSave",
+                "frmSettings|click=cmdExit",
+            }, "5");
+            Assert.True(File.Exists(Path.Combine(strTemplates, "Stamp.wprofile")));
+            Assert.True(File.Exists(Path.Combine(strTemplates, "Locked.sprofile")));
+
+            Convert(new[]
+            {
+                "frmShellOptions|wait=memo.txt|optSingleSameFolder=true|click=cmdWatermark",
+                "frmWatermark|cboTemplates=Stamp|click=cmdSave",
+                "frmShellOptions|click=cmdSecurity",
+                "frmSecurity|cboTemplates=Locked|click=cmdSave",
+                "frmShellOptions|click=cmdSave",
+            }, TextFile(strFolder, "memo.txt", "MEMO BODY TEXT"), "0");
+            Assert.Contains("STAMPED COPY", Pdf.Text(Path.Combine(strFolder, "memo.pdf"), "pw-locked"));
+
+            Convert(new[]
+            {
+                "frmSettings|TabControl1=Watermark|lbTemplatesWatermark=Stamp|click=cbRemoveWatermark",
+                "frmSettings|TabControl1=Security|lbTemplatesSecurity=Locked|click=cbRemoveSecurity",
+                "frmSettings|click=cmdExit",
+            }, "5");
+            Assert.Empty(Directory.GetFiles(strTemplates));
+        }
+
+        [Fact]
+        public void CheckForANewVersionOffersANewerOneOrSaysThereIsNone()
+        {
+            NewFolder();
+            using (new FeedServer("1001|2026-12-01|1.0.0.1|Faster merging"))
+            {
+                List<string> lstWindows = Convert(new[] { "frmSettings|click=chkNewUpdate", "frmUpdates|click=cmdNo", "frmSettings|click=cmdExit" }, "5");
+                Assert.Contains("Build: 1.0.0.1 Date: 2026-12-01", lstWindows.Single(w => w.StartsWith("frmUpdates|")));
+            }
+            using (new FeedServer("1000|2026-12-01|1.0.0.0|"))
+            {
+                List<string> lstWindows = Convert(new[] { "frmSettings|click=chkNewUpdate", "frmSettings|click=cmdExit" }, "5");
+                Assert.Contains(lstWindows, w => w.Contains("No version newer than (1.0.0.0) released yet!"));
+                Assert.DoesNotContain(lstWindows, w => w.StartsWith("frmUpdates|"));
             }
         }
     }

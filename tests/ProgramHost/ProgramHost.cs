@@ -7,6 +7,7 @@
 //   PROGRAMHOST_SCRIPT  optional; lines "match|name=text|name=text|click=name": the first line whose
 //                       match is in the window's type or caption sets the named controls' texts (or
 //                       checks a check box or radio button with "true") and clicks the named button
+//                       or link label
 //                       (a control is named by its Name or by the text it shows; in Mono's file
 //                       dialogs, by the field of the dialog that holds it, e.g. fileNameComboBox);
 //                       each line answers one window, so lines with the same match answer in turn
@@ -87,12 +88,14 @@ internal static class ProgramHost
             string name = step.Substring(0, step.IndexOf('=')), value = step.Substring(step.IndexOf('=') + 1);
             if (name == "click")
             {
-                // Queued, so that a dialog the click opens does not hold up the watcher.
-                var button = (Button)All(form).First(c => c.Name == value || c.Text == value);
+                // Queued, so that a dialog the click opens does not hold up the watcher. A link
+                // label is clicked on its first link.
+                Control target = All(form).First(c => c.Name == value || c.Text == value);
                 lock (Busy) Busy.Add(form);
                 form.BeginInvoke((Action)(() =>
                 {
-                    button.PerformClick();
+                    if (target is LinkLabel) typeof(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(target, new object[] { new LinkLabelLinkClickedEventArgs(((LinkLabel)target).Links[0]) });
+                    else ((Button)target).PerformClick();
                     lock (Busy) Busy.Remove(form);
                 }));
                 continue;

@@ -29,15 +29,22 @@ namespace TestHelpers
             get { lock (_messages) return new List<string>(_messages); }
         }
 
+        /// <summary>
+        /// Each connection is read while the next instance already listens, so that a message sent
+        /// right after another is not lost between the two.
+        /// </summary>
         private void Listen()
         {
+            NamedPipeServerStream next = null;
             while (!_stopping)
             {
                 try
                 {
-                    using (var server = new NamedPipeServerStream(_name, PipeDirection.In))
+                    using (var server = next ?? new NamedPipeServerStream(_name, PipeDirection.In, NamedPipeServerStream.MaxAllowedServerInstances))
                     {
+                        next = null;
                         server.WaitForConnection();
+                        next = new NamedPipeServerStream(_name, PipeDirection.In, NamedPipeServerStream.MaxAllowedServerInstances);
                         string text = new StreamReader(server).ReadToEnd();
                         if (!_stopping && text.Length > 0) lock (_messages) _messages.Add(text.TrimEnd('\r', '\n'));
                     }
@@ -47,6 +54,7 @@ namespace TestHelpers
                     Thread.Sleep(100);
                 }
             }
+            next?.Dispose();
         }
 
         public void Dispose()

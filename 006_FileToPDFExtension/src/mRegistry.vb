@@ -114,6 +114,9 @@ End Function
         ' A missing key or a missing value both give "", the same as a stored empty string.
         If Not OpenKey Is Nothing Then
             strVal = CStr(OpenKey.GetValue(ValueName))
+            ' Closed, so that a later read sees what another program wrote meanwhile (Mono keeps an
+            ' open key's values as first read).
+            OpenKey.Close()
         End If
 
         ReadFromRegistry = strVal

@@ -6,15 +6,16 @@
 //   PROGRAMHOST_LOG     the log file, one line a window
 //   PROGRAMHOST_SCRIPT  optional; lines "match|name=text|name=text|click=name": the first line whose
 //                       match is in the window's type or caption sets the named controls' texts (or
-//                       checks a check box or radio button with "true") and clicks the named button
-//                       or link label
-//                       (a control is named by its Name or by the text it shows; in Mono's file
+//                       checks a check box or radio button with "true") and clicks the named button,
+//                       link label or menu item (a control is named by its Name or by the text it
+//                       shows, a menu item by the window's property that holds it; in Mono's file
 //                       dialogs, by the field of the dialog that holds it, e.g. fileNameComboBox);
 //                       each line answers one window, so lines with the same match answer in turn
 //                       (the same window again once the dialog its click opened has closed). A list
 //                       view's "name=text" selects the item showing text, a tab control's the page.
 //                       A step "wait=text" holds the line (and the log) until a control shows text;
-//                       a step "close=" closes the window (its title bar's close box).
+//                       a step "close=" closes the window (its title bar's close box); a step
+//                       "sleep=ms" holds the window's thread that long.
 //                       A window no line matches is left to the program, except a message box,
 //                       which is closed with its default button.
 using System;
@@ -28,6 +29,7 @@ using System.Windows.Forms;
 internal static class ProgramHost
 {
     private static readonly HashSet<Form> Seen = new HashSet<Form>(), Busy = new HashSet<Form>();
+    private static readonly FieldInfo ShownRaised = typeof(Form).GetField("shown_raised", BindingFlags.Instance | BindingFlags.NonPublic);
     private static List<string> script = new List<string>();
     private static string log;
 
@@ -72,6 +74,9 @@ internal static class ProgramHost
     private static void Answer(Form form)
     {
         string line = Match(form);
+        // A window is answered only once its Load has run and it has been shown (Mono's Form notes
+        // that in shown_raised): Load may still set the controls that the line sets.
+        if (line != null && !(bool)ShownRaised.GetValue(form)) return;
         string wait = line?.Split('|').FirstOrDefault(step => step.StartsWith("wait="));
         if (wait != null && !All(form).Any(c => c.Text.Contains(wait.Substring(5)))) return;
         if (Seen.Add(form))
@@ -90,14 +95,21 @@ internal static class ProgramHost
             {
                 // Queued, so that a dialog the click opens does not hold up the watcher. A link
                 // label is clicked on its first link.
-                Control target = All(form).First(c => c.Name == value || c.Text == value);
+                object target = (object)All(form).FirstOrDefault(c => c.Name == value || c.Text == value)
+                    ?? form.GetType().GetProperty(value, BindingFlags.Instance | BindingFlags.Public | BindingFlags.NonPublic).GetValue(form);
                 lock (Busy) Busy.Add(form);
                 form.BeginInvoke((Action)(() =>
                 {
                     if (target is LinkLabel) typeof(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(target, new object[] { new LinkLabelLinkClickedEventArgs(((LinkLabel)target).Links[0]) });
+                    else if (target is ToolStripItem) ((ToolStripItem)target).PerformClick();
                     else ((Button)target).PerformClick();
                     lock (Busy) Busy.Remove(form);
                 }));
+                continue;
+            }
+            if (name == "sleep")
+            {
+                Thread.Sleep(int.Parse(value));
                 continue;
             }
             if (name == "close")

@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.IO;
+using System.Linq;
 
 using System.ComponentModel;
 
@@ -91,7 +92,7 @@ namespace LorsaRix.FileToPDFAutomation
                     {
                         ss(e.FullPath);
                     }
-                    else if (dicExtensions.dicList.ContainsKey(Strings.LCase(eext)))
+                    else if (dicExtensions.dicList.Keys.Any(k => Strings.LCase(k) == eext))
                     {
                         ss(e.FullPath);
                     }

@@ -174,6 +174,13 @@ L0:
             If objBackgroundWorker.CancellationPending Then Return ""
         End If
 
+        If intPDFType = enPDFExportMode.MSGfile Then
+            ' The item itself goes into the PDF unconverted, as an MSG file named after it, with its attachments inside.
+            strSavedFilePath = strDestinationFilePath & ".msg"
+            ouiItem.SaveAs(strSavedFilePath, Outlook.OlSaveAsType.olMSGUnicode)
+            Return strSavedFilePath
+        End If
+
         strSavedFilePath = SaveEmailToTempFile(ouiItem, intTotalItems)
         If strSavedFilePath = "" Then Return ""
 
@@ -431,7 +438,7 @@ L0:
 
                 Dim strAttachmentTempFolder As String = ""
                 Dim strSourceFilePath As String = SaveDocumentFromSpecfiedPath(ouiItem, strJobFolder & "\" & strUniqueName, 17, blnMergeForward, True, blnMergeAppend, False, blnMergeAdvanced,
-                                                                              strAttachmentTempFolder, intMergePDFType, False, objWorker, colMergeItems.Count)
+                                                                              strAttachmentTempFolder, If(intMergeChildPDFType = enPDFExportMode.MSGfile, intMergeChildPDFType, intMergePDFType), False, objWorker, colMergeItems.Count)
                 If strSourceFilePath <> "" Then
                     AddConvertFileElement(objXML, objRootElement, strSourceFilePath, strJobFolder & "\" & strUniqueName, strAttachmentTempFolder, strUniqueName)
                     intConverted = intConverted + 1
@@ -846,8 +853,10 @@ L0:
             If My.Computer.FileSystem.DirectoryExists(objGlobalSettings.strBatchFolderPath) Then dlgFile.InitialDirectory = objGlobalSettings.strBatchFolderPath
         End If
         If dlgFile.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return ""
-        If LCase(dlgFile.FileName).EndsWith(".pdf") Then Return Left(dlgFile.FileName, Len(dlgFile.FileName) - 4)
-        Return dlgFile.FileName
+        ' The processor splits paths at "\", as GetAppFolderPath hands them on.
+        Dim strFilePath As String = Replace(dlgFile.FileName, "/", "\")
+        If LCase(strFilePath).EndsWith(".pdf") Then Return Left(strFilePath, Len(strFilePath) - 4)
+        Return strFilePath
 L0:
         subGlobalErrorHandler(Err.Description, Err.Number, Erl, "mMain.AskPdfFilePath")
         Return ""

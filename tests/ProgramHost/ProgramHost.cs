@@ -48,7 +48,7 @@ internal static class ProgramHost
     {
         while (true)
         {
-            Thread.Sleep(300);
+            Thread.Sleep(100);
             Form[] forms;
             try { forms = Application.OpenForms.Cast<Form>().ToArray(); }
             catch (InvalidOperationException) { continue; }

@@ -18,7 +18,7 @@ Public Class AddinTests
     End Class
 
     ''' <summary>Fresh settings; only the three (empty) profiles of the template drop-downs in the templates folder.</summary>
-    Private Shared Sub NewSession()
+    Friend Shared Sub NewSession()
         Registry.CurrentUser.DeleteSubKeyTree("Software\PeldeNor\DEO", False)
         SettingsDialogTests.ReadStoredSettings()
         RemoveProfiles()
@@ -39,7 +39,7 @@ Public Class AddinTests
         RemoveProfiles()
     End Sub
 
-    Private Shared Function Start(lstScript As IEnumerable(Of String), ParamArray arrArguments() As String) As HostRun
+    Friend Shared Function Start(lstScript As IEnumerable(Of String), ParamArray arrArguments() As String) As HostRun
         Dim strOut As String = Files.NewFolder() & "/host.txt"
         Dim intExit As Integer
         Dim objRun As New HostRun With {.Windows = Programs.Run(HOST, lstScript, 240, intExit, {"--out", strOut}.Concat(arrArguments).ToArray())}

@@ -1,0 +1,185 @@
+Imports System.IO
+Imports Microsoft.Win32
+Imports PeldeNor.EmailToPDFHelper
+Imports TestHelpers
+Imports Xunit
+
+' Part 003's commands that make PDFs, clicked in the example host: the add-in saves the selected
+' e-mails to the temp folder and starts the converter 001 (through the Explorer stand-in), which
+' writes the PDFs or answers on the pipe with the files of a new mail. statement.eml holds doc.txt
+' and fwd.eml; quarterly.msg holds notes.txt, a mail and a zip.
+Public Class AddinExportTests
+
+    Private Shared ReadOnly EML As String = Files.Data("statement.eml")
+    Private Shared ReadOnly MSG As String = Files.Data("quarterly.msg")
+
+    ''' <summary>Clicks the control with fresh settings; the Save As or Open dialog is answered with strPdf.</summary>
+    Private Shared Function Click(strControl As String, strPdf As String, lstScript As IEnumerable(Of String), ParamArray arrFiles() As String) As AddinTests.HostRun
+        Registry.CurrentUser.DeleteSubKeyTree("Software\PeldeNor\DEO", False)
+        Dim lstLines As New List(Of String)
+        If strPdf <> "" Then lstLines.Add("DialogForm|fileNameComboBox=" & strPdf & "|click=" & If(File.Exists(strPdf), "Open", "Save"))
+        If lstScript IsNot Nothing Then lstLines.AddRange(lstScript)
+        Return AddinTests.Start(lstLines, {"--click", strControl}.Concat(arrFiles).ToArray())
+    End Function
+
+    ''' <summary>The file names in the folder, sorted.</summary>
+    Private Shared Function Names(strFolder As String) As String()
+        Return Directory.GetFiles(strFolder).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal).ToArray()
+    End Function
+
+    ''' <summary>The mail windows the run left, as "subject|to|cc|attachments".</summary>
+    Private Shared Function Mails(objRun As AddinTests.HostRun) As List(Of String)
+        Return objRun.Lines.Where(Function(l) l.StartsWith("inspector|")).Select(Function(l) l.Substring(10)).ToList()
+    End Function
+
+    <Fact>
+    Public Sub QuickSaveAndQuickForwardUseTheModesOfTheSettings()
+        Dim strFolder As String = Files.NewFolder()
+        ' The default quick save: the e-mail as PDF with its attachments embedded.
+        Click("cmdSaveAsPDF", strFolder & "/Quick.pdf", Nothing, EML)
+        Assert.Equal({"doc.txt", "fwd.eml"}, Pdf.EmbeddedFiles(strFolder & "/Quick.pdf").Distinct().OrderBy(Function(n) n).ToArray())
+        ' Quick save as set to "without attachments".
+        WriteSettingToRegistry("", "intQuickSaveAsPdfDefault", "3")
+        AddinTests.Start({"DialogForm|fileNameComboBox=" & strFolder & "/Bare.pdf|click=Save"}, "--click", "cmdSaveAsPDF", EML)
+        Assert.Empty(Pdf.EmbeddedFiles(strFolder & "/Bare.pdf"))
+        Assert.Contains("EMLHTMLBODY", Pdf.Text(strFolder & "/Bare.pdf"))
+        ' Quick forward of two e-mails: the batch dialog (names from the subjects, numbered), then one new mail with both PDFs.
+        Dim objRun As AddinTests.HostRun = Click("cmdForwardAsPDF", "", {"fBatchExport|optNamingMetadata=true|click=cmdProcess"}, EML, MSG)
+        Assert.Equal({"|||Eml subject line001.pdf;Quarterly report001.pdf"}, Mails(objRun))
+    End Sub
+
+    <Fact>
+    Public Sub SaveAsPdfWritesThePdfsOfEachMode()
+        Dim strSaved As String
+        Dim Save = Function(strControl As String, lstScript As String()) As String
+                       Dim strFolder As String = Files.NewFolder()
+                       Click(strControl, strFolder & "/S.pdf", lstScript, EML)
+                       Return strFolder
+                   End Function
+
+        strSaved = Save("cmdSaveAsSeparatePDFs", Nothing)
+        Assert.Equal({"S.pdf", "doc.txt.pdf", "fwd.eml.pdf"}, Names(strSaved & "/S_PDFs"))
+        Assert.Contains("EML ATTACHMENT TEXT", Pdf.Text(strSaved & "/S_PDFs/doc.txt.pdf"))
+
+        strSaved = Save("cmdCombineAttachmentsIntoOnePDF", Nothing)
+        Assert.Equal({"S.pdf", "S_Attachments.pdf"}, Names(strSaved & "/S_PDFs"))
+        Assert.Equal(2, Pdf.PageCount(strSaved & "/S_PDFs/S_Attachments.pdf"))
+
+        strSaved = Save("cmdCombineAllIntoOnePDF", Nothing)
+        Assert.Equal(3, Pdf.PageCount(strSaved & "/S.pdf"))
+        Assert.Matches("(?s)EMLHTMLBODY.*EML ATTACHMENT TEXT.*FWDINNERBODY", Pdf.Text(strSaved & "/S.pdf"))
+
+        strSaved = Save("cmdSaveAsPDFPortfolio", Nothing)
+        Assert.Contains("fwd.eml", Pdf.EmbeddedFiles(strSaved & "/S.pdf"))
+
+        strSaved = Save("cmdSaveAsPdfOriginalAttachments", Nothing)
+        Assert.Equal({"S.pdf", "doc.txt", "fwd.eml"}, Names(strSaved & "/S_PDFs"))
+
+        strSaved = Save("cmdSaveAsPdfWithoutAttachments", Nothing)
+        Assert.Equal({"S.pdf"}, Names(strSaved))
+        Assert.Equal(1, Pdf.PageCount(strSaved & "/S.pdf"))
+
+        ' Attachments only: each to its own PDF, or all in the PDF named, without the e-mail.
+        strSaved = Save("cmdSaveAttachmentsToOwnPdfs", Nothing)
+        Assert.Equal({"doc.txt.pdf", "fwd.eml.pdf"}, Names(strSaved))
+        strSaved = Save("cmdCombineAttachmentsOnlyIntoOnePDF", Nothing)
+        Assert.Equal(2, Pdf.PageCount(strSaved & "/S.pdf"))
+        Assert.DoesNotContain("EMLHTMLBODY", Pdf.Text(strSaved & "/S.pdf"))
+
+        ' Advanced: the order dialog moves doc.txt after fwd.eml.
+        strSaved = Save("cmdCombineAllIntoOnePDFA", {"frmOrder|lvFiles=doc.txt|click=cbDown", "frmOrder|click=cmdSave"})
+        Assert.Matches("(?s)EMLHTMLBODY.*FWDINNERBODY.*EML ATTACHMENT TEXT", Pdf.Text(strSaved & "/S.pdf"))
+    End Sub
+
+    <Fact>
+    Public Sub TheSelectedEmailsAreCombinedIntoOnePdf()
+        Dim strFolder As String = ""
+        Dim Combine = Function(strControl As String, lstScript As String()) As String
+                          strFolder = Files.NewFolder()
+                          Click(strControl, strFolder & "/All.pdf", lstScript, EML, MSG)
+                          Return Pdf.Text(strFolder & "/All.pdf")
+                      End Function
+
+        ' Attachments as pages: both e-mails, then their attachments.
+        Assert.Matches("(?s)EMLHTMLBODY.*EML ATTACHMENT TEXT.*PLAINWORLD.*ZIPPED FIGURES TEXT", Combine("cmdCombineSelectedItemsIntoOnePDF", Nothing))
+        ' Embedded, outside, none: one page an e-mail.
+        Combine("cmdCombineSelectedItemsIntoOnePDF_Embedded", Nothing)
+        Assert.Equal(2, Pdf.PageCount(strFolder & "/All.pdf"))
+        Assert.Contains("notes.txt", Pdf.EmbeddedFiles(strFolder & "/All.pdf"))
+        Combine("cmdCombineSelectedItemsIntoOnePDF_Outside", Nothing)
+        Assert.Empty(Pdf.EmbeddedFiles(strFolder & "/All.pdf"))
+        Assert.Contains(Names(strFolder & "/All_PDFs"), Function(n) n.EndsWith(" - doc.txt"))
+        Combine("cmdCombineSelectedItemsIntoOnePDF_NoAttachments", Nothing)
+        Assert.Equal({"All.pdf"}, Names(strFolder))
+        Assert.Equal(2, Pdf.PageCount(strFolder & "/All.pdf"))
+        ' Advanced: an order dialog for each e-mail; the first one's attachments swapped.
+        Assert.Matches("(?s)EMLHTMLBODY.*FWDINNERBODY.*EML ATTACHMENT TEXT.*PLAINWORLD",
+                       Combine("cmdCombineSelectedItemsIntoOnePDFA", {"frmOrder|lvFiles=doc.txt|click=cbDown", "frmOrder|click=cmdSave", "frmOrder|click=cmdSave"}))
+        ' A PDF Portfolio with each e-mail as MSG file.
+        Combine("cmdCombineEmailsIntoPdfPortfolio", {"fCombineAll|optMSG=true|click=cmdContinue"})
+        Assert.Contains("Quarterly report.msg", Pdf.EmbeddedFiles(strFolder & "/All.pdf"))
+        Assert.Contains("Eml subject line.msg", Pdf.EmbeddedFiles(strFolder & "/All.pdf"))
+    End Sub
+
+    <Fact>
+    Public Sub ForwardAsPdfOpensANewMailWithThePdfs()
+        For Each arrCase As String() In {({"cmdForwardAsSeparatePDFs", "Eml subject line|||doc.txt.pdf;fwd.eml.pdf;Eml subject line.pdf"}),
+                                         ({"cmdForwardAsPDFWithOriginalAttachments", "Eml subject line|||fwd.eml;doc.txt;Eml subject line.pdf"}),
+                                         ({"cmdForwardCombineAttachmentsIntoOnePDF", "Eml subject line|||Eml subject line_Attachments.pdf;Eml subject line.pdf"}),
+                                         ({"cmdForwardAsPdfWithoutAttachments", "Eml subject line|||Eml subject line.pdf"})}
+            Assert.Equal({arrCase(1)}, Mails(Click(arrCase(0), "", Nothing, EML)))
+        Next
+        ' Several e-mails combined into one PDF, their attachments beside it; a portfolio.
+        Assert.Equal({"|||fwd.eml;doc.txt;Inner mail subject.msg;notes.txt;figures.zip;Eml subject line.pdf"},
+                     Mails(Click("cmdForwardCombineSelectedItemsIntoOnePDF_Outside", "", Nothing, EML, MSG)))
+        Assert.Equal({"|||Eml subject line.pdf"}, Mails(Click("cmdForwardCombineSelectedItemsIntoPdfPortfolio", "", {"fCombineAll|optCombine=true|click=cmdContinue"}, EML, MSG)))
+        ' The forwarded PDF is kept with the draft.
+        Dim strDrafts As String = Environment.GetEnvironmentVariable("HOME") & "/.local/share/Outlook/Personal Folders/Drafts"
+        Assert.Contains(Directory.GetFiles(strDrafts), Function(f) File.ReadAllText(f).Contains("filename=""Eml subject line_Attachments.pdf"""))
+    End Sub
+
+    <Fact>
+    Public Sub AppendAddsTheEmailsToAnExistingPdf()
+        Dim strFolder As String = ""
+        Dim Append = Function(strControl As String, arrFiles As String()) As String
+                         strFolder = Files.NewFolder()
+                         Using objStream As New FileStream(strFolder & "/Case.pdf", FileMode.Create)
+                             Dim objDocument As New iTextSharp.text.Document()
+                             iTextSharp.text.pdf.PdfWriter.GetInstance(objDocument, objStream)
+                             objDocument.Open()
+                             objDocument.Add(New iTextSharp.text.Paragraph("EXISTING CASE FILE"))
+                             objDocument.Close()
+                         End Using
+                         Click(strControl, strFolder & "/Case.pdf", Nothing, arrFiles)
+                         Return strFolder & "/Case.pdf"
+                     End Function
+
+        Dim strPdf As String = Append("cmdAddAsPdfPages", {EML, MSG})
+        Assert.Matches("(?s)EXISTING CASE FILE.*EMLHTMLBODY.*PLAINWORLD", Pdf.Text(strPdf))
+        strPdf = Append("cmdAddAsPdfPagesAndAttachments", {EML})
+        Assert.Equal(2, Pdf.PageCount(strPdf))
+        Assert.Contains("doc.txt", Pdf.EmbeddedFiles(strPdf))
+        strPdf = Append("cmdAddAsAttachmentPdfFile", {EML})
+        Assert.Equal(1, Pdf.PageCount(strPdf))
+        Assert.Contains("Eml subject line.pdf", Pdf.EmbeddedFiles(strPdf))
+        strPdf = Append("cmdAddAsAttachmentMsgFile", {EML})
+        Assert.Equal({"Eml subject line.msg"}, Pdf.EmbeddedFiles(strPdf).ToArray())
+        strPdf = Append("cmdAddAsOriginalAttachments", {EML})
+        Assert.Equal(1, Pdf.PageCount(strPdf))
+        Assert.Equal({"doc.txt", "fwd.eml"}, Pdf.EmbeddedFiles(strPdf).OrderBy(Function(n) n).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub TheBatchExportDialogNamesThePdfsInTheChosenFolder()
+        Dim strFolder As String = Files.NewFolder()
+        Click("cmdSaveAsPdfWithoutAttachments", "", {"fBatchExport|txtDestinationFolder=" & strFolder & "|optNamingGeneric=true|txtGenericName=Case|click=cmdProcess"}, EML, MSG)
+        Assert.Equal({"Case1.pdf", "Case2.pdf"}, Names(strFolder))
+        Assert.Contains("PLAINWORLD", Pdf.Text(strFolder & "/Case2.pdf"))
+        ' Named by the e-mails' subjects; separate PDFs in a folder per e-mail.
+        strFolder = Files.NewFolder()
+        Click("cmdSaveAsSeparatePDFs", "", {"fBatchExport|txtDestinationFolder=" & strFolder & "|optNamingMetadata=true|click=cmdProcess"}, EML, MSG)
+        Assert.Equal({"Eml subject line.pdf", "Eml subject line.pdf # Attachment 1 - doc.txt.pdf", "Eml subject line.pdf # Attachment 2 - fwd.eml.pdf"},
+                     Names(strFolder & "/Eml subject line_PDFs"))
+        Assert.Contains("Quarterly report.pdf", Names(strFolder & "/Quarterly report_PDFs"))
+    End Sub
+End Class

@@ -43,9 +43,9 @@ Public Class AddinExportTests
         AddinTests.Start({"DialogForm|fileNameComboBox=" & strFolder & "/Bare.pdf|click=Save"}, "--click", "cmdSaveAsPDF", EML)
         Assert.Empty(Pdf.EmbeddedFiles(strFolder & "/Bare.pdf"))
         Assert.Contains("EMLHTMLBODY", Pdf.Text(strFolder & "/Bare.pdf"))
-        ' Quick forward of two e-mails: the batch dialog (names from the subjects, numbered), then one new mail with both PDFs.
+        ' Quick forward of two e-mails: the batch dialog (names from the subjects, numbered past the files already there), then one new mail with both PDFs.
         Dim objRun As AddinTests.HostRun = Click("cmdForwardAsPDF", "", {"fBatchExport|optNamingMetadata=true|click=cmdProcess"}, EML, MSG)
-        Assert.Equal({"|||Eml subject line001.pdf;Quarterly report001.pdf"}, Mails(objRun))
+        Assert.Matches("^\|\|\|Eml subject line\d*\.pdf;Quarterly report\d*\.pdf$", Mails(objRun).Single())
     End Sub
 
     <Fact>

@@ -5,7 +5,9 @@ namespace LorsaRix.FileToPDFHelper
 	public enum ShellIconSize
 	{
 		SmallIcon = 0,
-		LargeIcon = 1
+		LargeIcon = 1,
+		// Any File to PDF's name.
+		SmallIconSize = SmallIcon
 	}
 
 	/// <summary>

@@ -58,6 +58,15 @@ namespace LorsaRix.FileToPDFHelper
 		public string EmailOnePDFName = "MergedDocuments";
 		public string EmailPortfolioName = "Portfolio";
 		public cAutomations objAutomationList = new cAutomations();
+		/// <summary>Any File to PDF: the extensions its settings exempt from conversion, and its licence record.</summary>
+		public cSingleList Extensions = new cSingleList();
+		public string strLicenseXML = "";
+
+		// Any File to PDF's names of these settings.
+		public string DefaultTemplateWatermark1 { get { return DefaultTemplateWatermark; } set { DefaultTemplateWatermark = value; } }
+		public string DefaultTemplateSecurity1 { get { return DefaultTemplateSecurity; } set { DefaultTemplateSecurity = value; } }
+		public bool intUseImageOriginalSize { get { return intOriginalSize; } set { intOriginalSize = value; } }
+		public int intEmbedUnsupportedAttachmentsInOriginalFormat { get { return intEmbedUnsupportedFilesInOriginalFormat; } set { intEmbedUnsupportedFilesInOriginalFormat = value; } }
 
 		/// <summary>
 		/// Reads every setting; one that was never written keeps the value the field starts with.
@@ -113,6 +122,8 @@ namespace LorsaRix.FileToPDFHelper
 				EmailOnePDFName = mFunctions.ReadSettingFromRegistry("", "EmailOnePDFName", EmailOnePDFName);
 				EmailPortfolioName = mFunctions.ReadSettingFromRegistry("", "EmailPortfolioName", EmailPortfolioName);
 				objAutomationList.FromText(mFunctions.ReadSettingFromRegistry("", "AutomationsList", ""));
+				Extensions.FromString(mFunctions.ReadSettingFromRegistry("", "Extensions", ""));
+				strLicenseXML = mFunctions.ReadSettingFromRegistry("", "strLicenseXML", strLicenseXML);
 			}
 			catch (Exception ex)
 			{
@@ -176,6 +187,8 @@ namespace LorsaRix.FileToPDFHelper
 				mFunctions.WriteSettingToRegistry("", "EmailOnePDFName", EmailOnePDFName);
 				mFunctions.WriteSettingToRegistry("", "EmailPortfolioName", EmailPortfolioName);
 				mFunctions.WriteSettingToRegistry("", "AutomationsList", objAutomationList.ToText());
+				mFunctions.WriteSettingToRegistry("", "Extensions", Extensions.ToStringValues());
+				mFunctions.WriteSettingToRegistry("", "strLicenseXML", strLicenseXML);
 			}
 			catch (Exception ex)
 			{

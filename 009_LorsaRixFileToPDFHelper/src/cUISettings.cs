@@ -11,7 +11,7 @@ namespace LorsaRix.FileToPDFHelper
 	/// </summary>
 	public class cUISettings
 	{
-		private const string UI_SECTION = "UI";
+		protected const string UI_SECTION = "UI";
 
 		public int SingleFile_Choice;
 		public string SingleFile_CustomFolder = "";
@@ -100,7 +100,7 @@ namespace LorsaRix.FileToPDFHelper
 			mFunctions.WriteSettingToRegistry(UI_SECTION, "TiffFile_CustomFolder", TiffFile_CustomFolder);
 		}
 
-		private int ReadInteger(string strFieldName)
+		protected int ReadInteger(string strFieldName)
 		{
 			string strValue = mFunctions.ReadSettingFromRegistry(UI_SECTION, strFieldName, "");
 			if (Information.IsNumeric(strValue))

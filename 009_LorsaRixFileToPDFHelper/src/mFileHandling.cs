@@ -12,11 +12,18 @@ namespace LorsaRix.FileToPDFHelper
 			public string Text;
 			public int Maximum;
 			public bool InnerProgressBar;
+			/// <summary>The file being converted, which Any File to PDF's progress window shows.</summary>
+			public string FileName;
 			public ControlWithText(string text, int max, bool InnerBar)
 			{
 				Text = text;
 				Maximum = max;
 				InnerProgressBar = InnerBar;
+				FileName = "";
+			}
+			public ControlWithText(string text, int max, bool InnerBar, string strFileName) : this(text, max, InnerBar)
+			{
+				FileName = strFileName;
 			}
 		}
 

@@ -26,6 +26,8 @@ namespace LorsaRix.FileToPDFHelper
 			PDFAllFileZip = MergeAll, enCombineMode = MergeAll, enModeFile = MergeAll, zipIndividualFilesToSeparatePDF = MergeAll, MultiTIFFSingleFiles = MergeAll, AllAttachmentsPrintFile = MergeAll,
 			// The original files embedded in one PDF portfolio.
 			Separate = Portfolio, PortfolioDocument = Portfolio, AllFilesTogetherInSeparatePDFs = Portfolio, enModeFolder = Portfolio, zipInSecondaryFolders = Portfolio, PDFCombine1stLevelZip = Portfolio,
+			// Any File to PDF's names.
+			enIndividualPDFs = IndividualPDF, enSinglePDFFile = MergeAll, enPDFPortfolio = Portfolio,
 			// Appending to a PDF: the file alone, without the files inside an archive or e-mail.
 			NoAttachmentsPrintFile = 3,
 			// A zip job whose mode is chosen after extraction: ExtractZipFile registers the extracted files in PDFParameters.dicFiles.

@@ -5,7 +5,11 @@ using System.Windows.Forms;
 
 namespace LorsaRix.FileToPDFHelper
 {
-	public partial class mMain
+	/// <summary>
+	/// The conversion job. It extends mGlobal so that Any File to PDF's mGlobal, which inherits this
+	/// class, holds both under one name.
+	/// </summary>
+	public partial class mMain : mGlobal
 	{
 		public const string TOOLBARNAME = "PDF Converter for Windows";
 

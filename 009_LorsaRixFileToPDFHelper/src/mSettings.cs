@@ -58,6 +58,9 @@ namespace LorsaRix.FileToPDFHelper
 			WATERMARKTYPE_IMAGE = Image,
 			WATERMARKTYPE_TEXT = Text,
 			WATERMARK_FILE_IMAGE = Image,
+			// Any File to PDF's names.
+			enImageWatermark = Image,
+			enTextWatermark = Text,
 			WATERMARK_TEXT = Text
 		}
 

@@ -362,7 +362,7 @@ namespace LorsaRix.FileToPDFProcess
             return RenameOutputTmpToPdf2Ret;
         }
 
-        private static void EmbedUnsupportedAttachmentsToPdf(string strAttachmentsTempFolderPath, string OriginDestinationFile)
+        public static void EmbedUnsupportedAttachmentsToPdf(string strAttachmentsTempFolderPath, string OriginDestinationFile)
         {
             // Any non-zero setting turns embedding on. Zero leaves the PDF untouched.
             if (FileToPDFHelper.mGlobal.objGlobalSettings.intEmbedUnsupportedFilesInOriginalFormat != 0)

@@ -22,7 +22,7 @@ namespace LorsaRix.FileToPDFProcess
         public static bool blnFolderModeOnly;
         public static string strRootFolderName;
         public static bool blnMultiPagesTiffFile;
-        static bool blnPasswordOrWatermarkAction;
+        public static bool blnPasswordOrWatermarkAction;
 
         /// <summary>
         /// Decides from the current action type and global settings whether output is a PDF

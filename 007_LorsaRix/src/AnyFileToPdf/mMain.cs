@@ -87,7 +87,7 @@ namespace LorsaRix.AnyFileToPdf
                 {
                     // iTextSharp then opens PDFs that carry only a permissions password without
                     // throwing.
-                    PdfReader.unethicalreading = true;
+                    PdfReader.AllowOpenWithFullPermissions = true;
                     // The parameters are reset before the main form can queue files.
                     LorsaRix.AnyFileToPdfHelper.mGlobal.PDFParameters.dicFiles = new Dictionary<string, LorsaRix.AnyFileToPdfHelper.mGlobal.cFileInfo>();
                     LorsaRix.AnyFileToPdfHelper.mGlobal.PDFParameters.PDFWatermark = default(LorsaRix.AnyFileToPdfHelper.mSecurityWatermark.sPDFWatermark);

@@ -976,11 +976,11 @@ namespace LorsaRix.AnyFileToPdf
             try
             {
                 subloadOtherOptions();
-                tbDestinationFolder.Text = mMain.objUISettings.FolderDestinationFolder;
                 ComboBox cbo = cmbPDF;
                 cbo.Items.Add("Convert each file to own PDF file");
                 cbo.Items.Add("Combine all files into one PDF file");
                 cbo.SelectedIndex = (int)intPdfOption;
+                tbDestinationFolder.Text = mMain.objUISettings.FolderDestinationFolder;
                 cbo = null;
             }
             catch (Exception ex)

@@ -306,6 +306,8 @@ namespace LorsaRix.AnyFileToPdf
                     bool blnUsePortfolio = false;
                     OutlookEmailHTMLFile = "";
                     strOutputFile = LorsaRix.AnyFileToPdfHelper.mFileHandling.fncClearEndSlash(TempPath) + "\\" + LorsaRix.AnyFileToPdfHelper.mFileHandling.GetFileNameWithoutExtension(FileName) + ".pdf.tmp";
+                    // ToPDF converts a single entry straight to its OutputFile: one file combined is the named PDF.
+                    if (LorsaRix.AnyFileToPdfHelper.mGlobal.PDFParameters.dicFiles.Count == 1) strOutputFile = LorsaRix.AnyFileToPdfHelper.mGlobal.PDFParameters.ParentPDFPath;
                     mGlobal.cFileInfo FileInfoObj = LorsaRix.AnyFileToPdfHelper.mGlobal.PDFParameters.dicFiles[FileName];
                     // cFileInfo is compared with null, so entries are references. Edits made
                     // through FileInfoObj stay in dicFiles. Null entries are skipped.

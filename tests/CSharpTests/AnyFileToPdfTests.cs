@@ -1,0 +1,139 @@
+using System;
+using System.Collections.Generic;
+using System.Drawing;
+using System.IO;
+using System.IO.Compression;
+using System.Linq;
+using Microsoft.Win32;
+using TestHelpers;
+using Xunit;
+
+namespace CSharpTests
+{
+    /// <summary>
+    /// Part 007, Any File to PDF, started as the user starts it (no arguments) inside the test harness: it checks
+    /// that Office is 64-bit as the process is (the test records a 64-bit Office), shows the trial's nag, then its
+    /// window, where the script adds files through the file dialog and clicks the toolbar.
+    /// </summary>
+    public class AnyFileToPdfTests
+    {
+        private const string PROGRAM = "LorsaRix.AnyFileToPdf.exe";
+        private const string OFFICE = @"SOFTWARE\Microsoft\Office\16.0\Outlook";
+        private const string TRIAL = @"Software\LorsaRix\Licensing\AnyFileToPdf-V1";
+
+        /// <summary>Writes a registry value through a key closed again, so that Mono writes it out for the program.</summary>
+        private static void SetValue(RegistryKey objHive, string strKey, string strName, string strValue)
+        {
+            using (RegistryKey objKey = objHive.CreateSubKey(strKey))
+                objKey.SetValue(strName, strValue);
+        }
+
+        /// <summary>Fresh settings, a trial started today and a 64-bit Office; a folder with the files named, each holding its name in capitals.</summary>
+        private static string NewFolder(params string[] arrFiles)
+        {
+            Registry.CurrentUser.DeleteSubKeyTree(@"Software\LorsaRix\FPW", false);
+            SetValue(Registry.CurrentUser, TRIAL, "TrialStart", DateTime.Today.ToString("yyyy-MM-dd"));
+            SetValue(Registry.LocalMachine, OFFICE, "Bitness", "x64");
+            string strFolder = Files.NewFolder();
+            foreach (string strFile in arrFiles)
+                File.WriteAllText(Path.Combine(strFolder, strFile), Path.GetFileNameWithoutExtension(strFile).ToUpper() + " CONTENT");
+            return strFolder;
+        }
+
+        /// <summary>Runs the program: the nag is continued, the files are added, then the script; the window closes at the end.</summary>
+        private static List<string> Run(string strFolder, string[] arrFiles, params string[] arrScript)
+        {
+            int intExit;
+            var lstScript = new List<string> { "frmNag|click=Continue", "fMain|click=cmdAddFiles", "DialogForm|fileNameComboBox=" + string.Join(" ", arrFiles.Select(f => "\"" + Path.Combine(strFolder, f) + "\"")) + "|click=Open" };
+            lstScript.AddRange(arrScript);
+            lstScript.Add("fMain|close=");
+            List<string> lstWindows = Programs.Run(PROGRAM, lstScript, 180, out intExit);
+            Assert.Equal(0, intExit);
+            Assert.DoesNotContain(lstWindows, w => w.StartsWith("frmErrorReport"));
+            return lstWindows;
+        }
+
+        private static string[] Names(string strFolder)
+        {
+            return Directory.GetFiles(strFolder).Select(Path.GetFileName).OrderBy(n => n, StringComparer.Ordinal).ToArray();
+        }
+
+        [Fact]
+        public void StartChecksOfficeAndTheTrial()
+        {
+            // Inside the trial: the nag, then the window of the free edition.
+            string strFolder = NewFolder();
+            int intExit;
+            List<string> lstWindows = Programs.Run(PROGRAM, new[] { "frmNag|click=Continue", "fMain|close=" }, 60, out intExit);
+            Assert.Contains(lstWindows, w => w.StartsWith("frmNag|") && w.Contains("The trial ends in 14 days."));
+            Assert.Contains(lstWindows, w => w.StartsWith("fMain|") && w.Contains("FREE EDITION"));
+
+            // The trial over: the nag offers Exit, and the program ends. (Under Mono the exit closes the window while
+            // it is still loading, so its layout, not built yet, cannot be saved: an error report, closed here.)
+            SetValue(Registry.CurrentUser, TRIAL, "TrialStart", DateTime.Today.AddDays(-14).ToString("yyyy-MM-dd"));
+            lstWindows = Programs.Run(PROGRAM, new[] { "frmNag|click=Exit", "frmErrorReport|click=Close" }, 60, out intExit);
+            Assert.Equal(0, intExit);
+            Assert.Contains(lstWindows, w => w.StartsWith("frmNag|") && w.Contains("is over"));
+
+            // A 32-bit Office beside this 64-bit process: the setup message, and no window.
+            SetValue(Registry.LocalMachine, OFFICE, "Bitness", "x86");
+            lstWindows = Programs.Run(PROGRAM, null, 60, out intExit);
+            Assert.Contains(lstWindows, w => w.Contains("installed the wrong setup"));
+            Assert.DoesNotContain(lstWindows, w => w.StartsWith("frmNag|"));
+        }
+
+        [Fact]
+        public void EachListedFileBecomesItsOwnPdf()
+        {
+            string strFolder = NewFolder("plain.txt");
+            File.WriteAllText(Path.Combine(strFolder, "page.html"), "<html><body><p>HTML PAGE BODY</p></body></html>");
+            using (var objImage = new Bitmap(40, 30))
+                objImage.Save(Path.Combine(strFolder, "red.png"));
+            File.Copy(Files.Data("scan.tif"), Path.Combine(strFolder, "scan.tif"));
+            File.Copy(Files.Data("statement.eml"), Path.Combine(strFolder, "statement.eml"));
+            File.Copy(Files.Data("quarterly.msg"), Path.Combine(strFolder, "quarterly.msg"));
+            using (ZipArchive objZip = ZipFile.Open(Path.Combine(strFolder, "pack.zip"), ZipArchiveMode.Create))
+            using (var objWriter = new StreamWriter(objZip.CreateEntry("zipped.txt").Open()))
+                objWriter.Write("ZIPPED TEXT INSIDE");
+            string strOut = Files.NewFolder();
+            Run(strFolder, new[] { "plain.txt", "page.html", "red.png", "scan.tif", "pack.zip", "statement.eml", "quarterly.msg" },
+                "fMain|click=cmdSaveAsPdf", "fSaveFilesAsPdf|tbDestinationFolder=" + strOut + "|click=cmdConvert");
+            Assert.Contains("PLAIN CONTENT", Pdf.Text(Path.Combine(strOut, "plain.pdf")));
+            Assert.Contains("HTML PAGE BODY", Pdf.Text(Path.Combine(strOut, "page.pdf")));
+            Assert.Equal(1, Pdf.PageCount(Path.Combine(strOut, "red.pdf")));
+            Assert.Equal(2, Pdf.PageCount(Path.Combine(strOut, "scan.pdf")));
+            // A zip's and an e-mail's files each to their own PDF, the e-mail's body too.
+            Assert.Contains("ZIPPED TEXT INSIDE", Pdf.Text(Path.Combine(strOut, "zipped.pdf")));
+            Assert.Contains("EMLHTMLBODY", Pdf.Text(Path.Combine(strOut, "statement.pdf")));
+            Assert.Contains("EML ATTACHMENT TEXT", Pdf.Text(Path.Combine(strOut, "doc.pdf")));
+            Assert.Contains("ATTACHMENT TEXT CONTENT", Pdf.Text(Path.Combine(strOut, "notes.pdf")));
+
+            // A PDF is copied; the next conversion finds the folder remembered in the dialog.
+            string strPdfFolder = NewFolder();
+            File.Copy(Path.Combine(strOut, "plain.pdf"), Path.Combine(strPdfFolder, "existing.pdf"));
+            Directory.Delete(strOut, true);
+            Directory.CreateDirectory(strOut);
+            SetValue(Registry.CurrentUser, @"Software\LorsaRix\FPW\UI", "FolderDestinationFolder", strOut);
+            Run(strPdfFolder, new[] { "existing.pdf" }, "fMain|click=cmdSaveAsPdf", "fSaveFilesAsPdf|click=cmdConvert");
+            Assert.Equal(new[] { "existing.pdf" }, Names(strOut));
+            Assert.Contains("PLAIN CONTENT", Pdf.Text(Path.Combine(strOut, "existing.pdf")));
+        }
+
+        [Fact]
+        public void CombineWritesTheNamedPdfOfOneFileOrOfSeveral()
+        {
+            string strFolder = NewFolder("first.txt", "second.txt", "third.txt");
+            string strOut = Files.NewFolder();
+            Run(strFolder, new[] { "first.txt" }, "fMain|click=cmdCombineToOnePdf", "fSaveFilesAsPdf|tbDestinationFolder=" + Path.Combine(strOut, "One.pdf") + "|click=cmdConvert");
+            Assert.Contains("FIRST CONTENT", Pdf.Text(Path.Combine(strOut, "One.pdf")));
+
+            // The queue: third moved up before second, first deleted, then combined in that order.
+            Run(strFolder, new[] { "first.txt", "second.txt", "third.txt" },
+                "fMain|lvFiles=third.txt|click=cmdUp", "fMain|lvFiles=first.txt|click=cmdDelete",
+                "fMain|click=cmdCombineToOnePdf", "fSaveFilesAsPdf|tbDestinationFolder=" + Path.Combine(strOut, "All.pdf") + "|click=cmdConvert");
+            string strText = Pdf.Text(Path.Combine(strOut, "All.pdf"));
+            Assert.Matches("(?s)THIRD CONTENT.*SECOND CONTENT", strText);
+            Assert.DoesNotContain("FIRST CONTENT", strText);
+        }
+    }
+}

@@ -135,5 +135,49 @@ namespace CSharpTests
             Assert.Matches("(?s)THIRD CONTENT.*SECOND CONTENT", strText);
             Assert.DoesNotContain("FIRST CONTENT", strText);
         }
+
+        [Fact]
+        public void TheContextMenuConvertsTheSelectedRow()
+        {
+            string strFolder = NewFolder("first.txt", "second.txt");
+            string strPdf = Path.Combine(Files.NewFolder(), "Row.pdf");
+            Run(strFolder, new[] { "first.txt", "second.txt" }, "fMain|lvFiles=second.txt|click=ConvertToPDFToolStripMenuItem", "DialogForm|fileNameComboBox=" + strPdf + "|click=Save");
+            Assert.Equal("SECOND CONTENT", Pdf.Text(strPdf).Trim());
+        }
+
+        [Fact]
+        public void SettingsKeepExemptionsAndProfilesThatTheConversionApplies()
+        {
+            string strFolder = NewFolder("secret.txt");
+            string strTemplates = LorsaRix.FileToPDFHelper.mGlobal.GetTemplatesFolder().Replace('\\', '/');
+            string strProfile = "Stamp" + Guid.NewGuid().ToString("N").Substring(0, 8);
+            int intExit;
+            // New profiles (their name asked first) and an exempted extension, saved.
+            Programs.Run(PROGRAM, new[] { "frmNag|click=Continue", "fMain|click=cmdSettings",
+                "fSettings|tabMain=Exemptions|txtNewExtension=.log|click=cmdAddNewExtension",
+                "fSettings|tabMain=Watermark|click=cbNewWatermark", "New Profile|Profile1=" + strProfile + "|click=OK", "frmWatermark|tbTexts=SECRET STAMP|click=cmdSave",
+                "fSettings|tabMain=Security|click=cbNewSecurity", "New Profile|Profile1=" + strProfile + "|click=OK", "frmSecurity|chkRequireOpenPassword=true|tbOpenPassword=open123|click=cmdSave",
+                "fSettings|click=cmdSave", "fMain|close=" }, 60, out intExit);
+            Assert.Contains(".log", FileToPdfConverterTests.Setting("Extensions"));
+            Assert.True(File.Exists(strTemplates + strProfile + ".sprofile"));
+
+            // Both profiles chosen in the export dialog: the PDF opens with the password and shows the watermark.
+            string strOut = Files.NewFolder();
+            Run(strFolder, new[] { "secret.txt" }, "fMain|click=cmdSaveAsPdf",
+                "fSaveFilesAsPdf|tbDestinationFolder=" + strOut + "|cboTemplatesWatermark1=" + strProfile + "|cboTemplatesSecurity1=" + strProfile + "|click=cmdConvert");
+            Assert.True(Pdf.NeedsPassword(Path.Combine(strOut, "secret.pdf"), "open123"));
+            Assert.Contains("SECRET STAMP", Pdf.Text(Path.Combine(strOut, "secret.pdf"), "open123"));
+
+            // The watermark profile edited, then deleted with the exemption.
+            Programs.Run(PROGRAM, new[] { "frmNag|click=Continue", "fMain|click=cmdSettings",
+                "fSettings|tabMain=Watermark|lbTemplatesWatermark=" + strProfile + "|click=cbEditWatermark", "frmWatermark|tbTexts=EDITED STAMP|click=cmdSave",
+                "fSettings|click=cmdSave", "fMain|close=" }, 60, out intExit);
+            Assert.Contains("EDITED STAMP", File.ReadAllText(strTemplates + strProfile + ".wprofile"));
+            Programs.Run(PROGRAM, new[] { "frmNag|click=Continue", "fMain|click=cmdSettings",
+                "fSettings|tabMain=Watermark|lbTemplatesWatermark=" + strProfile + "|click=cbRemoveWatermark",
+                "fSettings|tabMain=Exemptions|lbExtensions=.log|click=cmdRemoveExtensions", "fSettings|click=cmdSave", "fMain|close=" }, 60, out intExit);
+            Assert.False(File.Exists(strTemplates + strProfile + ".wprofile"));
+            Assert.DoesNotContain(".log", FileToPdfConverterTests.Setting("Extensions"));
+        }
     }
 }

@@ -46,7 +46,7 @@ namespace CSharpTests
         }
 
         /// <summary>A value the converter wrote under its settings key (read through a key closed again, so not cached).</summary>
-        private static string Setting(string strName, string strKey = @"Software\LorsaRix\FPW")
+        internal static string Setting(string strName, string strKey = @"Software\LorsaRix\FPW")
         {
             using (RegistryKey objKey = Registry.CurrentUser.OpenSubKey(strKey)) return objKey?.GetValue(strName) as string;
         }

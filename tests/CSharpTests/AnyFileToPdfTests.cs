@@ -179,5 +179,22 @@ namespace CSharpTests
             Assert.False(File.Exists(strTemplates + strProfile + ".wprofile"));
             Assert.DoesNotContain(".log", FileToPdfConverterTests.Setting("Extensions"));
         }
+
+        [Fact]
+        public void TheHelpMenuOpensAboutAndLicenceAndTheLayoutIsKept()
+        {
+            NewFolder();
+            string strUI = @"Software\LorsaRix\FPW\UI";
+            foreach (string[] arrValue in new[] { new[] { "Form_Width", "900" }, new[] { "Form_Height", "600" }, new[] { "Col_Type", "123" }, new[] { "SortingColumnName", "Col_Size" }, new[] { "SortingColumnOrder", "< " } })
+                SetValue(Registry.CurrentUser, strUI, arrValue[0], arrValue[1]);
+            int intExit;
+            List<string> lstWindows = Programs.Run(PROGRAM, new[] { "frmNag|click=Continue", "fMain|click=AboutToolStripMenuItem", "frmAbout|close=",
+                "fMain|click=LicenseInformationToolStripMenuItem", "frmRegistration|close=", "fMain|close=" }, 60, out intExit);
+            Assert.Contains(lstWindows, w => w.StartsWith("frmAbout|") && w.Contains("Trial version: 14 days left"));
+            Assert.Contains(lstWindows, w => w.StartsWith("frmRegistration|Register lorsaRix AnyFileToPdf|"));
+            // The window's size, columns and sort, restored at the start, are saved again as they were.
+            foreach (string[] arrValue in new[] { new[] { "Form_Width", "900" }, new[] { "Form_Height", "600" }, new[] { "Col_Type", "123" }, new[] { "SortingColumnName", "Col_Size" }, new[] { "SortingColumnOrder", "< " } })
+                Assert.Equal(arrValue[1], FileToPdfConverterTests.Setting(arrValue[0], strUI));
+        }
     }
 }

@@ -1580,6 +1580,9 @@ namespace LorsaRix.AnyFileToPdf
 								prefix = "> ";
 							}
 							this.m_SortingColumn.Text = prefix + this.m_SortingColumn.Text;
+							// ReadUISettings ran before the column was known, so its sort is done here; the click turns the prefix back.
+							ListView sortedView = this.lvFiles;
+							mListViewFunctions.lvwBooks_ColumnClick(ref sortedView, ref this.m_SortingColumn, this.m_SortingColumn.Index);
 						}
 					}
 				}

@@ -108,15 +108,20 @@ namespace CSharpTests
             Assert.Contains("EML ATTACHMENT TEXT", Pdf.Text(Path.Combine(strOut, "doc.pdf")));
             Assert.Contains("ATTACHMENT TEXT CONTENT", Pdf.Text(Path.Combine(strOut, "notes.pdf")));
 
-            // A PDF is copied; the next conversion finds the folder remembered in the dialog.
+            // A PDF is copied; the next conversion finds the folder remembered in the dialog, where paper and orientation are chosen.
             string strPdfFolder = NewFolder();
             File.Copy(Path.Combine(strOut, "plain.pdf"), Path.Combine(strPdfFolder, "existing.pdf"));
+            File.WriteAllText(Path.Combine(strPdfFolder, "plain.txt"), "PAPER CONTENT");
             Directory.Delete(strOut, true);
             Directory.CreateDirectory(strOut);
             SetValue(Registry.CurrentUser, @"Software\LorsaRix\FPW\UI", "FolderDestinationFolder", strOut);
-            Run(strPdfFolder, new[] { "existing.pdf" }, "fMain|click=cmdSaveAsPdf", "fSaveFilesAsPdf|click=cmdConvert");
-            Assert.Equal(new[] { "existing.pdf" }, Names(strOut));
+            Run(strPdfFolder, new[] { "existing.pdf", "plain.txt" }, "fMain|click=cmdSaveAsPdf", "fSaveFilesAsPdf|cboPaperSize=A5|optOrientationLandscape=true|click=cmdConvert");
+            Assert.Equal(new[] { "existing.pdf", "plain.pdf" }, Names(strOut));
             Assert.Contains("PLAIN CONTENT", Pdf.Text(Path.Combine(strOut, "existing.pdf")));
+            // The paper and orientation chosen there: A5 landscape.
+            var objReader = new iTextSharp.text.pdf.PdfReader(Path.Combine(strOut, "plain.pdf"));
+            Assert.Equal(new[] { 595f, 420f }, new[] { objReader.GetPageSize(1).Width, objReader.GetPageSize(1).Height });
+            objReader.Close();
         }
 
         [Fact]
@@ -127,13 +132,17 @@ namespace CSharpTests
             Run(strFolder, new[] { "first.txt" }, "fMain|click=cmdCombineToOnePdf", "fSaveFilesAsPdf|tbDestinationFolder=" + Path.Combine(strOut, "One.pdf") + "|click=cmdConvert");
             Assert.Contains("FIRST CONTENT", Pdf.Text(Path.Combine(strOut, "One.pdf")));
 
-            // The queue: third moved up before second, first deleted, then combined in that order.
+            // The queue: third moved up, first moved down, second deleted, then combined in that order.
             Run(strFolder, new[] { "first.txt", "second.txt", "third.txt" },
-                "fMain|lvFiles=third.txt|click=cmdUp", "fMain|lvFiles=first.txt|click=cmdDelete",
+                "fMain|lvFiles=third.txt|click=cmdUp", "fMain|lvFiles=first.txt|click=cmdDown", "fMain|lvFiles=second.txt|click=cmdDelete",
                 "fMain|click=cmdCombineToOnePdf", "fSaveFilesAsPdf|tbDestinationFolder=" + Path.Combine(strOut, "All.pdf") + "|click=cmdConvert");
             string strText = Pdf.Text(Path.Combine(strOut, "All.pdf"));
-            Assert.Matches("(?s)THIRD CONTENT.*SECOND CONTENT", strText);
-            Assert.DoesNotContain("FIRST CONTENT", strText);
+            Assert.Matches("(?s)THIRD CONTENT.*FIRST CONTENT", strText);
+            Assert.DoesNotContain("SECOND CONTENT", strText);
+
+            // A cleared list has nothing to combine.
+            List<string> lstWindows = Run(strFolder, new[] { "first.txt" }, "fMain|click=cmdClearList", "fMain|click=cmdCombineToOnePdf");
+            Assert.DoesNotContain(lstWindows, w => w.StartsWith("fSaveFilesAsPdf|"));
         }
 
         [Fact]
@@ -195,6 +204,19 @@ namespace CSharpTests
             // The window's size, columns and sort, restored at the start, are saved again as they were.
             foreach (string[] arrValue in new[] { new[] { "Form_Width", "900" }, new[] { "Form_Height", "600" }, new[] { "Col_Type", "123" }, new[] { "SortingColumnName", "Col_Size" }, new[] { "SortingColumnOrder", "< " } })
                 Assert.Equal(arrValue[1], FileToPdfConverterTests.Setting(arrValue[0], strUI));
+        }
+
+        [Fact]
+        public void AfterItsTrialTheFreeEditionListsTenFilesABatch()
+        {
+            string[] arrFiles = Enumerable.Range(1, 12).Select(i => "file" + i.ToString("00") + ".txt").ToArray();
+            string strFolder = NewFolder(arrFiles);
+            // The program's own record of its first start, 15 days ago.
+            SetValue(Registry.CurrentUser, @"Software\LorsaRix\FPW", "strLicenseXML", "<tblReg><Data><license>" + DateTime.Today.AddDays(-15).ToString("yyyy-MM-dd") + "</license><key /></Data></tblReg>");
+            string strOut = Files.NewFolder();
+            List<string> lstWindows = Run(strFolder, arrFiles, "MessageBoxForm|click=No", "fMain|click=cmdSaveAsPdf", "fSaveFilesAsPdf|tbDestinationFolder=" + strOut + "|click=cmdConvert");
+            Assert.Contains(lstWindows, w => w.Contains("the free edition converts 10 files at a time"));
+            Assert.Equal(arrFiles.Take(10).Select(f => Path.ChangeExtension(f, ".pdf")), Names(strOut));
         }
     }
 }

@@ -218,5 +218,25 @@ namespace CSharpTests
             Assert.Contains(lstWindows, w => w.Contains("the free edition converts 10 files at a time"));
             Assert.Equal(arrFiles.Take(10).Select(f => Path.ChangeExtension(f, ".pdf")), Names(strOut));
         }
+
+        [Fact]
+        public void FilesAddedByFolderOrDroppedAreListedWithTheirDetails()
+        {
+            string strFolder = NewFolder("one.txt", "skip.xyz");
+            Directory.CreateDirectory(Path.Combine(strFolder, "sub"));
+            File.WriteAllText(Path.Combine(strFolder, "sub", "deep.txt"), "DEEP");
+            int intExit;
+            List<string> lstWindows = Programs.Run(PROGRAM, new[] { "frmNag|click=Continue", "fMain|click=cmdAddFolders",
+                "Browse For Folder|selectedPath=" + strFolder + "|click=OK", "fMain|log=|click=cmdClearList",
+                "fMain|drop.lvFiles=" + string.Join(";", Path.Combine(strFolder, "one.txt"), Path.Combine(strFolder, "skip.xyz"), Path.Combine(strFolder, "sub")) + "|log=",
+                "fMain|close=" }, 60, out intExit);
+            string[] arrLists = lstWindows.Where(w => w.StartsWith("fMain|") && w.Contains("; ")).ToArray();
+            // The folder's own supported files: name, size, type, created, modified, folder.
+            Assert.Matches("^fMain\\|[^|]*\\|one\\.txt; \\d+\\.\\d\\d bytes; TXT File; [^;]+; [^;]+; " + strFolder + "/$", arrLists[0]);
+            // Dropped: the supported file, and the files of a dropped folder.
+            Assert.Contains("one.txt; ", arrLists[1]);
+            Assert.Contains("deep.txt; ", arrLists[1]);
+            Assert.DoesNotContain("skip.xyz", arrLists[1]);
+        }
     }
 }

@@ -9,13 +9,17 @@
 //                       checks a check box or radio button with "true") and clicks the named button,
 //                       link label or menu item (a control is named by its Name or by the text it
 //                       shows, a menu item by the window's property that holds it; in Mono's file
-//                       dialogs, by the field of the dialog that holds it, e.g. fileNameComboBox);
+//                       dialogs, by the field of the dialog that holds it, e.g. fileNameComboBox, or its
+//                       text field, e.g. the folder dialog's selectedPath);
 //                       each line answers one window, so lines with the same match answer in turn
 //                       (the same window again once the dialog its click opened has closed). A list
 //                       view's "name=text" selects the item showing text, a tab control's the page.
 //                       A step "wait=text" holds the line (and the log) until a control shows text;
 //                       a step "close=" closes the window (its title bar's close box); a step
-//                       "sleep=ms" holds the window's thread that long.
+//                       "sleep=ms" holds the window's thread that long; a step "drop.name=path;path" drops
+//                       those files on the named control (its DragDrop, as Explorer's drag does); a step
+//                       "log=" logs the window again with the rows of its list views ("type|caption|rows",
+//                       a row's columns joined by "; ").
 //                       A window no line matches is left to the program, except a message box,
 //                       which is closed with its default button.
 using System;
@@ -112,12 +116,27 @@ internal static class ProgramHost
                 Thread.Sleep(int.Parse(value));
                 continue;
             }
+            if (name == "log")
+            {
+                IEnumerable<string> rows = All(form).OfType<ListView>().SelectMany(view => view.Items.Cast<ListViewItem>())
+                    .Select(item => string.Join("; ", item.SubItems.Cast<ListViewItem.ListViewSubItem>().Select(sub => sub.Text)));
+                File.AppendAllText(log, form.GetType().Name + "|" + form.Text + "|" + string.Join(" / ", rows) + Environment.NewLine);
+                continue;
+            }
+            if (name.StartsWith("drop."))
+            {
+                Control dropTarget = All(form).First(c => c.Name == name.Substring(5));
+                var files = new DataObject(DataFormats.FileDrop, value.Split(';'));
+                typeof(Control).GetMethod("OnDragDrop", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(dropTarget, new object[] { new DragEventArgs(files, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy) });
+                continue;
+            }
             if (name == "close")
             {
                 form.BeginInvoke((Action)form.Close);
                 continue;
             }
-            Control control = All(form).FirstOrDefault(c => c.Name == name || c.Text == name) ?? OwnersField(form, name);
+            Control control = All(form).FirstOrDefault(c => c.Name == name || c.Text == name) ?? OwnersField(form, name, value);
+            if (control == null) continue;
             if (control is CheckBox) ((CheckBox)control).Checked = value == "true";
             else if (control is RadioButton) ((RadioButton)control).Checked = value == "true";
             else if (control is ListView) foreach (ListViewItem item in ((ListView)control).Items) item.Selected = item.Text == value;
@@ -132,13 +151,21 @@ internal static class ProgramHost
         lock (script) return script.FirstOrDefault(l => l.Length > 0 && (form.GetType().Name + "|" + form.Text).Contains(l.Split('|')[0]));
     }
 
-    /// <summary>The control that the window's owner (Mono's file dialog behind its window) holds in the named field.</summary>
-    private static Control OwnersField(Form form, string name)
+    /// <summary>
+    /// The control that the window's owner (Mono's file or folder dialog behind its window) holds in the named
+    /// field; a text field (the folder dialog's selectedPath) is set to the value instead, and null returned.
+    /// </summary>
+    private static Control OwnersField(Form form, string name, string value)
     {
         object owner = form.GetType().GetField("owner", BindingFlags.Instance | BindingFlags.NonPublic)?.GetValue(form);
         for (Type type = owner?.GetType(); type != null; type = type.BaseType)
         {
             FieldInfo field = type.GetField(name, BindingFlags.Instance | BindingFlags.NonPublic | BindingFlags.DeclaredOnly);
+            if (field != null && field.FieldType == typeof(string))
+            {
+                field.SetValue(owner, value);
+                return null;
+            }
             if (field != null) return (Control)field.GetValue(owner);
         }
         throw new InvalidOperationException(form.Text + " has no control " + name);

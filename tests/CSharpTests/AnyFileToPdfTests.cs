@@ -140,9 +140,11 @@ namespace CSharpTests
             Assert.Matches("(?s)THIRD CONTENT.*FIRST CONTENT", strText);
             Assert.DoesNotContain("SECOND CONTENT", strText);
 
-            // A cleared list has nothing to combine.
-            List<string> lstWindows = Run(strFolder, new[] { "first.txt" }, "fMain|click=cmdClearList", "fMain|click=cmdCombineToOnePdf");
-            Assert.DoesNotContain(lstWindows, w => w.StartsWith("fSaveFilesAsPdf|"));
+            // Nothing to combine with every row unchecked (the header's check box), or the list cleared; with all
+            // checked again, the export dialog opens.
+            List<string> lstWindows = Run(strFolder, new[] { "first.txt" }, "fMain|lblFolderName=true|lblFolderName=false|click=cmdCombineToOnePdf",
+                "fMain|lblFolderName=true|click=cmdCombineToOnePdf", "fSaveFilesAsPdf|click=cmdCancel", "fMain|click=cmdClearList", "fMain|click=cmdCombineToOnePdf");
+            Assert.Single(lstWindows, w => w.StartsWith("fSaveFilesAsPdf|"));
         }
 
         [Fact]
@@ -161,13 +163,15 @@ namespace CSharpTests
             string strTemplates = LorsaRix.FileToPDFHelper.mGlobal.GetTemplatesFolder().Replace('\\', '/');
             string strProfile = "Stamp" + Guid.NewGuid().ToString("N").Substring(0, 8);
             int intExit;
-            // New profiles (their name asked first) and an exempted extension, saved.
+            // New profiles (their name asked first), an exempted extension, page numbers and one PDF an e-mail, saved.
             Programs.Run(PROGRAM, new[] { "frmNag|click=Continue", "fMain|click=cmdSettings",
                 "fSettings|tabMain=Exemptions|txtNewExtension=.log|click=cmdAddNewExtension",
                 "fSettings|tabMain=Watermark|click=cbNewWatermark", "New Profile|Profile1=" + strProfile + "|click=OK", "frmWatermark|tbTexts=SECRET STAMP|click=cmdSave",
                 "fSettings|tabMain=Security|click=cbNewSecurity", "New Profile|Profile1=" + strProfile + "|click=OK", "frmSecurity|chkRequireOpenPassword=true|tbOpenPassword=open123|click=cmdSave",
-                "fSettings|click=cmdSave", "fMain|close=" }, 60, out intExit);
+                "fSettings|tabMain=PDF Options|chkAddPageNumber=true", "fSettings|tabMain=Others|optMsgOnePDF=true|click=cmdSave", "fMain|close=" }, 60, out intExit);
             Assert.Contains(".log", FileToPdfConverterTests.Setting("Extensions"));
+            Assert.Equal("-1", FileToPdfConverterTests.Setting("intAddPageNumber"));
+            Assert.Equal("1", FileToPdfConverterTests.Setting("intMSGChoice"));
             Assert.True(File.Exists(strTemplates + strProfile + ".sprofile"));
 
             // Both profiles chosen in the export dialog: the PDF opens with the password and shows the watermark.
@@ -177,15 +181,17 @@ namespace CSharpTests
             Assert.True(Pdf.NeedsPassword(Path.Combine(strOut, "secret.pdf"), "open123"));
             Assert.Contains("SECRET STAMP", Pdf.Text(Path.Combine(strOut, "secret.pdf"), "open123"));
 
-            // The watermark profile edited, then deleted with the exemption.
+            // The watermark profile edited, then both profiles deleted with the exemption.
             Programs.Run(PROGRAM, new[] { "frmNag|click=Continue", "fMain|click=cmdSettings",
                 "fSettings|tabMain=Watermark|lbTemplatesWatermark=" + strProfile + "|click=cbEditWatermark", "frmWatermark|tbTexts=EDITED STAMP|click=cmdSave",
                 "fSettings|click=cmdSave", "fMain|close=" }, 60, out intExit);
             Assert.Contains("EDITED STAMP", File.ReadAllText(strTemplates + strProfile + ".wprofile"));
             Programs.Run(PROGRAM, new[] { "frmNag|click=Continue", "fMain|click=cmdSettings",
                 "fSettings|tabMain=Watermark|lbTemplatesWatermark=" + strProfile + "|click=cbRemoveWatermark",
+                "fSettings|tabMain=Security|lbTemplatesSecurity=" + strProfile + "|click=cbRemoveSecurity",
                 "fSettings|tabMain=Exemptions|lbExtensions=.log|click=cmdRemoveExtensions", "fSettings|click=cmdSave", "fMain|close=" }, 60, out intExit);
             Assert.False(File.Exists(strTemplates + strProfile + ".wprofile"));
+            Assert.False(File.Exists(strTemplates + strProfile + ".sprofile"));
             Assert.DoesNotContain(".log", FileToPdfConverterTests.Setting("Extensions"));
         }
 

@@ -12,7 +12,7 @@ namespace LorsaRix.FileToPDFHelper
 			public string Text;
 			public int Maximum;
 			public bool InnerProgressBar;
-			/// <summary>The file being converted, which Any File to PDF's progress window shows.</summary>
+			/// <summary>The file a report is about, as Any File to PDF names it beside the text.</summary>
 			public string FileName;
 			public ControlWithText(string text, int max, bool InnerBar)
 			{

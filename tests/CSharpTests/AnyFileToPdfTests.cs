@@ -12,7 +12,7 @@ namespace CSharpTests
 {
     /// <summary>
     /// Part 007, Any File to PDF, started as the user starts it (no arguments) inside the test harness: it checks
-    /// that Office is 64-bit as the process is (the test records a 64-bit Office), shows the trial's nag, then its
+    /// that Office is 64-bit as the process is (the test records a 64-bit Office in a machine registry of the program's own), shows the trial's nag, then its
     /// window, where the script adds files through the file dialog and clicks the toolbar.
     /// </summary>
     public class AnyFileToPdfTests
@@ -28,12 +28,43 @@ namespace CSharpTests
                 objKey.SetValue(strName, strValue);
         }
 
-        /// <summary>Fresh settings, a trial started today and a 64-bit Office; a folder with the files named, each holding its name in capitals.</summary>
+        /// <summary>
+        /// A machine registry of the program's own in which Office records its bitness, as the README's step writes
+        /// it (the tests of the other parts, run beside these, change the shared one's Office record).
+        /// </summary>
+        private static string OfficeRegistry(string strBitness)
+        {
+            string strFolder = Files.NewFolder();
+            string strScript = Path.Combine(strFolder, "office.cs");
+            File.WriteAllText(strScript, "Microsoft.Win32.Registry.LocalMachine.CreateSubKey(@\"" + OFFICE + "\").SetValue(\"Bitness\", \"" + strBitness + "\");");
+            var objInfo = new System.Diagnostics.ProcessStartInfo("csharp", "\"" + strScript + "\"") { UseShellExecute = false };
+            objInfo.EnvironmentVariables["MONO_REGISTRY_PATH"] = strFolder;
+            using (var objProcess = System.Diagnostics.Process.Start(objInfo))
+                objProcess.WaitForExit();
+            return strFolder;
+        }
+
+        private static readonly string strOffice64 = OfficeRegistry("x64");
+
+        /// <summary>Runs the program with a 64-bit Office, or the Office of the machine registry given.</summary>
+        private static List<string> RunProgram(IEnumerable<string> lstScript, out int intExit, string strMachineRegistry = null)
+        {
+            Programs.MachineRegistry = strMachineRegistry ?? strOffice64;
+            try
+            {
+                return Programs.Run(PROGRAM, lstScript, 180, out intExit);
+            }
+            finally
+            {
+                Programs.MachineRegistry = null;
+            }
+        }
+
+        /// <summary>Fresh settings and a trial started today; a folder with the files named, each holding its name in capitals.</summary>
         private static string NewFolder(params string[] arrFiles)
         {
             Registry.CurrentUser.DeleteSubKeyTree(@"Software\LorsaRix\FPW", false);
             SetValue(Registry.CurrentUser, TRIAL, "TrialStart", DateTime.Today.ToString("yyyy-MM-dd"));
-            SetValue(Registry.LocalMachine, OFFICE, "Bitness", "x64");
             string strFolder = Files.NewFolder();
             foreach (string strFile in arrFiles)
                 File.WriteAllText(Path.Combine(strFolder, strFile), Path.GetFileNameWithoutExtension(strFile).ToUpper() + " CONTENT");
@@ -47,7 +78,7 @@ namespace CSharpTests
             var lstScript = new List<string> { "frmNag|click=Continue", "fMain|click=cmdAddFiles", "DialogForm|fileNameComboBox=" + string.Join(" ", arrFiles.Select(f => "\"" + Path.Combine(strFolder, f) + "\"")) + "|click=Open" };
             lstScript.AddRange(arrScript);
             lstScript.Add("fMain|close=");
-            List<string> lstWindows = Programs.Run(PROGRAM, lstScript, 180, out intExit);
+            List<string> lstWindows = RunProgram(lstScript, out intExit);
             Assert.Equal(0, intExit);
             Assert.DoesNotContain(lstWindows, w => w.StartsWith("frmErrorReport"));
             return lstWindows;
@@ -64,20 +95,19 @@ namespace CSharpTests
             // Inside the trial: the nag, then the window of the free edition.
             string strFolder = NewFolder();
             int intExit;
-            List<string> lstWindows = Programs.Run(PROGRAM, new[] { "frmNag|click=Continue", "fMain|close=" }, 60, out intExit);
+            List<string> lstWindows = RunProgram(new[] { "frmNag|click=Continue", "fMain|close=" }, out intExit);
             Assert.Contains(lstWindows, w => w.StartsWith("frmNag|") && w.Contains("The trial ends in 14 days."));
             Assert.Contains(lstWindows, w => w.StartsWith("fMain|") && w.Contains("FREE EDITION"));
 
             // The trial over: the nag offers Exit, and the program ends. (Under Mono the exit closes the window while
             // it is still loading, so its layout, not built yet, cannot be saved: an error report, closed here.)
             SetValue(Registry.CurrentUser, TRIAL, "TrialStart", DateTime.Today.AddDays(-14).ToString("yyyy-MM-dd"));
-            lstWindows = Programs.Run(PROGRAM, new[] { "frmNag|click=Exit", "frmErrorReport|click=Close" }, 60, out intExit);
+            lstWindows = RunProgram(new[] { "frmNag|click=Exit", "frmErrorReport|click=Close" }, out intExit);
             Assert.Equal(0, intExit);
             Assert.Contains(lstWindows, w => w.StartsWith("frmNag|") && w.Contains("is over"));
 
             // A 32-bit Office beside this 64-bit process: the setup message, and no window.
-            SetValue(Registry.LocalMachine, OFFICE, "Bitness", "x86");
-            lstWindows = Programs.Run(PROGRAM, null, 60, out intExit);
+            lstWindows = RunProgram(null, out intExit, OfficeRegistry("x86"));
             Assert.Contains(lstWindows, w => w.Contains("installed the wrong setup"));
             Assert.DoesNotContain(lstWindows, w => w.StartsWith("frmNag|"));
         }
@@ -145,6 +175,11 @@ namespace CSharpTests
             List<string> lstWindows = Run(strFolder, new[] { "first.txt" }, "fMain|lblFolderName=true|lblFolderName=false|click=cmdCombineToOnePdf",
                 "fMain|lblFolderName=true|click=cmdCombineToOnePdf", "fSaveFilesAsPdf|click=cmdCancel", "fMain|click=cmdClearList", "fMain|click=cmdCombineToOnePdf");
             Assert.Single(lstWindows, w => w.StartsWith("fSaveFilesAsPdf|"));
+
+            // A click on the name column's header sorts the list by name: third (added first) comes last.
+            Run(strFolder, new[] { "third.txt", "first.txt", "second.txt" }, "fMain|column.lvFiles=0",
+                "fMain|click=cmdCombineToOnePdf", "fSaveFilesAsPdf|tbDestinationFolder=" + Path.Combine(strOut, "Sorted.pdf") + "|click=cmdConvert");
+            Assert.Matches("(?s)FIRST CONTENT.*SECOND CONTENT.*THIRD CONTENT", Pdf.Text(Path.Combine(strOut, "Sorted.pdf")));
         }
 
         [Fact]
@@ -164,11 +199,11 @@ namespace CSharpTests
             string strProfile = "Stamp" + Guid.NewGuid().ToString("N").Substring(0, 8);
             int intExit;
             // New profiles (their name asked first), an exempted extension, page numbers and one PDF an e-mail, saved.
-            Programs.Run(PROGRAM, new[] { "frmNag|click=Continue", "fMain|click=cmdSettings",
+            RunProgram(new[] { "frmNag|click=Continue", "fMain|click=cmdSettings",
                 "fSettings|tabMain=Exemptions|txtNewExtension=.log|click=cmdAddNewExtension",
                 "fSettings|tabMain=Watermark|click=cbNewWatermark", "New Profile|Profile1=" + strProfile + "|click=OK", "frmWatermark|tbTexts=SECRET STAMP|click=cmdSave",
                 "fSettings|tabMain=Security|click=cbNewSecurity", "New Profile|Profile1=" + strProfile + "|click=OK", "frmSecurity|chkRequireOpenPassword=true|tbOpenPassword=open123|click=cmdSave",
-                "fSettings|tabMain=PDF Options|chkAddPageNumber=true", "fSettings|tabMain=Others|optMsgOnePDF=true|click=cmdSave", "fMain|close=" }, 60, out intExit);
+                "fSettings|tabMain=PDF Options|chkAddPageNumber=true", "fSettings|tabMain=Others|optMsgOnePDF=true|click=cmdSave", "fMain|close=" }, out intExit);
             Assert.Contains(".log", FileToPdfConverterTests.Setting("Extensions"));
             Assert.Equal("-1", FileToPdfConverterTests.Setting("intAddPageNumber"));
             Assert.Equal("1", FileToPdfConverterTests.Setting("intMSGChoice"));
@@ -182,14 +217,14 @@ namespace CSharpTests
             Assert.Contains("SECRET STAMP", Pdf.Text(Path.Combine(strOut, "secret.pdf"), "open123"));
 
             // The watermark profile edited, then both profiles deleted with the exemption.
-            Programs.Run(PROGRAM, new[] { "frmNag|click=Continue", "fMain|click=cmdSettings",
+            RunProgram(new[] { "frmNag|click=Continue", "fMain|click=cmdSettings",
                 "fSettings|tabMain=Watermark|lbTemplatesWatermark=" + strProfile + "|click=cbEditWatermark", "frmWatermark|tbTexts=EDITED STAMP|click=cmdSave",
-                "fSettings|click=cmdSave", "fMain|close=" }, 60, out intExit);
+                "fSettings|click=cmdSave", "fMain|close=" }, out intExit);
             Assert.Contains("EDITED STAMP", File.ReadAllText(strTemplates + strProfile + ".wprofile"));
-            Programs.Run(PROGRAM, new[] { "frmNag|click=Continue", "fMain|click=cmdSettings",
+            RunProgram(new[] { "frmNag|click=Continue", "fMain|click=cmdSettings",
                 "fSettings|tabMain=Watermark|lbTemplatesWatermark=" + strProfile + "|click=cbRemoveWatermark",
                 "fSettings|tabMain=Security|lbTemplatesSecurity=" + strProfile + "|click=cbRemoveSecurity",
-                "fSettings|tabMain=Exemptions|lbExtensions=.log|click=cmdRemoveExtensions", "fSettings|click=cmdSave", "fMain|close=" }, 60, out intExit);
+                "fSettings|tabMain=Exemptions|lbExtensions=.log|click=cmdRemoveExtensions", "fSettings|click=cmdSave", "fMain|close=" }, out intExit);
             Assert.False(File.Exists(strTemplates + strProfile + ".wprofile"));
             Assert.False(File.Exists(strTemplates + strProfile + ".sprofile"));
             Assert.DoesNotContain(".log", FileToPdfConverterTests.Setting("Extensions"));
@@ -203,8 +238,8 @@ namespace CSharpTests
             foreach (string[] arrValue in new[] { new[] { "Form_Width", "900" }, new[] { "Form_Height", "600" }, new[] { "Col_Type", "123" }, new[] { "SortingColumnName", "Col_Size" }, new[] { "SortingColumnOrder", "< " } })
                 SetValue(Registry.CurrentUser, strUI, arrValue[0], arrValue[1]);
             int intExit;
-            List<string> lstWindows = Programs.Run(PROGRAM, new[] { "frmNag|click=Continue", "fMain|click=AboutToolStripMenuItem", "frmAbout|close=",
-                "fMain|click=LicenseInformationToolStripMenuItem", "frmRegistration|close=", "fMain|close=" }, 60, out intExit);
+            List<string> lstWindows = RunProgram(new[] { "frmNag|click=Continue", "fMain|click=AboutToolStripMenuItem", "frmAbout|close=",
+                "fMain|click=LicenseInformationToolStripMenuItem", "frmRegistration|close=", "fMain|close=" }, out intExit);
             Assert.Contains(lstWindows, w => w.StartsWith("frmAbout|") && w.Contains("Trial version: 14 days left"));
             Assert.Contains(lstWindows, w => w.StartsWith("frmRegistration|Register lorsaRix AnyFileToPdf|"));
             // The window's size, columns and sort, restored at the start, are saved again as they were.
@@ -232,10 +267,10 @@ namespace CSharpTests
             Directory.CreateDirectory(Path.Combine(strFolder, "sub"));
             File.WriteAllText(Path.Combine(strFolder, "sub", "deep.txt"), "DEEP");
             int intExit;
-            List<string> lstWindows = Programs.Run(PROGRAM, new[] { "frmNag|click=Continue", "fMain|click=cmdAddFolders",
+            List<string> lstWindows = RunProgram(new[] { "frmNag|click=Continue", "fMain|click=cmdAddFolders",
                 "Browse For Folder|selectedPath=" + strFolder + "|click=OK", "fMain|log=|click=cmdClearList",
                 "fMain|drop.lvFiles=" + string.Join(";", Path.Combine(strFolder, "one.txt"), Path.Combine(strFolder, "skip.xyz"), Path.Combine(strFolder, "sub")) + "|log=",
-                "fMain|close=" }, 60, out intExit);
+                "fMain|close=" }, out intExit);
             string[] arrLists = lstWindows.Where(w => w.StartsWith("fMain|") && w.Contains("; ")).ToArray();
             // The folder's own supported files: name, size, type, created, modified, folder.
             Assert.Matches("^fMain\\|[^|]*\\|one\\.txt; \\d+\\.\\d\\d bytes; TXT File; [^;]+; [^;]+; " + strFolder + "/$", arrLists[0]);

@@ -19,7 +19,8 @@
 //                       "sleep=ms" holds the window's thread that long; a step "drop.name=path;path" drops
 //                       those files on the named control (its DragDrop, as Explorer's drag does); a step
 //                       "log=" logs the window again with the rows of its list views ("type|caption|rows",
-//                       a row's columns joined by "; ").
+//                       a row's columns joined by "; "); a step "column.name=n" clicks the header of the
+//                       named list view's column n (from 0).
 //                       A window no line matches is left to the program, except a message box,
 //                       which is closed with its default button.
 using System;
@@ -121,6 +122,12 @@ internal static class ProgramHost
                 IEnumerable<string> rows = All(form).OfType<ListView>().SelectMany(view => view.Items.Cast<ListViewItem>())
                     .Select(item => string.Join("; ", item.SubItems.Cast<ListViewItem.ListViewSubItem>().Select(sub => sub.Text)));
                 File.AppendAllText(log, form.GetType().Name + "|" + form.Text + "|" + string.Join(" / ", rows) + Environment.NewLine);
+                continue;
+            }
+            if (name.StartsWith("column."))
+            {
+                var view = (ListView)All(form).First(c => c.Name == name.Substring(7));
+                typeof(ListView).GetMethod("OnColumnClick", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(view, new object[] { new ColumnClickEventArgs(int.Parse(value)) });
                 continue;
             }
             if (name.StartsWith("drop."))

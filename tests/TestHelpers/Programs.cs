@@ -19,6 +19,12 @@ namespace TestHelpers
         }
 
         /// <summary>
+        /// When set, the programs get this folder as their machine registry (MONO_REGISTRY_PATH), apart from the
+        /// one the test runs share.
+        /// </summary>
+        public static string MachineRegistry { get; set; }
+
+        /// <summary>
         /// Runs the program and returns the windows it showed, one line each ("type|caption|text");
         /// script lines answer them (see ProgramHost). The exit code goes to exitCode.
         /// </summary>
@@ -37,6 +43,7 @@ namespace TestHelpers
             info.EnvironmentVariables["PROGRAMHOST_RUN"] = exe;
             info.EnvironmentVariables["PROGRAMHOST_LOG"] = log;
             info.EnvironmentVariables["PROGRAMHOST_SCRIPT"] = scriptFile;
+            if (MachineRegistry != null) info.EnvironmentVariables["MONO_REGISTRY_PATH"] = MachineRegistry;
             using (Process process = Process.Start(info))
             {
                 if (!process.WaitForExit(timeoutSeconds * 1000))

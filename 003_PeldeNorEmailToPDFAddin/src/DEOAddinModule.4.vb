@@ -131,7 +131,7 @@ ErrorHandler:
 
     Private Sub adxOutlookEvents_ExplorerActivate(ByVal sender As Object, ByVal explorer As Object) Handles adxOutlookEvents.ExplorerActivate
 10:         On Error GoTo ErrorHandler
-20:         Dim strInlineEntryID As String = ""
+20:         strInlineEntryID = ""
 
 30:         ConnectToSelectedItem(explorer)
 

@@ -508,6 +508,7 @@ L0:
                 If colItems.Count > 1 Then
                     Dim frmSticky As New fBatchStickyPDF
                     frmSticky.ePDFStickyType = intPDFType
+                    frmSticky.lblSelected.Text = Replace(frmSticky.lblSelected.Text, "[COUNT]", CStr(colItems.Count))
                     frmSticky.ShowDialog()
                     Exit Sub
                 End If

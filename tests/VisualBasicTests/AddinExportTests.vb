@@ -4,7 +4,7 @@ Imports PeldeNor.EmailToPDFHelper
 Imports TestHelpers
 Imports Xunit
 
-' Part 003's commands that make PDFs, clicked in the example host: the add-in saves the selected
+' Part 003's commands that make PDFs, clicked in the example host: the add-in saves the selected (or the folder's)
 ' e-mails to the temp folder and starts the converter 001 (through the Explorer stand-in), which
 ' writes the PDFs or answers on the pipe with the files of a new mail. statement.eml holds doc.txt
 ' and fwd.eml; quarterly.msg holds notes.txt, a mail and a zip.
@@ -181,5 +181,49 @@ Public Class AddinExportTests
         Assert.Equal({"Eml subject line.pdf", "Eml subject line.pdf # Attachment 1 - doc.txt.pdf", "Eml subject line.pdf # Attachment 2 - fwd.eml.pdf"},
                      Names(strFolder & "/Eml subject line_PDFs"))
         Assert.Contains("Quarterly report.pdf", Names(strFolder & "/Quarterly report_PDFs"))
+    End Sub
+
+    ''' <summary>The stored item in the Inbox as the store keeps it (a changed item is written back as MIME).</summary>
+    Private Shared Function Stored(strFile As String) As String
+        Return File.ReadAllText(Environment.GetEnvironmentVariable("HOME") & "/.local/share/Outlook/Personal Folders/Inbox/" & strFile)
+    End Function
+
+    <Fact>
+    Public Sub StickyPdfPutsThePdfsOnTheItemAndResetTakesThemOff()
+        ' Individual: the text attachment's own PDF (the converter leaves mails and archives as they are).
+        Click("cmdStickyPDFRibbon_Individual", "", Nothing, EML)
+        Dim strItem As String = Stored("statement.eml")
+        Assert.Contains("filename=""doc.pdf""", strItem)
+        Assert.Contains("X-Flag-Status: 1", strItem)
+        Assert.Contains("X-Billing-Information: DEO", strItem)
+        ' Reset on the item as it now is: the PDF, the flag and the mark go.
+        Dim strCopy As String = Files.NewFolder() & "/statement.eml"
+        File.WriteAllText(strCopy, strItem)
+        Click("cmdResetMail", "", Nothing, strCopy)
+        strItem = Stored("statement.eml")
+        Assert.DoesNotContain("doc.pdf", strItem)
+        Assert.DoesNotContain("X-Billing-Information: DEO", strItem)
+        Assert.Contains("filename=""doc.txt""", strItem)
+        ' The e-mail with its attachments in one PDF.
+        Click("cmdStickyPDFRibbon_MergedEmailAttachments", "", Nothing, EML)
+        Assert.Contains("filename=""All_Attachments_and_Email", Stored("statement.eml"))
+        ' Several items: the batch window, then each item gets its merged attachments.
+        Dim objRun As AddinTests.HostRun = Click("cmdStickyPDFRibbon_MergedAttachments", "", {"fBatchStickyPDF|click=cmdProcess"}, EML, MSG)
+        Assert.Contains(objRun.Windows, Function(w) w.StartsWith("fBatchStickyPDF|") And w.Contains("You have selected 2 items"))
+        Assert.Contains("filename=""All_Attachments(", Stored("statement.eml"))
+        Assert.Contains("filename=""All_Attachments(", Stored("quarterly.msg"))
+    End Sub
+
+    <Fact>
+    Public Sub TheFolderMenuSavesOrCombinesEveryItemOfTheFolder()
+        Dim strFolder As String = Files.NewFolder()
+        Click("cmdSaveAsPdfWithoutAttachments_F", "", {"fBatchExport|txtDestinationFolder=" & strFolder & "|optNamingMetadata=true|click=cmdProcess"}, "--folder", EML, MSG)
+        Assert.Equal({"Eml subject line.pdf", "Quarterly report.pdf"}, Names(strFolder))
+        ' The folder's items in one PDF, their attachments embedded.
+        strFolder = Files.NewFolder()
+        Click("cmdCombineSelectedItemsIntoOnePDF_F_Embedded", strFolder & "/Folder.pdf", Nothing, "--folder", EML, MSG)
+        Assert.Equal(2, Pdf.PageCount(strFolder & "/Folder.pdf"))
+        Assert.Contains("notes.txt", Pdf.EmbeddedFiles(strFolder & "/Folder.pdf"))
+        Assert.Contains("doc.txt", Pdf.EmbeddedFiles(strFolder & "/Folder.pdf"))
     End Sub
 End Class

@@ -226,4 +226,18 @@ Public Class AddinExportTests
         Assert.Contains("notes.txt", Pdf.EmbeddedFiles(strFolder & "/Folder.pdf"))
         Assert.Contains("doc.txt", Pdf.EmbeddedFiles(strFolder & "/Folder.pdf"))
     End Sub
+
+    <Fact>
+    Public Sub AutomaticExportConvertsAndMarksTheItemsOfANewMonitoredFolder()
+        Dim strFolder As String = Files.NewFolder()
+        Dim strInbox As String = Environment.GetEnvironmentVariable("HOME") & "/.local/share/Outlook/Personal Folders/Inbox"
+        Click("cmdAutomaticExport", "", {"fAuto|click=cmdPickFolder", "Browse For Folder|selectedPath=" & strInbox & "|click=OK",
+                                         "fAuto|txtDestinationFolder=" & strFolder & "|cboMail1=Subject|click=cmdSave",
+                                         "fProcessAllItems|optNew1=true|click=cmdProceed"}, EML, MSG)
+        ' Each item in the folder's format (an own PDF each, beside its attachments'), named by its subject, and marked.
+        Assert.Contains("EMLHTMLBODY", Pdf.Text(strFolder & "/Eml subject line_PDFs/Eml subject line.pdf"))
+        Assert.True(Directory.Exists(strFolder & "/Quarterly report_PDFs"))
+        Assert.Contains("X-Billing-Information: SavedAsPDF", Stored("statement.eml"))
+        Assert.Contains("X-Billing-Information: SavedAsPDF", Stored("quarterly.msg"))
+    End Sub
 End Class

@@ -20,7 +20,8 @@
 //                       those files on the named control (its DragDrop, as Explorer's drag does); a step
 //                       "log=" logs the window again with the rows of its list views ("type|caption|rows",
 //                       a row's columns joined by "; "); a step "column.name=n" clicks the header of the
-//                       named list view's column n (from 0).
+//                       named list view's column n (from 0); a step "copy=file;folder" copies the file into
+//                       the folder (as mail arriving in a mail folder of the Outlook stand-in).
 //                       A window no line matches is left to the program, except a message box,
 //                       which is closed with its default button.
 using System;
@@ -122,6 +123,12 @@ internal static class ProgramHost
                 IEnumerable<string> rows = All(form).OfType<ListView>().SelectMany(view => view.Items.Cast<ListViewItem>())
                     .Select(item => string.Join("; ", item.SubItems.Cast<ListViewItem.ListViewSubItem>().Select(sub => sub.Text)));
                 File.AppendAllText(log, form.GetType().Name + "|" + form.Text + "|" + string.Join(" / ", rows) + Environment.NewLine);
+                continue;
+            }
+            if (name == "copy")
+            {
+                string[] paths = value.Split(';');
+                File.Copy(paths[0], Path.Combine(paths[1], Path.GetFileName(paths[0])), true);
                 continue;
             }
             if (name.StartsWith("column."))

@@ -240,4 +240,22 @@ Public Class AddinExportTests
         Assert.Contains("X-Billing-Information: SavedAsPDF", Stored("statement.eml"))
         Assert.Contains("X-Billing-Information: SavedAsPDF", Stored("quarterly.msg"))
     End Sub
+
+    <Fact>
+    Public Sub AutomaticExportConvertsAMailArrivingInTheMonitoredFolderOnce()
+        Dim strFolder As String = Files.NewFolder()
+        Dim strMail As String = Files.NewFolder()
+        Dim strInbox As String = Environment.GetEnvironmentVariable("HOME") & "/.local/share/Outlook/Personal Folders/Inbox"
+        File.WriteAllText(strMail & "/arrived.eml", "From: Gina <gina@example.com>" & vbCrLf & "Subject: Arrived later" & vbCrLf & "Content-Type: text/plain" & vbCrLf & vbCrLf & "ARRIVED BODY" & vbCrLf)
+        File.WriteAllText(strMail & "/marked.eml", "From: Gina <gina@example.com>" & vbCrLf & "Subject: Marked before" & vbCrLf & "X-Billing-Information: SavedAsPDF" & vbCrLf & "Content-Type: text/plain" & vbCrLf & vbCrLf & "MARKED BODY" & vbCrLf)
+        ' The items already there are left ("Do Nothing"); two mails arrive while the add-in watches the folder.
+        Click("cmdAutomaticExport", "", {"fAuto|click=cmdPickFolder", "Browse For Folder|selectedPath=" & strInbox & "|click=OK",
+                                         "fAuto|txtDestinationFolder=" & strFolder & "|cboMail1=Subject|click=cmdSave",
+                                         "fProcessAllItems|copy=" & strMail & "/arrived.eml;" & strInbox & "|copy=" & strMail & "/marked.eml;" & strInbox & "|optNew2=true|click=cmdProceed"}, EML)
+        Assert.Contains("ARRIVED BODY", Pdf.Text(strFolder & "/Arrived later.pdf"))
+        Assert.Contains("X-Billing-Information: SavedAsPDF", Stored("arrived.eml"))
+        ' Neither the mail marked as converted before nor the item left is converted.
+        Assert.Equal({"Arrived later.pdf"}, Names(strFolder))
+        Assert.Empty(Directory.GetDirectories(strFolder))
+    End Sub
 End Class

@@ -249,6 +249,16 @@ Public Class AddinExportTests
         File.WriteAllText(strMail & "/arrived.eml", "From: Gina <gina@example.com>" & vbCrLf & "Subject: Arrived later" & vbCrLf & "Content-Type: text/plain" & vbCrLf & vbCrLf & "ARRIVED BODY" & vbCrLf)
         File.WriteAllText(strMail & "/marked.eml", "From: Gina <gina@example.com>" & vbCrLf & "Subject: Marked before" & vbCrLf & "X-Billing-Information: SavedAsPDF" & vbCrLf & "Content-Type: text/plain" & vbCrLf & vbCrLf & "MARKED BODY" & vbCrLf)
         ' The items already there are left ("Do Nothing"); two mails arrive while the add-in watches the folder.
+        ' They are taken out of the Inbox again afterwards: the folder commands of the other tests take every item.
+        Try
+            AutomaticExportOfArrivingMails(strFolder, strMail, strInbox)
+        Finally
+            File.Delete(strInbox & "/arrived.eml")
+            File.Delete(strInbox & "/marked.eml")
+        End Try
+    End Sub
+
+    Private Shared Sub AutomaticExportOfArrivingMails(strFolder As String, strMail As String, strInbox As String)
         Click("cmdAutomaticExport", "", {"fAuto|click=cmdPickFolder", "Browse For Folder|selectedPath=" & strInbox & "|click=OK",
                                          "fAuto|txtDestinationFolder=" & strFolder & "|cboMail1=Subject|click=cmdSave",
                                          "fProcessAllItems|copy=" & strMail & "/arrived.eml;" & strInbox & "|copy=" & strMail & "/marked.eml;" & strInbox & "|optNew2=true|click=cmdProceed"}, EML)

@@ -25,7 +25,8 @@ Namespace CustomOutlookInspector
             If IsZipFile(strFileName) Or IsMsgFile(strFileName) Or IsEmlFile(strFileName) Then
                 strSource = fncClearEndSlash(strTempFolder) & "\" & GetValidWindowsFileName(strName)
                 My.Computer.FileSystem.CreateDirectory(strSource)
-                ExtractFilesFromMsgEmlZipAttachment(strFileName, strFilePath, strSource, intPDFType, True)
+                ' The processor converts the files that ReorderList.txt names, in its order.
+                My.Computer.FileSystem.WriteAllText(strSource & "\" & REORDER_FILE, ExtractFilesFromMsgEmlZipAttachment(strFileName, strFilePath, strSource, intPDFType, True), False)
                 SafeFileDelete(strFilePath)
             End If
 

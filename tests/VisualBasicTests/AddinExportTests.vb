@@ -268,4 +268,67 @@ Public Class AddinExportTests
         Assert.Equal({"Arrived later.pdf"}, Names(strFolder))
         Assert.Empty(Directory.GetDirectories(strFolder))
     End Sub
+
+    <Fact>
+    Public Sub TheUnprocessedItemsCheckConvertsARecentMailLeftUnconverted()
+        Dim strFolder As String = Files.NewFolder()
+        Dim strMail As String = Files.NewFolder()
+        Dim strInbox As String = Environment.GetEnvironmentVariable("HOME") & "/.local/share/Outlook/Personal Folders/Inbox"
+        Dim strDate As String = "Date: " & DateTime.UtcNow.ToString("r") & vbCrLf
+        File.WriteAllText(strMail & "/missed.eml", "From: Gina <gina@example.com>" & vbCrLf & "Subject: Missed mail" & vbCrLf & strDate & "Content-Type: text/plain" & vbCrLf & vbCrLf & "MISSED BODY" & vbCrLf)
+        File.WriteAllText(strMail & "/done.eml", "From: Gina <gina@example.com>" & vbCrLf & "Subject: Done before" & vbCrLf & strDate & "X-Billing-Information: SavedAsPDF" & vbCrLf & "Content-Type: text/plain" & vbCrLf & vbCrLf & "DONE BODY" & vbCrLf)
+        ' The items of the new monitored folder are left ("Do Nothing") until the check, a minute after the start, has run.
+        Try
+            Click("cmdAutomaticExport", "", {"fAuto|click=cmdPickFolder", "Browse For Folder|selectedPath=" & strInbox & "|click=OK",
+                                             "fAuto|txtDestinationFolder=" & strFolder & "|cboMail1=Subject|click=cmdSave",
+                                             "fProcessAllItems|optNew2=true|sleep=62000|click=cmdProceed"}, "--timeout", "200", strMail & "/missed.eml", strMail & "/done.eml", EML)
+            ' Only the recent item not marked yet: neither the one marked before nor the one older than a week.
+            Assert.Equal({"Missed mail.pdf"}, Names(strFolder))
+            Assert.Contains("X-Billing-Information: SavedAsPDF", Stored("missed.eml"))
+        Finally
+            File.Delete(strInbox & "/missed.eml")
+            File.Delete(strInbox & "/done.eml")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Attaches the file to a new mail with the settings given as "name=value"; returns the mail as Drafts keeps
+    ''' it (the add-in saves it for the converter's answer), or "" when nothing saved it.
+    ''' </summary>
+    Private Shared Function Attach(arrSettings As String(), lstScript As IEnumerable(Of String), strFile As String) As String
+        Registry.CurrentUser.DeleteSubKeyTree("Software\PeldeNor\DEO", False)
+        For Each strSetting As String In arrSettings
+            WriteSettingToRegistry("", strSetting.Split("="c)(0), strSetting.Split("="c)(1))
+        Next
+        Dim strDrafts As String = Environment.GetEnvironmentVariable("HOME") & "/.local/share/Outlook/Personal Folders/Drafts"
+        Dim datStart As DateTime = DateTime.UtcNow.AddSeconds(-1)
+        ' The stand-in's attachment is not a COM object, so the add-in's release of it at the end reports an error (README).
+        Dim objRun As AddinTests.HostRun = AddinTests.Start({"frmErrorReport|click=Close"}.Concat(lstScript), "--attach", strFile)
+        Assert.All(objRun.Windows.Where(Function(w) w.StartsWith("frmErrorReport|")), Sub(w) Assert.Contains("At Line: 1210 In Function: OutlookItemEventsClass.ProcessBeforeAttachmentAdd", w))
+        Dim objDraft As FileInfo = New DirectoryInfo(strDrafts).GetFiles().Where(Function(f) f.LastWriteTimeUtc >= datStart).OrderBy(Function(f) f.LastWriteTimeUtc).LastOrDefault()
+        Return If(objDraft Is Nothing, "", File.ReadAllText(objDraft.FullName))
+    End Function
+
+    <Fact>
+    Public Sub AnAttachmentAddedToAMailIsConvertedAsTheSettingsSay()
+        Dim strFolder As String = Files.NewFolder()
+        Dim strZip As String = Files.NewFolder() & "/pack.zip"
+        File.WriteAllText(strFolder & "/notes.txt", "ADDED NOTES")
+        File.WriteAllText(strFolder & "/second.txt", "SECOND NOTES")
+        System.IO.Compression.ZipFile.CreateFromDirectory(strFolder, strZip)
+        ' Converted at once: its PDF is attached instead.
+        Dim strMail As String = Attach({"intConvertNewAttachmentToPdf=0"}, {}, strFolder & "/notes.txt")
+        Assert.Contains("filename=""notes.pdf""", strMail)
+        Assert.DoesNotContain("notes.txt", strMail)
+        ' Asked first; the zip's files combined into one PDF, as chosen in fChooseZip.
+        strMail = Attach({"intConvertNewAttachmentToPdf=1", "intConvertZipToPdf=-1", "intZipSaveAsPdfChoice=2"},
+                         {"Convert to PDF confirmation|click=Yes", "fChooseZip|optZipOnePDF=true|click=cmdContinue"}, strZip)
+        Assert.Contains("filename=""pack.pdf""", strMail)
+        Assert.DoesNotContain("pack.zip", strMail)
+        ' A mail's attachments each to its own PDF, as chosen in fChooseMsg.
+        strMail = Attach({"intConvertNewAttachmentToPdf=0", "intConvertMsgToPdf=-1", "intMsgSaveAsPdfChoice=4"},
+                         {"fChooseMsg|optMsgOwnPDFs=true|click=cmdContinue"}, MSG)
+        Assert.Contains("filename=""notes.pdf""", strMail)
+        Assert.DoesNotContain("filename=""quarterly.msg""", strMail)
+    End Sub
 End Class

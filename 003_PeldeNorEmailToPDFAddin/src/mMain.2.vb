@@ -43,6 +43,7 @@ Partial Module mMain
     ''' </summary>
     Public Sub ExportSelectedItemsSingleMode(ByVal intDocumentFormat As Integer, ByVal intPDFType As enPDFExportMode, ByVal blnAdvancedMode As Boolean)
         On Error GoTo L0
+        If Not IsValidCall() Then Exit Sub
         ExportSelectedItems(intDocumentFormat, intPDFType, blnAdvancedMode, False)
         Exit Sub
 L0:
@@ -54,6 +55,7 @@ L0:
     ''' </summary>
     Public Sub AttachAndForwardSelectedItemsSingleMode(ByVal intDocumentFormat As Integer, ByVal intPDFType As enPDFExportMode, ByVal blnAdvancedMode As Boolean)
         On Error GoTo L0
+        If Not IsValidCall() Then Exit Sub
         ExportSelectedItems(intDocumentFormat, intPDFType, blnAdvancedMode, True)
         Exit Sub
 L0:
@@ -65,6 +67,7 @@ L0:
     ''' </summary>
     Public Sub subSaveToFile(ByVal intDocumentFormat As Integer, ByVal intPDFType As enPDFExportMode, ByVal blnAdvancedMode As Boolean)
         On Error GoTo L0
+        If Not IsValidCall() Then Exit Sub
         Dim ouiItem As Object = GetCurrentItem()
         If ouiItem Is Nothing Then Exit Sub
         ExportItem(ouiItem, intDocumentFormat, intPDFType, blnAdvancedMode, False)
@@ -78,6 +81,7 @@ L0:
     ''' </summary>
     Public Sub subAttachAndForward(ByVal intDocumentFormat As Integer, ByVal intPDFType As enPDFExportMode, ByVal blnAdvancedMode As Boolean)
         On Error GoTo L0
+        If Not IsValidCall() Then Exit Sub
         Dim ouiItem As Object = GetCurrentItem()
         If ouiItem Is Nothing Then Exit Sub
         ExportItem(ouiItem, intDocumentFormat, intPDFType, blnAdvancedMode, True)
@@ -261,6 +265,7 @@ L0:
     ''' </summary>
     Public Sub ExportSelectedItemsMergeMode(ByVal intPDFType As enPDFExportMode, ByVal blnAdvancedMode As Boolean)
         On Error GoTo L0
+        If Not IsValidCall() Then Exit Sub
         Dim colItems As List(Of Object) = GetSelectedItems()
         If colItems.Count = 0 Then Exit Sub
 
@@ -286,6 +291,7 @@ L0:
     ''' </summary>
     Public Sub AttachAndForwardSelectedItemsMergeMode(ByVal intPDFType As enPDFExportMode, ByVal blnAdvancedMode As Boolean)
         On Error GoTo L0
+        If Not IsValidCall() Then Exit Sub
         Dim colItems As List(Of Object) = GetSelectedItems()
         If colItems.Count = 0 Then Exit Sub
 
@@ -310,6 +316,7 @@ L0:
     ''' </summary>
     Public Sub CombineEmailsToPdfPortfolio(ByVal blnForward As Boolean)
         On Error GoTo L0
+        If Not IsValidCall() Then Exit Sub
         Dim colItems As List(Of Object) = GetSelectedItems()
         If colItems.Count = 0 Then Exit Sub
 
@@ -335,6 +342,7 @@ L0:
     ''' </summary>
     Public Sub AddToExistingPdfFile(ByVal intPDFType As enPDFExportMode)
         On Error GoTo L0
+        If Not IsValidCall() Then Exit Sub
         Dim colItems As List(Of Object) = GetSelectedItems()
         If colItems.Count = 0 Then Exit Sub
 
@@ -498,6 +506,7 @@ L0:
     ''' </summary>
     Public Sub AttachPDFBackToEmail(ByVal intPDFType As enPDFExportMode, ByVal strEntryID As String, ByVal strStoreID As String)
         On Error GoTo L0
+        If Not IsValidCall() Then Exit Sub
         Dim ouiItem As Object = Nothing
 
         If strEntryID <> "" Then

@@ -72,8 +72,14 @@ Public Class AddinTests
         Dim strInstalled As String = Format(Directory.GetCreationTime(Programs.BinFolder), "yyyy-MM-dd")
         objGlobalSettings.WriteRegLicense("<tblReg><Data><license>Email to PDF for OutlookEPO.v11.0.128;" & strInstalled & ";" &
                                           Format(Today.AddDays(-40), "yyyy-MM-dd") & "</license><key /><user /><dateactivated /></Data></tblReg>")
-        Dim objRun As HostRun = Start({"fLicense|close="}, Files.Data("quarterly.msg"))
+        ' Save as PDF on the selected mail shows the licence window again and writes nothing.
+        Dim strPdf As String = Files.NewFolder() & "/Late.pdf"
+        Dim objRun As HostRun = Start({"fLicense|close=", "fLicense|close=", "DialogForm|fileNameComboBox=" & strPdf & "|click=Save"},
+                                      "--click", "cmdSaveAsPDF", Files.Data("quarterly.msg"))
         Assert.Contains(objRun.Windows, Function(w) w.StartsWith("fLicense|Register|") And w.Contains("You have 0 days left"))
+        Assert.Equal(2, objRun.Windows.Where(Function(w) w.StartsWith("fLicense|")).Count())
+        Assert.DoesNotContain(objRun.Windows, Function(w) w.StartsWith("DialogForm|"))
+        Assert.False(File.Exists(strPdf))
     End Sub
 
     <Fact>

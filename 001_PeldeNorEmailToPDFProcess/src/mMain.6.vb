@@ -40,6 +40,7 @@ Partial Module mMain
             strOriginalOutlookSubject = ""
             strMsgReceivedTime = ""
             strPortfolioReArrangeFile = ""
+            strEmailFileSaveToFolder = ""
 
             ' Cancellation is checked only between emails. An email already in progress finishes
             ' first.
@@ -206,7 +207,7 @@ Partial Module mMain
 
                                             If blnMergeItemsToPDF = False Then
 
-                                                strAttachmentsPDFFile = AttachmentsToPDF(strPDFFile, strAttachmentsTempFolderPath, intAttachmentCount, BackgroundWorker1, e, intItemCounter, "", False, False, strMsgEntryID, False, intAttachmentsCount, strEmailFileSaveToFolder)
+                                                strAttachmentsPDFFile = AttachmentsToPDF(strPDFFile, strAttachmentsTempFolderPath, intAttachmentCount, BackgroundWorker1, e, intItemCounter, "", blnLocalForward, False, strMsgEntryID, False, intAttachmentsCount, strEmailFileSaveToFolder)
 
                                             Else
 
@@ -267,7 +268,7 @@ Partial Module mMain
                                                 Dim strPDFAttachmentPortfolioPath As String = ""
 
                                                 ' Uses whatever strEmailFileSaveToFolder holds at
-                                                ' this point. It is not reset per email.
+                                                ' this point: the folder made for this email's attachments, if any.
                                                 strPDFAttachmentPortfolioPath = strEmailFileSaveToFolder
 
                                                 Dim strAttachmentsToPort() As String = GetUnsupportedAttachmentsInfo(strAttachmentsTempFolderPath)
@@ -614,6 +615,9 @@ Partial Module mMain
                                     If blnMergeItemsToPDF = True Then
 
                                         If intChosenPDFExportFileChild = enPDFExportMode.enEmailFormatPDFPortfolio Then
+
+                                            ' One continuous PDF per email: its attachments' pages follow its own.
+                                            If strAttachmentsPDFFile <> "" Then CombinePdfs(True, Split(strPDFFile & vbCrLf & Replace(strAttachmentsPDFFile, ".PASSWORD", ""), vbCrLf), Split("Email: " & strBookmarkedSubject & vbCrLf & strMsgEntryID, vbCrLf), strPDFFile, False)
 
                                             If strPDFFiles = "" Then
 

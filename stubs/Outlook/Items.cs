@@ -147,6 +147,14 @@ namespace Microsoft.Office.Interop.Outlook
         /// <summary>Name of the folder (directory) the item's file is in; empty for an item not saved yet.</summary>
         internal string FolderName => _file == null ? "" : Path.GetFileName(Path.GetDirectoryName(_file));
         public OlBodyFormat BodyFormat => (OlBodyFormat)Message.BodyFormat;
+        public string SenderName => Message.SenderName;
+        public string SenderEmailAddress => Message.SenderEmail;
+
+        /// <summary>When the item was sent; Outlook's "none" date (1 January 4501) for an item not sent.</summary>
+        public DateTime SentOn => Message.SentOn ?? new DateTime(4501, 1, 1);
+
+        /// <summary>The item's categories, separated by ", ".</summary>
+        public string Categories => string.Join(", ", Message.Categories);
         public DateTime CreationTime => Message.CreationTime;
         public DateTime ReceivedTime => Message.ReceivedOn ?? Message.SentOn ?? Message.CreationTime;
         public Attachments Attachments => new Attachments(this);

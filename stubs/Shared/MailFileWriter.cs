@@ -204,6 +204,8 @@ namespace Stubs.Shared
             if (message.Cc.Count > 0)
                 mime.Append("Cc: ").Append(EncodeHeader(string.Join(", ", message.Cc))).Append("\r\n");
             mime.Append("Subject: ").Append(EncodeHeader(message.Subject)).Append("\r\n");
+            if (message.Categories.Count > 0)
+                mime.Append("Keywords: ").Append(EncodeHeader(string.Join(", ", message.Categories))).Append("\r\n");
             DateTime date = message.SentOn ?? message.CreationTime;
             mime.Append("Date: ").Append(date.ToUniversalTime().ToString("ddd, dd MMM yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)).Append(" +0000\r\n");
             mime.Append("X-Message-Class: ").Append(message.MessageClass).Append("\r\n");

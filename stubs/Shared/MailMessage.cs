@@ -31,6 +31,7 @@ namespace Stubs.Shared
         public string SenderEmail { get; set; } = "";
         public List<string> To { get; } = new List<string>();
         public List<string> Cc { get; } = new List<string>();
+        public List<string> Categories { get; } = new List<string>();
         public DateTime? SentOn { get; set; }
         public DateTime? ReceivedOn { get; set; }
         public DateTime CreationTime { get; set; } = DateTime.Now;
@@ -130,6 +131,7 @@ namespace Stubs.Shared
             message.CreationTime = msg.CreationTime?.LocalDateTime ?? message.SentOn ?? File.GetCreationTime(file);
             message.To.AddRange(Split(msg.GetEmailRecipients(MsgReader.Outlook.RecipientType.To, false, false)));
             message.Cc.AddRange(Split(msg.GetEmailRecipients(MsgReader.Outlook.RecipientType.Cc, false, false)));
+            message.Categories.AddRange(msg.Categories ?? (IEnumerable<string>)new string[0]);
             message.MessageClass = MsgStorage.ReadProperty(file, storagePath, PidTagMessageClass) as string ?? ClassOf(msg.Type);
             if (msg.Type.ToString().StartsWith("EmailEncrypted", StringComparison.Ordinal))
                 message.SecurityFlags = 1;
@@ -183,6 +185,7 @@ namespace Stubs.Shared
                 message.SenderName = message.SenderEmail;
             message.To.AddRange(headers.To.Select(Display));
             message.Cc.AddRange(headers.Cc.Select(Display));
+            message.Categories.AddRange(headers.Keywords);
 
             // S/MIME: "application/(x-)pkcs7-mime" is encrypted unless its smime-type says signed-data.
             string mediaType = (headers.ContentType?.MediaType ?? "").ToLowerInvariant();
@@ -264,6 +267,8 @@ namespace Stubs.Shared
             To.AddRange(other.To);
             Cc.Clear();
             Cc.AddRange(other.Cc);
+            Categories.Clear();
+            Categories.AddRange(other.Categories);
             SentOn = other.SentOn;
             ReceivedOn = other.ReceivedOn;
             CreationTime = other.CreationTime;

@@ -61,6 +61,23 @@ namespace TestHelpers
             finally { reader.Close(); }
         }
 
+        /// <summary>Writes the file embedded in the PDF under that name to target.</summary>
+        public static void SaveEmbedded(string path, string name, string target)
+        {
+            var reader = new PdfReader(path);
+            try
+            {
+                PdfDictionary tree = reader.Catalog.GetAsDict(PdfName.Names).GetAsDict(PdfName.Embeddedfiles);
+                foreach (PdfObject entry in PdfNameTree.ReadTree(tree).Values)
+                {
+                    var spec = (PdfDictionary)PdfReader.GetPdfObject(entry);
+                    if ((spec.GetAsString(PdfName.Uf) ?? spec.GetAsString(PdfName.F)).ToUnicodeString() == name)
+                        System.IO.File.WriteAllBytes(target, PdfReader.GetStreamBytes((PrStream)PdfReader.GetPdfObject(spec.GetAsDict(new PdfName("EF")).Get(PdfName.F))));
+                }
+            }
+            finally { reader.Close(); }
+        }
+
         /// <summary>True when the PDF can be opened only with a password (the open password given opens it).</summary>
         public static bool NeedsPassword(string path, string openPassword)
         {

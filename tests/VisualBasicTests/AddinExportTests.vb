@@ -119,6 +119,10 @@ Public Class AddinExportTests
         Combine("cmdCombineEmailsIntoPdfPortfolio", {"fCombineAll|optMSG=true|click=cmdContinue"})
         Assert.Contains("Quarterly report.msg", Pdf.EmbeddedFiles(strFolder & "/All.pdf"))
         Assert.Contains("Eml subject line.msg", Pdf.EmbeddedFiles(strFolder & "/All.pdf"))
+        ' A PDF Portfolio with each e-mail and its attachments as one continuous PDF.
+        Combine("cmdCombineEmailsIntoPdfPortfolio", {"fCombineAll|optCombine=true|click=cmdContinue"})
+        Pdf.SaveEmbedded(strFolder & "/All.pdf", "Eml subject line.pdf", strFolder & "/Item.pdf")
+        Assert.Matches("(?s)EMLHTMLBODY.*EML ATTACHMENT TEXT", Pdf.Text(strFolder & "/Item.pdf"))
     End Sub
 
     <Fact>
@@ -133,6 +137,10 @@ Public Class AddinExportTests
         Assert.Equal({"|||fwd.eml;doc.txt;Inner mail subject.msg;notes.txt;figures.zip;Eml subject line.pdf"},
                      Mails(Click("cmdForwardCombineSelectedItemsIntoOnePDF_Outside", "", Nothing, EML, MSG)))
         Assert.Equal({"|||Eml subject line.pdf"}, Mails(Click("cmdForwardCombineSelectedItemsIntoPdfPortfolio", "", {"fCombineAll|optCombine=true|click=cmdContinue"}, EML, MSG)))
+        ' Several e-mails as separate PDFs: each one's attachment PDFs come with it.
+        Dim strMail As String = Mails(Click("cmdForwardAsSeparatePDFs", "", {"fBatchExport|optNamingMetadata=true|click=cmdProcess"}, EML, MSG)).Single()
+        Assert.Contains("Eml subject line.pdf # Attachment 1 - doc.txt.pdf;", strMail)
+        Assert.Contains("Quarterly report.pdf # Attachment 1 - notes.txt.pdf;", strMail)
         ' The forwarded PDF is kept with the draft.
         Dim strDrafts As String = Environment.GetEnvironmentVariable("HOME") & "/.local/share/Outlook/Personal Folders/Drafts"
         Assert.Contains(Directory.GetFiles(strDrafts), Function(f) File.ReadAllText(f).Contains("filename=""Eml subject line_Attachments.pdf"""))
@@ -181,6 +189,14 @@ Public Class AddinExportTests
         Assert.Equal({"Eml subject line.pdf", "Eml subject line.pdf # Attachment 1 - doc.txt.pdf", "Eml subject line.pdf # Attachment 2 - fwd.eml.pdf"},
                      Names(strFolder & "/Eml subject line_PDFs"))
         Assert.Contains("Quarterly report.pdf", Names(strFolder & "/Quarterly report_PDFs"))
+        ' Named by the sender, the subject and the sent date.
+        strFolder = Files.NewFolder()
+        Registry.CurrentUser.DeleteSubKeyTree("Software\PeldeNor\DEO", False)
+        For Each strSetting As String In {"strDefaultNameMail1=Sender Name", "strDefaultNameSeparatorMail=_", "strDefaultNameMail2=Subject", "strDefaultNameSeparatorMail2=_", "strDefaultNameMail3=Sent Date"}
+            WriteSettingToRegistry("", strSetting.Split("="c)(0), strSetting.Split("="c)(1))
+        Next
+        AddinTests.Start({"fBatchExport|txtDestinationFolder=" & strFolder & "|optNamingMetadata=true|click=cmdProcess"}, "--click", "cmdSaveAsPdfWithoutAttachments", EML, MSG)
+        Assert.Equal({"Alice Sender_Quarterly report_2024-03-05.pdf", "Dave Eml_Eml subject line_2024-03-05.pdf"}, Names(strFolder))
     End Sub
 
     ''' <summary>The stored item in the Inbox as the store keeps it (a changed item is written back as MIME).</summary>
@@ -225,6 +241,18 @@ Public Class AddinExportTests
         Assert.Equal(2, Pdf.PageCount(strFolder & "/Folder.pdf"))
         Assert.Contains("notes.txt", Pdf.EmbeddedFiles(strFolder & "/Folder.pdf"))
         Assert.Contains("doc.txt", Pdf.EmbeddedFiles(strFolder & "/Folder.pdf"))
+        ' Separate PDFs: a mail without attachments after one with them keeps its PDF in the folder chosen.
+        ' It is taken out of the Inbox again: the other folder commands take every item.
+        Dim strMail As String = Files.NewFolder() & "/weekly.eml"
+        File.WriteAllText(strMail, "From: Gina <gina@example.com>" & vbCrLf & "Subject: Weekly plain" & vbCrLf & "Content-Type: text/plain" & vbCrLf & vbCrLf & "WEEKLY BODY" & vbCrLf)
+        strFolder = Files.NewFolder()
+        Try
+            Click("cmdSaveAsSeparatePDFs_F", "", {"fBatchExport|txtDestinationFolder=" & strFolder & "|optNamingMetadata=true|click=cmdProcess"}, "--folder", EML, strMail)
+        Finally
+            File.Delete(Environment.GetEnvironmentVariable("HOME") & "/.local/share/Outlook/Personal Folders/Inbox/weekly.eml")
+        End Try
+        Assert.Contains("Weekly plain.pdf", Names(strFolder))
+        Assert.DoesNotContain("Weekly plain.pdf", Names(strFolder & "/Eml subject line_PDFs"))
     End Sub
 
     <Fact>

@@ -48,7 +48,7 @@ Partial Module mMain
 
                 'Delete file from folder
 200:            On Error Resume Next
-210:            My.Computer.FileSystem.DeleteFile(strParameterFilePath, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+210:            FileIO.FileSystem.DeleteFile(strParameterFilePath, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
 
 220:            If strParameters = "" Then
                     'Read paremeters from new location

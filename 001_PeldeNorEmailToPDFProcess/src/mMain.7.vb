@@ -96,7 +96,7 @@ Partial Module mMain
                                 If Not objXmlNodes Is Nothing Then DeleteMetadataFolder(objXmlNodes)
 
                                 On Error Resume Next
-                                My.Computer.FileSystem.DeleteFile(strXMLPath, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
+                                FileIO.FileSystem.DeleteFile(strXMLPath, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
                                 Err.Clear()
 
                                 objPdfDoc = Nothing
@@ -213,7 +213,7 @@ Partial Module mMain
                                 objXmlDocumentChild = Nothing
                                 ' Each page file is deleted once it has been processed, so only
                                 ' the main job XML is left for the final cleanup.
-                                My.Computer.FileSystem.DeleteFile(strXMLPageFile, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
+                                FileIO.FileSystem.DeleteFile(strXMLPageFile, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
                             End If
                         End If
 
@@ -249,7 +249,7 @@ Partial Module mMain
                                 ' result, and deletion errors are ignored.
                                 For Each strFile As String In strFilesToMerge
                                     On Error Resume Next
-                                    My.Computer.FileSystem.DeleteFile(strFile, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
+                                    FileIO.FileSystem.DeleteFile(strFile, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
                                     Err.Clear()
                                 Next
                             End If

@@ -773,7 +773,7 @@ AddNext:
                         ' moved onto its name.
                         If My.Computer.FileSystem.FileExists(OnePdfOutputFile) Then
                             On Error Resume Next
-                            My.Computer.FileSystem.DeleteFile(OnePdfOutputFile, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                            FileIO.FileSystem.DeleteFile(OnePdfOutputFile, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                             Err.Clear()
                             Threading.Thread.Sleep(1000)
                         End If
@@ -787,7 +787,7 @@ AddNext:
                         If My.Computer.FileSystem.FileExists(OnePdfOutputFile) Then
                             'Delete the original PDF
                             On Error Resume Next
-                            My.Computer.FileSystem.DeleteFile(OnePdfOutputFile, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+                            FileIO.FileSystem.DeleteFile(OnePdfOutputFile, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                             Err.Clear()
                             Threading.Thread.Sleep(1000)
                         End If

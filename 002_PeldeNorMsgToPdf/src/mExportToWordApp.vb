@@ -473,7 +473,7 @@ L0:
 
 580:                        If InStr(UCase(strtoPDF), UCase(strTempPath), CompareMethod.Text) > 0 Then
 590:                            On Error Resume Next
-600:                            My.Computer.FileSystem.DeleteFile(strtoPDF,
+600:                            FileIO.FileSystem.DeleteFile(strtoPDF,
                                                                     FileIO.UIOption.OnlyErrorDialogs,
                                                                     FileIO.RecycleOption.SendToRecycleBin)
 

@@ -450,7 +450,7 @@ Err_Handler:
 180:
             On Error Resume Next
 190:
-            My.Computer.FileSystem.DeleteFile(strParamFile, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+            FileIO.FileSystem.DeleteFile(strParamFile, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
 200:
             Err.Clear()
 210:

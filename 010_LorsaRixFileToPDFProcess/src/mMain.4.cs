@@ -156,7 +156,7 @@ namespace LorsaRix.FileToPDFProcess
                         {
                             if (blnDeleteTempFile == true)
                             {
-                                My.MyProject.Computer.FileSystem.DeleteFile(strOutputPDFFile, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently);
+                                Microsoft.VisualBasic.FileIO.FileSystem.DeleteFile(strOutputPDFFile, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently);
                             }
                         }
                         catch (Exception)

@@ -156,6 +156,7 @@ namespace CSharpTests
             string strText = Pdf.Text(strPdf, "open-memo");
             Assert.Contains("MEMO BODY TEXT", strText);
             Assert.Contains("DRAFT COPY", strText);
+            Assert.False(File.Exists(strPdf + ".tmp"));
         }
 
         [Fact]

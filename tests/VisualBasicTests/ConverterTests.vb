@@ -127,6 +127,8 @@ Public Class ConverterTests
         Assert.Contains("EMLHTMLBODY", Pdf.Text(strFolder & "/Out/Quarterly report.pdf"))
         Assert.Contains("EML ATTACHMENT TEXT", Pdf.Text(strFolder & "/Out/Quarterly report.pdf"))
         Assert.StartsWith("DOC_GENERATED|", objRun.Messages.Single())
+        ' The command is read once: the file is gone.
+        Assert.False(File.Exists(fncClearEndSlash(GetWindowsTempEpoFolder()).Replace("\", "/") & "/parameters.txt"))
     End Sub
 
     <Fact>

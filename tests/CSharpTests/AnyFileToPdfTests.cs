@@ -99,12 +99,12 @@ namespace CSharpTests
             Assert.Contains(lstWindows, w => w.StartsWith("frmNag|") && w.Contains("The trial ends in 14 days."));
             Assert.Contains(lstWindows, w => w.StartsWith("fMain|") && w.Contains("FREE EDITION"));
 
-            // The trial over: the nag offers Exit, and the program ends. (Under Mono the exit closes the window while
-            // it is still loading, so its layout, not built yet, cannot be saved: an error report, closed here.)
+            // The trial over: the nag offers Exit, and the program ends, with no error report.
             SetValue(Registry.CurrentUser, TRIAL, "TrialStart", DateTime.Today.AddDays(-14).ToString("yyyy-MM-dd"));
             lstWindows = RunProgram(new[] { "frmNag|click=Exit", "frmErrorReport|click=Close" }, out intExit);
             Assert.Equal(0, intExit);
             Assert.Contains(lstWindows, w => w.StartsWith("frmNag|") && w.Contains("is over"));
+            Assert.DoesNotContain(lstWindows, w => w.StartsWith("frmErrorReport|"));
 
             // A 32-bit Office beside this 64-bit process: the setup message, and no window.
             lstWindows = RunProgram(null, out intExit, OfficeRegistry("x86"));
@@ -203,7 +203,7 @@ namespace CSharpTests
                 "fSettings|tabMain=Exemptions|txtNewExtension=.log|click=cmdAddNewExtension",
                 "fSettings|tabMain=Watermark|click=cbNewWatermark", "New Profile|Profile1=" + strProfile + "|click=OK", "frmWatermark|tbTexts=SECRET STAMP|click=cmdSave",
                 "fSettings|tabMain=Security|click=cbNewSecurity", "New Profile|Profile1=" + strProfile + "|click=OK", "frmSecurity|chkRequireOpenPassword=true|tbOpenPassword=open123|click=cmdSave",
-                "fSettings|tabMain=PDF Options|chkAddPageNumber=true", "fSettings|tabMain=Others|optMsgOnePDF=true|click=cmdSave", "fMain|close=" }, out intExit);
+                "fSettings|tabMain=PDF Options|chkAddPageNumber=true", "fSettings|tabMain=Others|optMsgOnePDF=true|optZipOnePDF=true|click=cmdSave", "fMain|close=" }, out intExit);
             Assert.Contains(".log", FileToPdfConverterTests.Setting("Extensions"));
             Assert.Equal("-1", FileToPdfConverterTests.Setting("intAddPageNumber"));
             Assert.Equal("1", FileToPdfConverterTests.Setting("intMSGChoice"));
@@ -215,6 +215,18 @@ namespace CSharpTests
                 "fSaveFilesAsPdf|tbDestinationFolder=" + strOut + "|cboTemplatesWatermark1=" + strProfile + "|cboTemplatesSecurity1=" + strProfile + "|click=cmdConvert");
             Assert.True(Pdf.NeedsPassword(Path.Combine(strOut, "secret.pdf"), "open123"));
             Assert.Contains("SECRET STAMP", Pdf.Text(Path.Combine(strOut, "secret.pdf"), "open123"));
+            // A zip of two files, listed with another file, becomes one PDF named after it.
+            using (ZipArchive objZip = ZipFile.Open(Path.Combine(strFolder, "pack.zip"), ZipArchiveMode.Create))
+            {
+                objZip.CreateEntryFromFile(Path.Combine(strFolder, "secret.txt"), "one.txt");
+                using (var objWriter = new StreamWriter(objZip.CreateEntry("two.txt").Open()))
+                    objWriter.Write("SECOND ZIPPED TEXT");
+            }
+            strOut = Files.NewFolder();
+            Run(strFolder, new[] { "secret.txt", "pack.zip" }, "fMain|click=cmdSaveAsPdf", "fSaveFilesAsPdf|tbDestinationFolder=" + strOut + "|click=cmdConvert");
+            string strZipped = Pdf.Text(Path.Combine(strOut, "pack.pdf"), "open123");
+            Assert.Contains("SECRET CONTENT", strZipped);
+            Assert.Contains("SECOND ZIPPED TEXT", strZipped);
 
             // The watermark profile edited, then both profiles deleted with the exemption.
             RunProgram(new[] { "frmNag|click=Continue", "fMain|click=cmdSettings",
@@ -233,15 +245,23 @@ namespace CSharpTests
         [Fact]
         public void TheHelpMenuOpensAboutAndLicenceAndTheLayoutIsKept()
         {
-            NewFolder();
+            string strFolder = NewFolder("aa.txt", "bbbbbb.txt");
+            Directory.CreateDirectory(Path.Combine(strFolder, "more"));
+            File.WriteAllText(Path.Combine(strFolder, "more", "cccccccccccc.txt"), "CCCCCCCCCCCC CONTENT");
             string strUI = @"Software\LorsaRix\FPW\UI";
             foreach (string[] arrValue in new[] { new[] { "Form_Width", "900" }, new[] { "Form_Height", "600" }, new[] { "Col_Type", "123" }, new[] { "SortingColumnName", "Col_Size" }, new[] { "SortingColumnOrder", "< " } })
                 SetValue(Registry.CurrentUser, strUI, arrValue[0], arrValue[1]);
             int intExit;
             List<string> lstWindows = RunProgram(new[] { "frmNag|click=Continue", "fMain|click=AboutToolStripMenuItem", "frmAbout|close=",
-                "fMain|click=LicenseInformationToolStripMenuItem", "frmRegistration|close=", "fMain|close=" }, out intExit);
+                "fMain|click=LicenseInformationToolStripMenuItem", "frmRegistration|close=",
+                "fMain|click=cmdAddFiles", "DialogForm|fileNameComboBox=\"" + Path.Combine(strFolder, "aa.txt") + "\" \"" + Path.Combine(strFolder, "bbbbbb.txt") + "\"|click=Open",
+                "fMain|log=|click=cmdAddFolders", "Browse For Folder|selectedPath=" + Path.Combine(strFolder, "more") + "|click=OK", "fMain|log=", "fMain|close=" }, out intExit);
             Assert.Contains(lstWindows, w => w.StartsWith("frmAbout|") && w.Contains("Trial version: 14 days left"));
             Assert.Contains(lstWindows, w => w.StartsWith("frmRegistration|Register lorsaRix AnyFileToPdf|"));
+            // Files added by name or by folder fall into the kept order, largest first.
+            string[] arrLists = lstWindows.Where(w => w.StartsWith("fMain|") && w.Contains("; ")).ToArray();
+            Assert.Matches("bbbbbb\\.txt; .* / aa\\.txt; ", arrLists[0]);
+            Assert.Matches("cccccccccccc\\.txt; .* / bbbbbb\\.txt; .* / aa\\.txt; ", arrLists[1]);
             // The window's size, columns and sort, restored at the start, are saved again as they were.
             foreach (string[] arrValue in new[] { new[] { "Form_Width", "900" }, new[] { "Form_Height", "600" }, new[] { "Col_Type", "123" }, new[] { "SortingColumnName", "Col_Size" }, new[] { "SortingColumnOrder", "< " } })
                 Assert.Equal(arrValue[1], FileToPdfConverterTests.Setting(arrValue[0], strUI));

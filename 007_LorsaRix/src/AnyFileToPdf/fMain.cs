@@ -1163,7 +1163,7 @@ namespace LorsaRix.AnyFileToPdf
                         ListView listView = this.lvFiles;
                         // Reapplies the remembered sort column so rows added in this batch fall
                         // into the current order.
-                        mListViewFunctions.lvwBooks_ColumnClick(ref listView, ref this.m_SortingColumn, this.m_SortingColumn.Index);
+                        listView.Sort();
                         // Assigning back runs the property setter, which unhooks and rehooks the
                         // same handlers on the same instance, so events still fire once.
                         this.lvFiles = listView;
@@ -1225,7 +1225,7 @@ namespace LorsaRix.AnyFileToPdf
 						if (this.m_SortingColumn != null)
 						{
 							ListView listView = this.lvFiles;
-							mListViewFunctions.lvwBooks_ColumnClick(ref listView, ref this.m_SortingColumn, this.m_SortingColumn.Index);
+							listView.Sort();
 							this.lvFiles = listView;
 						}
 						this.lblPSTsOpened.Text = "Files in List : " + Conversions.ToString(this.lvFiles.Items.Count);
@@ -1535,6 +1535,8 @@ namespace LorsaRix.AnyFileToPdf
                     // below still executes.
                     if (!licensingLibrary.CheckLicense())
                     {
+                        // The window closes before its layout is built, so there is none to save.
+                        base.FormClosing -= this.fMain_FormClosing;
                         Application.Exit();
                     }
                     if (licensingLibrary.LicensedUser)

@@ -961,7 +961,7 @@ namespace LorsaRix.AnyFileToPdf
                                 }
 
                                 TotalAttachmentFileNames = "";
-                                AttachmentNames = FolderToPDF(ref BackgroundWorker1, ref e, lbl, FileInfoObj.AttachmentsFolder, blnOnePdfForAttachments, ref DestinationFolderPath, OutputFileName, blnZipFile, false, false, TotalAttachmentFileNames, "");
+                                AttachmentNames = FolderToPDF(ref BackgroundWorker1, ref e, lbl, FileInfoObj.AttachmentsFolder, blnOnePdfForAttachments, ref DestinationFolderPath, blnZipFile ? FileInfoObj.OutputFile : OutputFileName, blnZipFile, false, false, TotalAttachmentFileNames, "");
                                 // The destination folders are collected only when attachments
                                 // produced separate PDFs.
                                 if (!blnOnePdfForAttachments)

@@ -78,7 +78,7 @@ namespace CSharpTests
             // Two extensions (in capitals) are checked by the service itself, not by the watcher.
             string[] arrRows = { arrFolders[0] + "\tTXT,html\t" + strOut + "\t-1", arrFolders[1] + "\t\t" + strOut + "\t0", strMissing + "\t\t" + strOut + "\t-1" };
             WatchedFolders(arrRows);
-            Task<List<string>> objRun = Start("frmErrorReport|click=Close");
+            Task<List<string>> objRun = Start("frmErrorReport|click=Close", "frmSilentClient|icons=");
             try
             {
                 foreach (string strName in new[] { "memo.txt", "~$memo.txt", "data.xyz" }) File.WriteAllText(Path.Combine(arrFolders[0], strName), "MEMO TEXT");
@@ -102,7 +102,9 @@ namespace CSharpTests
                 Stop(objRun);
             }
             List<string> lstWindows = objRun.Result;
-            Assert.Contains("Version 1.0.0.0", lstWindows.Single(w => w.StartsWith("frmSilentClient|")));
+            Assert.Contains("Version 1.0.0.0", lstWindows.First(w => w.StartsWith("frmSilentClient|")));
+            // The tray icon, which holds the service's menu, is shown with its icon.
+            Assert.Contains(lstWindows, w => w.StartsWith("frmSilentClient|") && w.EndsWith("|LorsaRix PDF Automation Service; visible; icon 16x16"));
             Assert.Contains("Folder: " + strMissing, lstWindows.Single(w => w.StartsWith("frmErrorReport|")));
             Assert.Contains("MessageBoxForm|LorsaRix PDF Automation Service|Your PDF is ready", lstWindows);
             Assert.Equal(new[] { "late.pdf", "memo.pdf" }, Directory.GetFiles(strOut).Select(Path.GetFileName).OrderBy(n => n));

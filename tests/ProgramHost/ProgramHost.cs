@@ -21,7 +21,8 @@
 //                       "log=" logs the window again with the rows of its list views ("type|caption|rows",
 //                       a row's columns joined by "; "); a step "column.name=n" clicks the header of the
 //                       named list view's column n (from 0); a step "copy=file;folder" copies the file into
-//                       the folder (as mail arriving in a mail folder of the Outlook stand-in).
+//                       the folder (as mail arriving in a mail folder of the Outlook stand-in); a step
+//                       "icons=" logs the window's notify icons ("type|caption|text; visible; icon WxH").
 //                       A window no line matches is left to the program, except a message box,
 //                       which is closed with its default button.
 using System;
@@ -123,6 +124,14 @@ internal static class ProgramHost
                 IEnumerable<string> rows = All(form).OfType<ListView>().SelectMany(view => view.Items.Cast<ListViewItem>())
                     .Select(item => string.Join("; ", item.SubItems.Cast<ListViewItem.ListViewSubItem>().Select(sub => sub.Text)));
                 File.AppendAllText(log, form.GetType().Name + "|" + form.Text + "|" + string.Join(" / ", rows) + Environment.NewLine);
+                continue;
+            }
+            if (name == "icons")
+            {
+                IEnumerable<string> icons = form.GetType().GetFields(BindingFlags.Instance | BindingFlags.Public | BindingFlags.NonPublic)
+                    .Where(field => field.FieldType == typeof(NotifyIcon)).Select(field => (NotifyIcon)field.GetValue(form)).Where(icon => icon != null)
+                    .Select(icon => icon.Text + "; " + (icon.Visible ? "visible" : "hidden") + "; " + (icon.Icon == null ? "no icon" : "icon " + icon.Icon.Width + "x" + icon.Icon.Height));
+                File.AppendAllText(log, form.GetType().Name + "|" + form.Text + "|" + string.Join(" / ", icons) + Environment.NewLine);
                 continue;
             }
             if (name == "copy")

@@ -45,34 +45,33 @@ namespace TestHelpers
         /// <summary>The names of the files embedded in the PDF (its EmbeddedFiles name tree).</summary>
         public static System.Collections.Generic.List<string> EmbeddedFiles(string path)
         {
-            var reader = new PdfReader(path);
-            try
-            {
-                var names = new System.Collections.Generic.List<string>();
-                PdfDictionary tree = reader.Catalog.GetAsDict(PdfName.Names)?.GetAsDict(PdfName.Embeddedfiles);
-                if (tree == null) return names;
-                foreach (PdfObject entry in PdfNameTree.ReadTree(tree).Values)
-                {
-                    var spec = (PdfDictionary)PdfReader.GetPdfObject(entry);
-                    names.Add((spec.GetAsString(PdfName.Uf) ?? spec.GetAsString(PdfName.F)).ToUnicodeString());
-                }
-                return names;
-            }
-            finally { reader.Close(); }
+            var names = new System.Collections.Generic.List<string>();
+            ForEachEmbedded(path, (name, spec) => names.Add(name));
+            return names;
         }
 
         /// <summary>Writes the file embedded in the PDF under that name to target.</summary>
         public static void SaveEmbedded(string path, string name, string target)
         {
+            ForEachEmbedded(path, (entryName, spec) =>
+            {
+                if (entryName == name)
+                    System.IO.File.WriteAllBytes(target, PdfReader.GetStreamBytes((PrStream)PdfReader.GetPdfObject(spec.GetAsDict(new PdfName("EF")).Get(PdfName.F))));
+            });
+        }
+
+        /// <summary>Visits each file specification of the PDF's EmbeddedFiles name tree with its file name.</summary>
+        private static void ForEachEmbedded(string path, System.Action<string, PdfDictionary> visit)
+        {
             var reader = new PdfReader(path);
             try
             {
-                PdfDictionary tree = reader.Catalog.GetAsDict(PdfName.Names).GetAsDict(PdfName.Embeddedfiles);
+                PdfDictionary tree = reader.Catalog.GetAsDict(PdfName.Names)?.GetAsDict(PdfName.Embeddedfiles);
+                if (tree == null) return;
                 foreach (PdfObject entry in PdfNameTree.ReadTree(tree).Values)
                 {
                     var spec = (PdfDictionary)PdfReader.GetPdfObject(entry);
-                    if ((spec.GetAsString(PdfName.Uf) ?? spec.GetAsString(PdfName.F)).ToUnicodeString() == name)
-                        System.IO.File.WriteAllBytes(target, PdfReader.GetStreamBytes((PrStream)PdfReader.GetPdfObject(spec.GetAsDict(new PdfName("EF")).Get(PdfName.F))));
+                    visit((spec.GetAsString(PdfName.Uf) ?? spec.GetAsString(PdfName.F)).ToUnicodeString(), spec);
                 }
             }
             finally { reader.Close(); }

@@ -231,8 +231,18 @@ namespace CSharpTests
             // The watermark profile edited, then both profiles deleted with the exemption.
             RunProgram(new[] { "frmNag|click=Continue", "fMain|click=cmdSettings",
                 "fSettings|tabMain=Watermark|lbTemplatesWatermark=" + strProfile + "|click=cbEditWatermark", "frmWatermark|tbTexts=EDITED STAMP|click=cmdSave",
-                "fSettings|click=cmdSave", "fMain|close=" }, out intExit);
+                "fSettings|tabMain=Others|optZipPortfolio=true|click=cmdSave", "fMain|close=" }, out intExit);
             Assert.Contains("EDITED STAMP", File.ReadAllText(strTemplates + strProfile + ".wprofile"));
+            // With zips as a portfolio, the zip alone and beside another file becomes a cover note holding its files, finished as the others.
+            foreach (string[] arrFiles in new[] { new[] { "pack.zip" }, new[] { "secret.txt", "pack.zip" } })
+            {
+                strOut = Files.NewFolder();
+                Run(strFolder, arrFiles, "fMain|click=cmdSaveAsPdf", "fSaveFilesAsPdf|tbDestinationFolder=" + strOut + "|click=cmdConvert");
+                Assert.Equal(arrFiles.Select(f => Path.ChangeExtension(f, ".pdf")).OrderBy(n => n, StringComparer.Ordinal), Names(strOut));
+                Assert.Equal(new[] { "one.txt", "two.txt" }, Pdf.EmbeddedFiles(Path.Combine(strOut, "pack.pdf"), "open123").OrderBy(n => n, StringComparer.Ordinal));
+                Assert.Contains("Page 1 of", Pdf.Text(Path.Combine(strOut, "pack.pdf"), "open123"));
+                Assert.Contains("EDITED STAMP", Pdf.Text(Path.Combine(strOut, "pack.pdf"), "open123"));
+            }
             RunProgram(new[] { "frmNag|click=Continue", "fMain|click=cmdSettings",
                 "fSettings|tabMain=Watermark|lbTemplatesWatermark=" + strProfile + "|click=cbRemoveWatermark",
                 "fSettings|tabMain=Security|lbTemplatesSecurity=" + strProfile + "|click=cbRemoveSecurity",

@@ -42,11 +42,11 @@ namespace TestHelpers
             }
         }
 
-        /// <summary>The names of the files embedded in the PDF (its EmbeddedFiles name tree).</summary>
-        public static System.Collections.Generic.List<string> EmbeddedFiles(string path)
+        /// <summary>The names of the files embedded in the PDF (its EmbeddedFiles name tree), opened with the password if one is given.</summary>
+        public static System.Collections.Generic.List<string> EmbeddedFiles(string path, string password = null)
         {
             var names = new System.Collections.Generic.List<string>();
-            ForEachEmbedded(path, (name, spec) => names.Add(name));
+            ForEachEmbedded(path, (name, spec) => names.Add(name), password);
             return names;
         }
 
@@ -61,9 +61,9 @@ namespace TestHelpers
         }
 
         /// <summary>Visits each file specification of the PDF's EmbeddedFiles name tree with its file name.</summary>
-        private static void ForEachEmbedded(string path, System.Action<string, PdfDictionary> visit)
+        private static void ForEachEmbedded(string path, System.Action<string, PdfDictionary> visit, string password = null)
         {
-            var reader = new PdfReader(path);
+            var reader = password == null ? new PdfReader(path) : new PdfReader(path, System.Text.Encoding.ASCII.GetBytes(password));
             try
             {
                 PdfDictionary tree = reader.Catalog.GetAsDict(PdfName.Names)?.GetAsDict(PdfName.Embeddedfiles);

@@ -685,6 +685,11 @@ namespace LorsaRix.AnyFileToPdf
                             // In portfolio mode every extracted file except the body is embedded.
                             // GetAttachmentsInfo returns a boxed string[], or null if it failed.
                             arrFileNames = (string[])GetAttachmentsInfo(FileInfoObj.AttachmentsFolder, ref intAttachmentCount, SourceFileName);
+                            // A ZIP has no page of its own, so it gets a cover note to embed into.
+                            if (blnZipFile)
+                            {
+                                LorsaRix.AnyFileToPdfHelper.mPdfMerger.WriteCoverNotePdfPortfolio(OutputFileName, SourceFileName, arrFileNames);
+                            }
                             if (arrFileNames.Count() > 0)
                             {
                                 LorsaRix.AnyFileToPdfHelper.mPdfMerger.EmbedAttachmentToExistingPdfFile(OutputFileName, arrFileNames, "", 1, "");
@@ -985,6 +990,8 @@ namespace LorsaRix.AnyFileToPdf
                                 arrFileNames = (string[])GetAttachmentsInfo(FileInfoObj.AttachmentsFolder, ref intAttachmentCount, SourceFileName);
                                 if (blnZipFile)
                                 {
+                                    // OutputFileName was cleared for the ZIP above; its cover note is its own output.
+                                    OutputFileName = FileInfoObj.OutputFile;
                                     LorsaRix.AnyFileToPdfHelper.mPdfMerger.WriteCoverNotePdfPortfolio(OutputFileName, SourceFileName, arrFileNames);
                                 }
                                 if (arrFileNames.Count() > 0)

@@ -240,8 +240,9 @@ namespace CSharpTests
                 Run(strFolder, arrFiles, "fMain|click=cmdSaveAsPdf", "fSaveFilesAsPdf|tbDestinationFolder=" + strOut + "|click=cmdConvert");
                 Assert.Equal(arrFiles.Select(f => Path.ChangeExtension(f, ".pdf")).OrderBy(n => n, StringComparer.Ordinal), Names(strOut));
                 Assert.Equal(new[] { "one.txt", "two.txt" }, Pdf.EmbeddedFiles(Path.Combine(strOut, "pack.pdf"), "open123").OrderBy(n => n, StringComparer.Ordinal));
-                Assert.Contains("Page 1 of", Pdf.Text(Path.Combine(strOut, "pack.pdf"), "open123"));
-                Assert.Contains("EDITED STAMP", Pdf.Text(Path.Combine(strOut, "pack.pdf"), "open123"));
+                string strPortfolio = Pdf.Text(Path.Combine(strOut, "pack.pdf"), "open123");
+                Assert.Contains("Page 1 of", strPortfolio);
+                Assert.Contains("EDITED STAMP", strPortfolio);
             }
             RunProgram(new[] { "frmNag|click=Continue", "fMain|click=cmdSettings",
                 "fSettings|tabMain=Watermark|lbTemplatesWatermark=" + strProfile + "|click=cbRemoveWatermark",

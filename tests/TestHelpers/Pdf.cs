@@ -63,7 +63,7 @@ namespace TestHelpers
         /// <summary>Visits each file specification of the PDF's EmbeddedFiles name tree with its file name.</summary>
         private static void ForEachEmbedded(string path, System.Action<string, PdfDictionary> visit, string password = null)
         {
-            var reader = password == null ? new PdfReader(path) : new PdfReader(path, System.Text.Encoding.ASCII.GetBytes(password));
+            var reader = Open(path, password);
             try
             {
                 PdfDictionary tree = reader.Catalog.GetAsDict(PdfName.Names)?.GetAsDict(PdfName.Embeddedfiles);
@@ -112,9 +112,15 @@ namespace TestHelpers
             finally { reader.Close(); }
         }
 
+        /// <summary>Opens the PDF, with the password if one is given.</summary>
+        private static PdfReader Open(string path, string password)
+        {
+            return password == null ? new PdfReader(path) : new PdfReader(path, System.Text.Encoding.ASCII.GetBytes(password));
+        }
+
         public static string Text(string path, string password = null)
         {
-            var reader = password == null ? new PdfReader(path) : new PdfReader(path, System.Text.Encoding.ASCII.GetBytes(password));
+            var reader = Open(path, password);
             try
             {
                 var text = new StringBuilder();

@@ -14,14 +14,18 @@ Public Class PipeServer
 
     ''' <summary>
     ''' The listener loop of the background thread, until stopPipeServer. A failed pipe is opened
-    ''' again after a second.
+    ''' again after a second. Each connection is read while the next instance already listens, so
+    ''' that a message sent right after another is not lost between the two.
     ''' </summary>
     Public Shared Sub createPipeServer()
+        Dim objNextServer As NamedPipeServerStream = Nothing
         blnStop = False
         Do While Not blnStop
             Try
-                Using objPipeServer As New NamedPipeServerStream(pipeName, PipeDirection.In)
+                Using objPipeServer As NamedPipeServerStream = If(objNextServer, New NamedPipeServerStream(pipeName, PipeDirection.In, NamedPipeServerStream.MaxAllowedServerInstances))
+                    objNextServer = Nothing
                     objPipeServer.WaitForConnection()
+                    objNextServer = New NamedPipeServerStream(pipeName, PipeDirection.In, NamedPipeServerStream.MaxAllowedServerInstances)
                     Using objReader As New StreamReader(objPipeServer)
                         Dim strMessage As String = objReader.ReadLine()
                         Do While strMessage IsNot Nothing And Not blnStop
@@ -35,6 +39,7 @@ Public Class PipeServer
                 If Not blnStop Then Threading.Thread.Sleep(1000)
             End Try
         Loop
+        If objNextServer IsNot Nothing Then objNextServer.Dispose()
     End Sub
 
     ''' <summary>

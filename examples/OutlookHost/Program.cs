@@ -100,12 +100,9 @@ internal static class Program
         explorer.Activate();
         List<string> controls = Controls(addin).Select(c => "control|" + c.Key + "|" + c.Value.Visible + "|" + c.Value.Caption).ToList();
 
-        foreach (string reply in replies)
-        {
-            var sender = new Thread(() => PeldeNor.EmailToPDFHelper.mInterProcess.subSendMessage(reply));
-            sender.Start();
-            PumpUntil(() => !sender.IsAlive, deadline);
-        }
+        var sender = new Thread(() => replies.ForEach(PeldeNor.EmailToPDFHelper.mInterProcess.subSendMessage));
+        sender.Start();
+        PumpUntil(() => !sender.IsAlive, deadline);
 
         if (attachments.Count > 0)
         {

@@ -1855,10 +1855,10 @@ namespace LorsaRix.AnyFileToPdf
 				string key = "";
                 // Cleared first so each run holds only what is in the list at that moment.
                 mGlobal.PDFParameters.dicFiles.Clear();
-				// Rows are visited in display order. Name, the full path, is the key, with Tag as
+				// Checked rows are visited in display order. Name, the full path, is the key, with Tag as
 				// the fallback for a row without a name. A path already queued is skipped, so the
 				// first row wins.
-				IEnumerator enumerator = this.lvFiles.Items.GetEnumerator();
+				IEnumerator enumerator = this.lvFiles.CheckedItems.GetEnumerator();
 				while (enumerator.MoveNext())
 				{
 					lvw = (ListViewItem)enumerator.Current;

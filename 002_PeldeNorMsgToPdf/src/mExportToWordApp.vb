@@ -608,7 +608,7 @@ L1:
 
 50:     strHTMLContent = "<html>"
 60:     strHTMLContent = strHTMLContent & vbCrLf & "<head>"
-70:     strHTMLContent = strHTMLContent & vbCrLf & "<meta http-equiv=""Content-Type"" content=""text/html; charset=windows-1252"">"
+70:     strHTMLContent = strHTMLContent & vbCrLf & "<meta http-equiv=""Content-Type"" content=""text/html; charset=utf-8"">"
 80:     strHTMLContent = strHTMLContent & vbCrLf & "<title>Image</title>"
 90:     strHTMLContent = strHTMLContent & vbCrLf & "</head>"
 100:    strHTMLContent = strHTMLContent & vbCrLf & "<body>"

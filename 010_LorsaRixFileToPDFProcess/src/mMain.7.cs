@@ -115,7 +115,7 @@ public partial class mMain
                 // early.
                 strContent = "<html>" +
                              "\r\n<head>" + "\r\n" +
-                             "<meta http-equiv=\"Content-Type\" content=\"text/html; charset=windows-1252\">" +
+                             "<meta http-equiv=\"Content-Type\" content=\"text/html; charset=utf-8\">" +
                              "\r\n" + "<title>Image</title>" +
                              "\r\n" + "</head>" +
                              "\r\n" + "<body>" +
@@ -129,7 +129,7 @@ public partial class mMain
             {
                 strContent = "<html>" +
                              "\r\n<head>" + "\r\n" +
-                             "<meta http-equiv=\"Content-Type\" content=\"text/html; charset=windows-1252\">" +
+                             "<meta http-equiv=\"Content-Type\" content=\"text/html; charset=utf-8\">" +
                              "\r\n" + "<title>Image</title>" +
                              "\r\n" + "</head>" +
                              "\r\n" + "<body>" +

@@ -78,7 +78,7 @@ namespace LorsaRix.AnyFileToPdf
 				string strTempFilePath = mFileHandling.fncClearEndSlash(mFileHandling.GetWindowsTempFolder()) + "\\" + mFileHandling.GenerateGUID() + ".htm";
                 string strFileContent = "<html>";
                 strFileContent += "\r\n<head>";
-                strFileContent += "\r\n<meta http-equiv=\"Content-Type\" content=\"text/html; charset=windows-1252\">";
+                strFileContent += "\r\n<meta http-equiv=\"Content-Type\" content=\"text/html; charset=utf-8\">";
                 strFileContent += "\r\n<title>Image</title>";
                 strFileContent += "\r\n</head>";
                 strFileContent += "\r\n<body>";
@@ -97,8 +97,8 @@ namespace LorsaRix.AnyFileToPdf
                 strFileContent += "\r\n</body>";
                 strFileContent += "\r\n</html>";
 
-                // Written with the system default encoding, which the windows-1252 meta declares.
-                MyProject.Computer.FileSystem.WriteAllText(strTempFilePath, strFileContent, false);
+                // Written as UTF-8, which the utf-8 meta declares.
+                MyProject.Computer.FileSystem.WriteAllText(strTempFilePath, strFileContent, false, System.Text.Encoding.UTF8);
 				if (Operators.CompareString(strTempFilePath, "", false) != 0)
 				{
 					if (MyProject.Computer.FileSystem.FileExists(strTempFilePath))

@@ -555,7 +555,7 @@ namespace LorsaRix.AnyFileToPdf
                     if (blnZipFile)
                     {
                         // If Zip File is the only attachment
-                        if (LorsaRix.AnyFileToPdfHelper.mGlobal.PDFParameters.PDFExportMode == mGlobal.enPDFExportMode.enSinglePDFFile)
+                        if (LorsaRix.AnyFileToPdfHelper.mGlobal.PDFParameters.PDFExportMode == mGlobal.enPDFExportMode.enSinglePDFFile || LorsaRix.AnyFileToPdfHelper.mGlobal.objGlobalSettings.intZIPChoice == 1)
                         {
                             blnZipVUserChoiceForPDFMerge = true;
                         }
@@ -1602,7 +1602,7 @@ namespace LorsaRix.AnyFileToPdf
 
                 if (Conversions.ToDouble(Tag.Count()) > 2)
                 {
-                    fncRet = (Tag[2]);
+                    fncRet = (Tag[1]);
                 } // End If
             }
             catch (Exception ex)

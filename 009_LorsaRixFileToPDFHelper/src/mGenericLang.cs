@@ -12,13 +12,13 @@ namespace LorsaRix.FileToPDFHelper
 		private static string strLanguage;
 
 		[DllImport("kernel32", EntryPoint = "GetLocaleInfoA", ExactSpelling = true, CharSet = CharSet.Ansi, SetLastError = true)]
-		public static extern long GetLocaleInfo(long Locale, long LCType, [MarshalAs(UnmanagedType.VBByRefStr)] ref string lpLCData, long cchData);
+		public static extern int GetLocaleInfo(int Locale, int LCType, [MarshalAs(UnmanagedType.VBByRefStr)] ref string lpLCData, int cchData);
 		public const int LOCALE_USER_DEFAULT = 0x400;
 		public const int LOCALE_SENGLANGUAGE = 0x1001;
 		public const long LOCALE_ILANGUAGE = 1;
 		public const long LOCALE_IDEFAULTLANGUAGE = 9;
 		[DllImport("kernel32.dll", EntryPoint = "GetSystemDefaultLCID", ExactSpelling = true, CharSet = CharSet.Ansi, SetLastError = true)]
-		public static extern long GetSystemDefaultLCID();
+		public static extern int GetSystemDefaultLCID();
 		
 		public static int intLangIndex;
 		/// <summary>

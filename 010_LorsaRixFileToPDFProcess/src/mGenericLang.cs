@@ -22,10 +22,10 @@ namespace LorsaRix.FileToPDFProcess
         public const long LOCALE_IDEFAULTLANGUAGE = 9L;
 
         [DllImport("kernel32", EntryPoint = "GetLocaleInfoA", ExactSpelling = true, CharSet = CharSet.Ansi, SetLastError = true)]
-		public static extern long GetLocaleInfo(long Locale, long LCType, [MarshalAs(UnmanagedType.VBByRefStr)] ref string lpLCData, long cchData);
+		public static extern int GetLocaleInfo(int Locale, int LCType, [MarshalAs(UnmanagedType.VBByRefStr)] ref string lpLCData, int cchData);
 
         [DllImport("kernel32", EntryPoint = "GetSystemDefaultLCID", ExactSpelling = true, CharSet = CharSet.Ansi, SetLastError = true)]
-		public static extern long GetSystemDefaultLCID();
+		public static extern int GetSystemDefaultLCID();
 		public static int intLangIndex;
 		public static void InitializeLanguagePhrases()
 		{

@@ -515,7 +515,7 @@ namespace LorsaRix.FileToPDFProcess {
             // optLIGHT_GRAY
             // 
             this.optLIGHT_GRAY.Appearance = System.Windows.Forms.Appearance.Button;
-            this.optLIGHT_GRAY.BackColor = System.Drawing.Color.LightGreen;
+            this.optLIGHT_GRAY.BackColor = System.Drawing.Color.LightGray;
             this.optLIGHT_GRAY.Location = new System.Drawing.Point(181, 2);
             this.optLIGHT_GRAY.Margin = new System.Windows.Forms.Padding(1, 2, 0, 0);
             this.optLIGHT_GRAY.Name = "optLIGHT_GRAY";

@@ -224,6 +224,12 @@ namespace LorsaRix.FileToPDFProcess
                     // actually written.
                     TemplateNameToEdit = Strings.Trim(tbTemplateName.Text);
                     strTemplateFile = mPDFMerger.fncClearEndSlash(mGlobal.GetTemplatesFolder()) + @"\" + TemplateNameToEdit + ".wprofile";
+                    if (!CanConvertValues())
+                    {
+                        lblWarning.Text = "Enter numeric size, angle and opacity values to continue!";
+                        return;
+                    }
+
                     // An existing profile of the same name is replaced. A failed delete is ignored
                     // and the save below still runs.
                     if (MyProject.Computer.FileSystem.FileExists(strTemplateFile))
@@ -551,6 +557,9 @@ namespace LorsaRix.FileToPDFProcess
                     optCustom.Checked = true;
                 }
 
+                // Put the stored angle back after the radio handlers may have overwritten it.
+                cboAngle.Text = Conversions.ToString(PDFWatermark.watermarkRotation);
+
                 // A new profile in settings mode overwrites whatever was loaded with the built-in
                 // defaults.
                 if (blnSettingsMode)
@@ -732,6 +741,29 @@ namespace LorsaRix.FileToPDFProcess
         private void cmdExit_Click(object sender, EventArgs e)
         {
             DialogResult = DialogResult.Cancel;
+        }
+
+        private bool CanConvertValues()
+        {
+            try
+            {
+                Conversions.ToSingle(cboSize.Text);
+                Conversions.ToSingle(cboAngle.Text);
+                if (optText.Checked)
+                {
+                    Conversions.ToSingle(cboOpacity.Text);
+                }
+                else if (optImage.Checked)
+                {
+                    Conversions.ToSingle(cboOpacityImage.Text);
+                }
+
+                return true;
+            }
+            catch
+            {
+                return false;
+            }
         }
 
         /// <summary>
@@ -1003,6 +1035,12 @@ namespace LorsaRix.FileToPDFProcess
                 // written and no message is shown.
                 if (MyProject.Computer.FileSystem.FileExists(strTemplateFile))
                 {
+                    if (!CanConvertValues())
+                    {
+                        lblWarning.Text = "Enter numeric size, angle and opacity values to continue!";
+                        return;
+                    }
+
                     try
                     {
                         MyProject.Computer.FileSystem.DeleteFile(strTemplateFile);

@@ -76,7 +76,9 @@ namespace LorsaRix.FileToPDFProcess
 							iTextSharp.text.Rectangle paperSize = mSupportingFunctions.GetImageSize(intPaperSize);
 							// ScaleImage returns null on failure, so bitmap may be null here; the
 							// empty catch below then leaves the width and height unchanged.
+							Bitmap originalBitmap = bitmap;
 							bitmap = (Bitmap)ScaleImage(bitmap, checked((int)Math.Round((double)paperSize.Height)), checked((int)Math.Round((double)paperSize.Width)));
+							originalBitmap.Dispose();
 						}
 						catch (Exception)
 						{
@@ -97,7 +99,12 @@ namespace LorsaRix.FileToPDFProcess
 						try
 						{
 							iTextSharp.text.Rectangle maxSize = new iTextSharp.text.Rectangle(mWordAutomation.CONST_POINTS_MAX_WIDTH, mWordAutomation.CONST_POINTS_MAX_HEIGHT);
+							Bitmap unscaledBitmap = bitmap;
 							bitmap = (Bitmap)ScaleImage(bitmap, checked((int)Math.Round((double)maxSize.Height)), checked((int)Math.Round((double)maxSize.Width)));
+							if (unscaledBitmap != null)
+							{
+								unscaledBitmap.Dispose();
+							}
 							bestFitWidth = bitmap.Width;
 							bestFitHeight = bitmap.Height;
 						}

@@ -69,8 +69,7 @@ namespace LorsaRix.FileToPDFProcess
                     // the mode to one combined PDF.
                     FileToPDFHelper.mMain.PDFParameters.PDFExportMode = (FileToPDFHelper.mGlobal.enPDFExportMode)(FileToPDFHelper.mGlobal.enPDFExportMode.PDFEachFileZip);
 
-                    // count is never changed here, so the "count > 0" tests below are always false
-                    // in this method.
+                    // count receives the number of attachments an MSG/EML extraction writes.
                     int count = 0;
 
                     //***** ZIP or MSG or EML ****
@@ -102,14 +101,14 @@ namespace LorsaRix.FileToPDFProcess
                         // strPath is reassigned to the path the extractor returns, and
                         // strExtractPath may come back changed through ref. The dictionary key
                         // then moves to this new path below.
-                        strPath = FileToPDFHelper.mWordAutomation.ExtractMSGFile3(strPath, ref strExtractPath, FileToPDFHelper.mMain.PDFParameters.PDFExportMode, false, 0);
+                        strPath = FileToPDFHelper.mWordAutomation.ExtractMSGFile3(strPath, ref strExtractPath, FileToPDFHelper.mMain.PDFParameters.PDFExportMode, false, ref count);
 
                         fileinfo.SourceFile = strPath;
                         fileinfo.IsMsgEml = true;
                         fileinfo.IsMsg = true;
 
-                        // The single & evaluates both sides. With count fixed at zero, the
-                        // attachments folder is never set here.
+                        // The single & evaluates both sides. The attachments folder is set only
+                        // when the extraction produced files.
                         if ((FileToPDFHelper.mGlobal.objGlobalSettings.intMSGChoice != (int)FileToPDFHelper.mGlobal.enMSGChoice.PDFEmailOnly) & (count > 0))
                             fileinfo.AttachmentsFolder = strExtractPath;
 
@@ -128,7 +127,7 @@ namespace LorsaRix.FileToPDFProcess
 
                         // Unlike the MSG call, strExtractPath is passed by value here and cannot
                         // be updated.
-                        strPath = FileToPDFHelper.mWordAutomation.ExtractEmlFile3(strPath, strExtractPath, FileToPDFHelper.mMain.PDFParameters.PDFExportMode, false, 0);
+                        strPath = FileToPDFHelper.mWordAutomation.ExtractEmlFile3(strPath, strExtractPath, FileToPDFHelper.mMain.PDFParameters.PDFExportMode, false, ref count);
 
                         if ((FileToPDFHelper.mGlobal.objGlobalSettings.intMSGChoice != (int)FileToPDFHelper.mGlobal.enMSGChoice.PDFEmailOnly) & (count > 0))
                             fileinfo.AttachmentsFolder = strExtractPath;

@@ -51,11 +51,11 @@ namespace CSharpTests
             using (RegistryKey objKey = Registry.CurrentUser.OpenSubKey(strKey)) return objKey?.GetValue(strName) as string;
         }
 
-        /// <summary>The draft that the Outlook stand-in keeps for the new mail with this subject.</summary>
-        private static string Draft(string strSubject)
+        /// <summary>The draft that the Outlook stand-in keeps for the new mail with this subject (or one that starts so, with an empty end).</summary>
+        private static string Draft(string strSubject, string strEnd = "\r\n")
         {
             string strDrafts = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "Outlook", "Personal Folders", "Drafts");
-            return Directory.GetFiles(strDrafts, "*.eml").Select(File.ReadAllText).Single(t => t.Contains("Subject: " + strSubject + "\r\n"));
+            return Directory.GetFiles(strDrafts, "*.eml").Select(File.ReadAllText).Single(t => t.Contains("Subject: " + strSubject + strEnd));
         }
 
         /// <summary>Explorer mode for one file: the dialog, the output choice, Continue.</summary>
@@ -242,6 +242,12 @@ namespace CSharpTests
             new cSettings { intEmailChoice = 2, EmailPortfolioName = "Folio7" }.WriteSettings();
             Convert(new string[0], arrFiles.Concat(new[] { "4" }).ToArray());
             Assert.Contains("filename=\"Folio7.pdf\"", Draft("Emailing: Folio7.pdf"));
+
+            // A message alone is sent with the PDFs of its attachments.
+            string strMsg = Path.Combine(strFolder, "quarterly.msg");
+            File.Copy(Files.Data("quarterly.msg"), strMsg);
+            Convert(new string[0], strMsg, "4");
+            Assert.Contains("filename=\"notes.pdf\"", Draft("Emailing: quarterly.pdf, ", ""));
         }
 
         [Fact]

@@ -102,9 +102,9 @@ namespace LorsaRix.FileToPDFProcess
                     // embedded instead of converted.
                     if (Zip)
                     {
-                        // For a zip, isCombined follows the export mode, not intZIPChoice, so the
-                        // choice value 1 has no effect on this single-file path.
-                        if (FileToPDFHelper.mMain.PDFParameters.PDFExportMode == FileToPDFHelper.mGlobal.enPDFExportMode.Combined)
+                        // For a zip, isCombined follows the export mode, or intZIPChoice when the
+                        // choice value is 1, as on the multi-file path.
+                        if (FileToPDFHelper.mMain.PDFParameters.PDFExportMode == FileToPDFHelper.mGlobal.enPDFExportMode.Combined || FileToPDFHelper.mGlobal.objGlobalSettings.intZIPChoice == 1)
                         {
                             isCombined = true;
                         }

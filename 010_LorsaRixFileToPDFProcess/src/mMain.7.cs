@@ -35,18 +35,18 @@ public partial class mMain
                 {
                     PdfManipulation2 objPDFManipulation;
                     objPDFManipulation = new PdfManipulation2();
-                    // A false result blanks strOutputFile so the FileExists check below fails and
-                    // the picture falls through to the HTML route instead of being reported as
-                    // converted.
+                    // A false result is remembered so the check below fails and the picture falls
+                    // through to the HTML route instead of being reported as converted.
+                    bool blnDirectConverted = true;
                     if ((bool)(objPDFManipulation.ImageToPDF(strImagePath, strOutputFile, imageName, (mGlobal.objGlobalSettings.intOriginalSize ? 1 : 0) * -1, mGlobal.objGlobalSettings.intPaperSize, mGlobal.objGlobalSettings.intPaperOrientation) == false))
                     {
-                        strOutputFile = "";
+                        blnDirectConverted = false;
                     }
                     objPDFManipulation = null;
 
                     // The file is checked on disk as well, so a converter that reports success
                     // without writing anything still leads to the fallback.
-                    if ((bool)(FileSystem.FileExists(strOutputFile) == true))
+                    if (blnDirectConverted && (bool)(FileSystem.FileExists(strOutputFile) == true))
                     {
                         fncConvertImageToPDF = strOutputFile;
                         blnConverted = true;

@@ -224,8 +224,8 @@ namespace LorsaRix.FileToPDFProcess
                         // The save dialog is pre-filled with the TIFF's name without extension.
                         // The filter adds ".pdf" only if the user leaves the extension off.
                         SFD.FileName = strFileNameOnly;
-                        string strPDFFileDestinbalbalation;
-                        strPDFFileDestinbalbalation = "";
+                        string strPagePDFDestination;
+                        strPagePDFDestination = "";
                         if (SFD.ShowDialog() == DialogResult.OK)
                         {
                             strOutputFile = SFD.FileName;
@@ -236,10 +236,10 @@ namespace LorsaRix.FileToPDFProcess
                             foreach (var currentStrFile6 in FileToPDFHelper.mMain.PDFParameters.dicFiles.Keys)
                             {
                                 strFile = currentStrFile6;
-                                strPDFFileDestinbalbalation = mPDFMerger.fncClearEndSlash(strPDFsubfolder) + @"\" + mFileHandling.GetFileNameWithoutExtension(strFile) + ".pdf.tmp";
+                                strPagePDFDestination = mPDFMerger.fncClearEndSlash(strPDFsubfolder) + @"\" + mFileHandling.GetFileNameWithoutExtension(strFile) + ".pdf.tmp";
                                 var argcFile6 = FileToPDFHelper.mMain.PDFParameters.dicFiles[strFile];
                                 if (argcFile6 is object)
-                                    argcFile6.OutputFile = strPDFFileDestinbalbalation;
+                                    argcFile6.OutputFile = strPagePDFDestination;
                             }
 
                             // The output folder is derived from the chosen file, because this mode

@@ -1,5 +1,5 @@
 // Stand-in for FreeImage.NET (namespace FreeImageAPI), the .NET wrapper of the native FreeImage library, which
-// no registry serves. It holds what 010 calls (mMain.7.cs getFreeImageFormat, mBestFitImage.cs): the format,
+// no registry serves. It holds what 010 calls (mMain.ImageToPDF.cs getFreeImageFormat, mBestFitImage.cs): the format,
 // load and save flag values it names, LoadBitmap and SaveBitmap. The work is done by System.Drawing (GDI+,
 // libgdiplus under Mono), so BMP, ICO, JPEG, PNG, GIF and TIFF load; the other formats, camera RAW among them,
 // throw as a failed load does. The load flags have no GDI+ counterpart and are not acted on.

@@ -1,6 +1,0 @@
-namespace LorsaRix.FileToPDFProcess
-{
-    public partial class frmShellOptions : System.Windows.Forms.Form
-    {
-    }
-}

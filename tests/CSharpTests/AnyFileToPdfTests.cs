@@ -175,6 +175,10 @@ namespace CSharpTests
             List<string> lstWindows = Run(strFolder, new[] { "first.txt" }, "fMain|lblFolderName=true|lblFolderName=false|click=cmdCombineToOnePdf",
                 "fMain|lblFolderName=true|click=cmdCombineToOnePdf", "fSaveFilesAsPdf|click=cmdCancel", "fMain|click=cmdClearList", "fMain|click=cmdCombineToOnePdf");
             Assert.Single(lstWindows, w => w.StartsWith("fSaveFilesAsPdf|"));
+            // Only the checked row of two is combined.
+            Run(strFolder, new[] { "first.txt", "second.txt" }, "fMain|checked.lvFiles=first.txt|click=cmdCombineToOnePdf",
+                "fSaveFilesAsPdf|tbDestinationFolder=" + Path.Combine(strOut, "Checked.pdf") + "|click=cmdConvert");
+            Assert.DoesNotContain("SECOND CONTENT", Pdf.Text(Path.Combine(strOut, "Checked.pdf")));
 
             // A click on the name column's header sorts the list by name: third (added first) comes last.
             Run(strFolder, new[] { "third.txt", "first.txt", "second.txt" }, "fMain|column.lvFiles=0",
@@ -215,18 +219,21 @@ namespace CSharpTests
                 "fSaveFilesAsPdf|tbDestinationFolder=" + strOut + "|cboTemplatesWatermark1=" + strProfile + "|cboTemplatesSecurity1=" + strProfile + "|click=cmdConvert");
             Assert.True(Pdf.NeedsPassword(Path.Combine(strOut, "secret.pdf"), "open123"));
             Assert.Contains("SECRET STAMP", Pdf.Text(Path.Combine(strOut, "secret.pdf"), "open123"));
-            // A zip of two files, listed with another file, becomes one PDF named after it.
+            // A zip of two files, alone and listed with another file, becomes one PDF named after it.
             using (ZipArchive objZip = ZipFile.Open(Path.Combine(strFolder, "pack.zip"), ZipArchiveMode.Create))
             {
                 objZip.CreateEntryFromFile(Path.Combine(strFolder, "secret.txt"), "one.txt");
                 using (var objWriter = new StreamWriter(objZip.CreateEntry("two.txt").Open()))
                     objWriter.Write("SECOND ZIPPED TEXT");
             }
-            strOut = Files.NewFolder();
-            Run(strFolder, new[] { "secret.txt", "pack.zip" }, "fMain|click=cmdSaveAsPdf", "fSaveFilesAsPdf|tbDestinationFolder=" + strOut + "|click=cmdConvert");
-            string strZipped = Pdf.Text(Path.Combine(strOut, "pack.pdf"), "open123");
-            Assert.Contains("SECRET CONTENT", strZipped);
-            Assert.Contains("SECOND ZIPPED TEXT", strZipped);
+            foreach (string[] arrFiles in new[] { new[] { "pack.zip" }, new[] { "secret.txt", "pack.zip" } })
+            {
+                strOut = Files.NewFolder();
+                Run(strFolder, arrFiles, "fMain|click=cmdSaveAsPdf", "fSaveFilesAsPdf|tbDestinationFolder=" + strOut + "|click=cmdConvert");
+                string strZipped = Pdf.Text(Path.Combine(strOut, "pack.pdf"), "open123");
+                Assert.Contains("SECRET CONTENT", strZipped);
+                Assert.Contains("SECOND ZIPPED TEXT", strZipped);
+            }
 
             // The watermark profile edited, then both profiles deleted with the exemption.
             RunProgram(new[] { "frmNag|click=Continue", "fMain|click=cmdSettings",

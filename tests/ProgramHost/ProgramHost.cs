@@ -146,6 +146,11 @@ internal static class ProgramHost
                 typeof(ListView).GetMethod("OnColumnClick", BindingFlags.Instance | BindingFlags.NonPublic).Invoke(view, new object[] { new ColumnClickEventArgs(int.Parse(value)) });
                 continue;
             }
+            if (name.StartsWith("checked."))
+            {
+                foreach (ListViewItem item in ((ListView)All(form).First(c => c.Name == name.Substring(8))).Items) item.Checked = item.Text == value;
+                continue;
+            }
             if (name.StartsWith("drop."))
             {
                 Control dropTarget = All(form).First(c => c.Name == name.Substring(5));

@@ -359,6 +359,15 @@ namespace CSharpTests
             Assert.True(File.Exists(Path.Combine(strTemplates, "Stamp.wprofile")));
             Assert.True(File.Exists(Path.Combine(strTemplates, "Locked.sprofile")));
 
+            // An edit saved with the size emptied is refused, and the profile stays as it was.
+            Convert(new[]
+            {
+                "frmSettings|TabControl1=Watermark|lbTemplatesWatermark=Stamp|click=cbEditWatermark",
+                "frmWatermark|cboSize=|click=cmdSave|click=cmdExit",
+                "frmSettings|click=cmdExit",
+            }, "5");
+            Assert.Contains("<SIZE>40</SIZE>", File.ReadAllText(Path.Combine(strTemplates, "Stamp.wprofile")));
+
             Convert(new[]
             {
                 "frmShellOptions|wait=memo.txt|optSingleSameFolder=true|click=cmdWatermark",

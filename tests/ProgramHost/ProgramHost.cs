@@ -20,7 +20,8 @@
 //                       those files on the named control (its DragDrop, as Explorer's drag does); a step
 //                       "log=" logs the window again with the rows of its list views ("type|caption|rows",
 //                       a row's columns joined by "; "); a step "column.name=n" clicks the header of the
-//                       named list view's column n (from 0); a step "copy=file;folder" copies the file into
+//                       named list view's column n (from 0); a step "checked.name=text" checks the named list
+//                       view's item showing text and unchecks the others; a step "copy=file;folder" copies the file into
 //                       the folder (as mail arriving in a mail folder of the Outlook stand-in); a step
 //                       "icons=" logs the window's notify icons ("type|caption|text; visible; icon WxH").
 //                       A window no line matches is left to the program, except a message box,

@@ -226,7 +226,6 @@ namespace LorsaRix.FileToPDFProcess
                     strTemplateFile = mPDFMerger.fncClearEndSlash(mGlobal.GetTemplatesFolder()) + @"\" + TemplateNameToEdit + ".wprofile";
                     if (!CanConvertValues())
                     {
-                        lblWarning.Text = "Enter numeric size, angle and opacity values to continue!";
                         return;
                     }
 
@@ -743,6 +742,10 @@ namespace LorsaRix.FileToPDFProcess
             DialogResult = DialogResult.Cancel;
         }
 
+        /// <summary>
+        /// Whether size, angle and the chosen mode's opacity are numbers, as SaveTemplateWatermark needs; if not, the
+        /// warning asks for them, so a profile is not deleted and then left unwritten.
+        /// </summary>
         private bool CanConvertValues()
         {
             try
@@ -762,6 +765,7 @@ namespace LorsaRix.FileToPDFProcess
             }
             catch
             {
+                lblWarning.Text = "Enter numeric size, angle and opacity values to continue!";
                 return false;
             }
         }
@@ -1037,7 +1041,6 @@ namespace LorsaRix.FileToPDFProcess
                 {
                     if (!CanConvertValues())
                     {
-                        lblWarning.Text = "Enter numeric size, angle and opacity values to continue!";
                         return;
                     }
 

@@ -101,10 +101,7 @@ namespace LorsaRix.FileToPDFProcess
 							iTextSharp.text.Rectangle maxSize = new iTextSharp.text.Rectangle(mWordAutomation.CONST_POINTS_MAX_WIDTH, mWordAutomation.CONST_POINTS_MAX_HEIGHT);
 							Bitmap unscaledBitmap = bitmap;
 							bitmap = (Bitmap)ScaleImage(bitmap, checked((int)Math.Round((double)maxSize.Height)), checked((int)Math.Round((double)maxSize.Width)));
-							if (unscaledBitmap != null)
-							{
-								unscaledBitmap.Dispose();
-							}
+							unscaledBitmap.Dispose();
 							bestFitWidth = bitmap.Width;
 							bestFitHeight = bitmap.Height;
 						}

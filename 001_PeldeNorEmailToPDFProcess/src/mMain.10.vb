@@ -30,8 +30,8 @@ Partial Module mMain
 140:    Dim strAttachmentsAppended As String = ""
 150:    Dim strRecipientsTo As String = ""
 160:    Dim strMsgRecipientsCc As String = ""
-        ' On the first email a non-numeric value here jumps to Err_Sub. From the second email on,
-        ' the On Error Resume Next set below is still in force.
+        ' A non-numeric value here jumps to Err_Sub for every email, as the handler is set again
+        ' at the start of each email.
         Dim intPDFConversion As Integer
         Dim strDestinationFolderFiles As String
 190:    Dim strDisplayMessage, strLabel As String, iProgress As Integer = 0, strConvertAttachmentsFileSuffix As String = ""
@@ -46,11 +46,14 @@ Partial Module mMain
 
 270:            iProgress = intCaptureAttachments
 280:            For i = 0 To intCaptureAttachments - 1
+                    On Error GoTo Err_Sub
 290:                strEmailSubjectFromAddin = ""
                     ' Cleared for each email because the reads below run under On Error Resume
                     ' Next. A failed read would otherwise keep the previous email's value.
                     strConvertAttachmentsFileSuffix = ""
                     strAttachmentsAppended = ""
+                    strRecipientsTo = ""
+                    strMsgRecipientsCc = ""
 
 300:                If BackgroundWorker1.CancellationPending Then
 310:                    e.Cancel = True
@@ -81,6 +84,7 @@ Partial Module mMain
 530:                strEmailSubjectFromAddin = oXmlNodeList.Item(i).ChildNodes.Item(5).ChildNodes(0).InnerText
 540:                strRecipientsTo = oXmlNodeList.Item(i).ChildNodes.Item(2).ChildNodes(0).InnerText
 550:                strMsgRecipientsCc = oXmlNodeList.Item(i).ChildNodes.Item(3).ChildNodes(0).InnerText
+                    On Error GoTo Err_Sub
 
 560:                If intChosenPDFStickyFile = mGlobal.enPDFExportMode.AppendToEmbeddedPDF Then
 570:                    strExportedMessage = mPDFMerger.fncClearEndSlash(strDestinationOutputFile) & "\" & GetValidNameEmbeddedPDF(mGlobal.enPDFExportMode.AppendToEmbeddedPDF, "")

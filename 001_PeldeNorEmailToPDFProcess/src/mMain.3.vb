@@ -22,13 +22,13 @@ Partial Module mMain
 100:            If My.Computer.FileSystem.FileExists(strTempOutputPDFName) Then
 110:                On Error Resume Next
 120:                SafeFileDelete(strTempOutputPDFName)
-                    ' From here on, errors resume next for the rest of the function. A failed
-                    ' rename below no longer reaches L1, and strResult is still set to the new
-                    ' name.
+                    ' A failed delete is skipped. From here on, errors go to L1 again. A rename
+                    ' that fails below (SafeFileRename then returns True) returns the temporary name.
                     Err.Clear()
+                    On Error GoTo L1
 130:            End If
 140:            If My.Computer.FileSystem.FileExists(strTempPath) Then
-150:                SafeFileRename(strTempPath, strOutputPDFName)
+150:                If SafeFileRename(strTempPath, strOutputPDFName) Then Return strResult
 160:                strDestinationFolder = fncGetFolderPath(strTempPath)
 170:                strResult = fncClearEndSlash(strDestinationFolder) & "\" & strOutputPDFName
 180:            End If
@@ -42,9 +42,10 @@ Partial Module mMain
                     ' "C:\Out\Mail.msg" becomes "C:\Out\Mail.msg.pdf". An existing file at that
                     ' path is deleted first, so the rename can take its place.
                     Err.Clear()
+                    On Error GoTo L1
 250:            End If
 260:            If My.Computer.FileSystem.FileExists(strTempPath) Then
-270:                SafeFileRename(strTempPath, strOutputPDFName)
+270:                If SafeFileRename(strTempPath, strOutputPDFName) Then Return strResult
 280:                strDestinationFolder = fncGetFolderPath(strTempPath)
 290:                strResult = fncClearEndSlash(strDestinationFolder) & "\" & strOutputPDFName
 300:            End If
@@ -143,10 +144,12 @@ Public Sub ProcessSinglePdfConversion(ByRef BackgroundWorker1 As BackgroundWorke
 260:        Dim wdExportFormat As String = getDocumentFormatName(intOriginFileFormat)
 
 270:        Dim blnSuccessOutput As Boolean = False
+            Dim blnMessageFromSecondFile As Boolean = False
 280:        If strEmbeddedstrTempSecondTempFolder <> "" Then
 290:            If My.Computer.FileSystem.FileExists(strEmbeddedstrTempSecondTempFolder) Then
 300:                blnSuccessOutput = True
 310:                strAttachOutputMessage = strEmbeddedstrTempSecondTempFolder
+                    blnMessageFromSecondFile = True
 320:            End If
 
 330:        Else
@@ -265,8 +268,9 @@ Public Sub ProcessSinglePdfConversion(ByRef BackgroundWorker1 As BackgroundWorke
 1230:                       strPDFTempName = fncClearEndSlash(AttachmentsDestinationFolder) & "\" & fncGetFileName(OriginDestinationFile)
 1240:                       strPDFTempName = GetTruncatedFullFilePath(strPDFTempName)
 1250:                       If LCase(OriginDestinationFile) <> LCase(strPDFTempName) Then
+                                Err.Clear()
 1260:                           My.Computer.FileSystem.MoveFile(OriginDestinationFile, strPDFTempName, True)
-1270:                           OriginDestinationFile = strPDFTempName
+1270:                           If Err.Number = 0 Then OriginDestinationFile = strPDFTempName
 1280:                       End If
 1290:                   End If
 1300:               End If
@@ -302,6 +306,13 @@ Public Sub ProcessSinglePdfConversion(ByRef BackgroundWorker1 As BackgroundWorke
 1560:       End If
 
 1570:       If blnSuccessOutput = True And blnForward = False Then
+                If blnSaveAsPDF Then
+                    strAttachOutputMessage = fncGetFileName(OriginDestinationFile)
+                ElseIf blnMessageFromSecondFile Then
+                    strAttachOutputMessage = strEmbeddedstrTempSecondTempFolder
+                Else
+                    strAttachOutputMessage = OriginDestinationFile
+                End If
 1580:           subSendMessage("DOC_GENERATED" & "|" & wdExportFormat & "|" & strAttachOutputMessage & "|")
 
 1590:           If objGlobalSettings.intOpenOutputFolder <> 0 Then

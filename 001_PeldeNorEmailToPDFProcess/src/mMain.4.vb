@@ -43,8 +43,8 @@ Partial Module mMain
             If ReturnedPDFFile <> "" Then
                 If My.Computer.FileSystem.FileExists(ReturnedPDFFile) = True Then
                     blnAttachmentsToConvert = True
-                    ' Captured before the password and rename steps, so DOC_GENERATED reports the
-                    ' path as it was at this point.
+                    ' Captured before the password and rename steps, and updated after the rename
+                    ' in attachments-only mode so DOC_GENERATED reports the final path.
                     DestinationPdfFile = ReturnedPDFFile
 
                 End If
@@ -77,6 +77,7 @@ Partial Module mMain
                 ReturnedPDFFile = ProcessPasswordAction(ReturnedPDFFile, False, "")
 
                 ReturnedPDFFile = RenameOutputTmpToPdf(ReturnedPDFFile)
+                If blnAttachmentsToConvert Then DestinationPdfFile = ReturnedPDFFile
             End If
 
 #If Not Debug Then
@@ -142,9 +143,8 @@ Partial Module mMain
                 If objGlobalSettings.intOpenOutputFile <> 0 Then
                     Dim FileOpeningPath As String = ""
 
-                    ' Opens the destination itself, not the returned PDF, and only when it exists
-                    ' as a file.
-                    FileOpeningPath = OriginDestinationFile
+                    ' Opens the returned PDF, and only when it exists as a file.
+                    FileOpeningPath = ReturnedPDFFile
 
                     If My.Computer.FileSystem.FileExists(FileOpeningPath) Then
                         On Error Resume Next
@@ -224,8 +224,8 @@ L0:
             If ReturnedPDFFile <> "" Then
                 If My.Computer.FileSystem.FileExists(ReturnedPDFFile) = True Then
                     blnAttachmentsToConvert = True
-                    ' Captured before the password and rename steps, so DOC_GENERATED reports the
-                    ' pre-rename path, while opening uses the renamed one.
+                    ' Captured before the password and rename steps, and updated after the rename
+                    ' so DOC_GENERATED and opening both use the renamed path.
                     DestinationPdfFile = ReturnedPDFFile
 
                 End If
@@ -257,6 +257,7 @@ L0:
             Err.Clear()
 
             ReturnedPDFFile = RenameOutputTmpToPdf(ReturnedPDFFile)
+            If blnAttachmentsToConvert Then DestinationPdfFile = ReturnedPDFFile
 
             If blnAttachmentsToConvert And Not blnForward Then
                 subSendMessage("DOC_GENERATED|" & FileFormat & "|" & DestinationPdfFile & "|")
@@ -438,8 +439,8 @@ L0:
 
                     If ParentDirectory <> "" Then
                         If My.Computer.FileSystem.DirectoryExists(ParentDirectory) = False Then
-                            ' This switches the procedure to On Error Resume Next for everything
-                            ' that follows, including the conversion call. A failed folder
+                            ' This switches the procedure to On Error Resume Next for the folder
+                            ' creation only, then restores the previous handling. A failed folder
                             ' creation returns Nothing without reaching the L3 handler.
                             On Error Resume Next
                             My.Computer.FileSystem.CreateDirectory(ParentDirectory)
@@ -448,6 +449,11 @@ L0:
                                 Err.Clear()
                                 Exit Function
                             End If
+#If Not Debug Then
+                            On Error GoTo L3
+#Else
+                            On Error GoTo 0
+#End If
                         End If
                     End If
 

@@ -146,6 +146,7 @@ GlobalError:
 140:                        Err.Clear()
 150:                        Exit Function
 160:                    End If
+165:                    On Error GoTo GlobalError
 170:                End If
 180:            End If
 

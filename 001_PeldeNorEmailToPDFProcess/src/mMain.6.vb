@@ -520,7 +520,7 @@ Partial Module mMain
 
                                                                 End If
 
-                                                                If LCase(OriginDestinationFile) <> LCase(strNewPDFFilePath) Then
+                                                                If strNewPDFFilePath <> "" AndAlso LCase(OriginDestinationFile) <> LCase(strNewPDFFilePath) Then
 
                                                                     My.Computer.FileSystem.MoveFile(strPDFFile, strNewPDFFilePath, True)
 

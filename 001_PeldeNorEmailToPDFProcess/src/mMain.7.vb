@@ -459,7 +459,7 @@ Partial Module mMain
                     If blnLocalForward Then
                         ' Without merging, forwarding sends a file list only when conversion
                         ' produced output. The folder attachment output is added on a new line.
-                        If strAttachPdfEPODetails <> "" Then
+                        If strAttachPdfEPODetails <> "" Or strFolderAttachmentOutput <> "" Then
 
                             If strAttachPdfEPODetails = "" Then
                                 strAttachPdfEPODetails = strFolderAttachmentOutput

@@ -69,6 +69,8 @@ Public Module mPDF
 ' success path above, when it has more pages than intPagesEmail. A cap of 0 means no limit.
 Err_Handler:
 380:    subGlobalErrorHandler(Err.Description, Err.Number, Erl(), "mPDF.Only2Pages")
+        If Not oBlankPdf Is Nothing Then oBlankPdf.Close()
+        If Not oDoc Is Nothing Then oDoc.Close()
     End Function
 
     ''' <summary>
@@ -835,13 +837,14 @@ Err_Handler:
 
     ''' <summary>
     ''' Creates a one-page PDF whose text starts 100 points from the left and 100 from the top.
-    ''' Errors are caught and not reported, so the caller cannot tell whether the file was written.
+    ''' Errors are caught and reported through the global error handler.
     ''' </summary>
     Public Sub CreateBlankPdf(ByVal outPdf As String, ByVal strContent As String)
         Dim intStep As Integer = 10
+        Dim oPDF As GemBox.Pdf.PdfDocument = Nothing
         Try
             intStep = 20
-            Dim oPDF As GemBox.Pdf.PdfDocument = New GemBox.Pdf.PdfDocument()
+            oPDF = New GemBox.Pdf.PdfDocument()
             intStep = 30
             Dim page As GemBox.Pdf.PdfPage = oPDF.Pages.Add()
             intStep = 40
@@ -870,7 +873,9 @@ Err_Handler:
             oPDF = Nothing
             intStep = 140
         Catch ex As Exception
-            ' intStep only records how far the steps got; nothing reads it.
+            ' intStep records how far the steps got and is passed to the error handler.
+            subGlobalErrorHandler(ex.Message, Err.Number, intStep, "mPDF.CreateBlankPdf")
+            If Not oPDF Is Nothing Then oPDF.Close()
             intStep = 150
             intStep = 160
         End Try

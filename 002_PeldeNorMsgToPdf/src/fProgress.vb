@@ -33,8 +33,8 @@ Public Class fProgress
 
         Exit Sub
 ErrorHandler:
+        mErrorHandling.subGlobalErrorHandler(Err.Description, Err.Number, lErl, "fOutlookAlert.BackgroundWorker1_DoWork")
         lErl = 120
-        mErrorHandling.subGlobalErrorHandler(Err.Description, Err.Number, Erl(), "fOutlookAlert.BackgroundWorker1_DoWork")
     End Sub
 
     Private Sub cmdCancel_Click(sender As Object, e As System.EventArgs) Handles cmdCancel.Click

@@ -349,7 +349,7 @@ L2:
 1030:   End If
 
 1040:   If Not intAttachmentType = enPDFExportMode.MergedAttachmentsToPDF Then
-1050:       If intConvertedPdfs <= 1 Then
+1050:       If intConvertedPdfs = 1 Then
 
 1060:           If intAttachmentType = enPDFExportMode.SaveAsAttachmentsPDF Then
 1070:               strPDFs = Replace(strPDFs, ".PASSWORD", "", , -1, vbTextCompare)
@@ -499,7 +499,7 @@ L0:
 750:                    strtoPDF = objFile.FullName
 760:                End If
 
-770:                strtoPDF = strtoPDF & ".PASSWORD"
+770:                If Not strtoPDF = "" Then strtoPDF = strtoPDF & ".PASSWORD"
 780:            End If
 790:        End If
 800:    End If

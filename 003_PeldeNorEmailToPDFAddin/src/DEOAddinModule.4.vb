@@ -17,6 +17,8 @@ Partial Public Class DEOAddinModule
 
     Private strInlineEntryID As String = ""
     Private strInlineStoreID As String = ""
+    Private objInlineKeyItem As Object = Nothing
+    Private strInlineKeyGUID As String = ""
 
     Private blnRibbonLoaded As Boolean = False
 
@@ -145,10 +147,16 @@ ErrorHandler:
 
             ' Only a successful EntryID read connects the item. Handling then returns to the
             ' error handler, so a failing add or connect jumps there. An empty EntryID gets a
-            ' fresh GUID, so an unsaved inline response gets a new entry on every activation.
+            ' GUID that is kept while the same unsaved inline response comes back.
             If Err.Number = 0 Then
                 On Error GoTo ErrorHandler
-70:                 If strInlineEntryID = "" Then strInlineEntryID = mFileHandling.GenerateGUID()
+70:                 If strInlineEntryID = "" Then
+                    If Not ouiInlineComposeItem Is objInlineKeyItem Then
+                        strInlineKeyGUID = mFileHandling.GenerateGUID()
+                        objInlineKeyItem = ouiInlineComposeItem
+                    End If
+                    strInlineEntryID = strInlineKeyGUID
+                End If
 
 80:                 If Not dicOutlookItemEvents.ContainsKey(strInlineEntryID) Then
 90:                     outlookItemEvents = New OutlookItemEventsClass(Me)

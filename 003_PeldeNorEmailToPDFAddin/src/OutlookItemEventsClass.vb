@@ -248,7 +248,7 @@ Public Class OutlookItemEventsClass
 960:                                            If Err.Number <> 0 Then
                                                     'No access to the TEMP directory: aborting....
 970:                                                Err.Clear()
-980:                                                Exit Sub
+980:                                                GoTo lExitProcedure
 990:                                            End If
 1000:                                       End If
 
@@ -301,6 +301,7 @@ lExitProcedure:
 ' E.Cancel held before the failure.
 ErrorHandling:
 1230:   subGlobalErrorHandler(Err.Description, Err.Number, Erl, "OutlookItemEventsClass.ProcessBeforeAttachmentAdd")
+        ReleaseCOM(objMsgAttachment, True)
 
     End Sub
 

@@ -102,10 +102,10 @@ Err_Handler:
 
     ''' <summary>
     ''' Builds a new entry from the edit fields, keyed by txtSelectedFolder.Text. Returns True once
-    ''' stored, and False when the list is empty or a step fails.
+    ''' stored, and False when the list is empty, no folder path is shown, or a step fails.
     ''' </summary>
     Private Function UpdateEntry() As Boolean
-        If lvFolders.Items.Count = 0 Then
+        If lvFolders.Items.Count = 0 OrElse txtSelectedFolder.Text = "" Then
         Else
 
             Dim objSelectedFolder As cMonitoredFolder
@@ -236,6 +236,9 @@ Err_Handler:
 
         Dim objOutlookFolder As Microsoft.Office.Interop.Outlook.MAPIFolder
         Dim strPathOutlook As String = ""
+
+        ' Store the fields currently shown before they are reset below.
+        Call UpdateEntry()
 
         objOutlookFolder = funcPickOutlookFolder(Me)
 

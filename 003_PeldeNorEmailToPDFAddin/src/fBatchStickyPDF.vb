@@ -44,7 +44,7 @@ Public Class fBatchStickyPDF
 90:     If objSelection Is Nothing = False Then
 100:        On Error Resume Next
 110:        objMAPIFolder = objExplorer.CurrentFolder
-120:        If objMAPIFolder Is Nothing Then Exit Sub
+120:        If objMAPIFolder Is Nothing Then ReleaseCOM(objSelection, True) : Exit Sub
 130:        strStoreID = objMAPIFolder.StoreID
 140:        Err.Clear()
 150:        If strStoreID <> "" Then

@@ -130,6 +130,11 @@ L0:
 ' Any other error ends the scan of this folder, so its remaining records are not processed.
 L0:
 680:    Call subGlobalErrorHandler(Err.Description, Err.Number, Erl, "Main.SearchUnprocessedItemsInOutlookFolderForPdfOuptut")
+        On Error GoTo -1
+        On Error Resume Next
+        frmP.Close()
+        If objRs IsNot Nothing Then objRs.Close()
+        objRs = Nothing
     End Sub
     ''' <summary>
     ''' Returns midnight of the day intDays before today as "yyyy-MM-dd 00:00", the form used in the

@@ -18,6 +18,8 @@ Public Module mErrorHandling
     Public Sub subGlobalErrorHandler(strErrorDescription As String, intErrorNumber As Long, intErrorLine As Integer, strSubRoutine As String)
         'This routine will display the sub routine level error.
 
+        Dim strErrorSource As String = Err.Source
+
 20:     On Error GoTo L1
 
         Dim strErrorMessage As String
@@ -30,7 +32,7 @@ Public Module mErrorHandling
 50:     strErrorMessage = strErrorMessage & "In Outlook version: " & EmailToPDFHelper.mOutlookCode.OutlookVersion & vbCrLf
 60:     strErrorMessage = strErrorMessage & "At Line: " & intErrorLine & vbCrLf
 70:     strErrorMessage = strErrorMessage & "In Function: " & strSubRoutine & vbCrLf
-80:     strErrorMessage = strErrorMessage & "Source: " & Err.Source & vbCrLf
+80:     strErrorMessage = strErrorMessage & "Source: " & strErrorSource & vbCrLf
 90:     strErrorMessage = strErrorMessage & "Exception Number: " & intErrorNumber & vbCrLf
 100:    strErrorMessage = strErrorMessage & "Exception Description: " & strErrorDescription & vbCrLf
 110:    strErrorMessage = strErrorMessage & "OS:" & My.Computer.Info.OSVersion & " (" & My.Computer.Info.OSPlatform & ")" & vbCrLf

@@ -741,7 +741,7 @@ L0:
 
 560:        On Error Resume Next
 
-570:        ouiNewMail.Close(1)
+570:        If Not blnHasAttachments Then ouiNewMail.Close(1)
 580:        ReleaseCOM(ouiNewMail, True)
 590:        ouiNewMail = Nothing
 

@@ -18,6 +18,7 @@ Public Class cMonitoredFolders
 60:     Dim arrLines As Object = Split(StringToParse, vbCrLf)
 70:     dicList = New Dictionary(Of String, cMonitoredFolder)
 80:     For Each sLine In arrLines
+85:         On Error GoTo err_handler
 90:         sValues = Split(sLine, vbTab)
 100:        If UBound(sValues) = 0 Then Exit For
 110:        objItem = New cMonitoredFolder

@@ -711,6 +711,7 @@ Partial Class fSettings
         Me.RadioButton8.TabStop = True
         Me.RadioButton8.Text = "Top Center"
         Me.RadioButton8.UseVisualStyleBackColor = True
+        Me.RadioButton8.Visible = False
         '
         'Label57
         '

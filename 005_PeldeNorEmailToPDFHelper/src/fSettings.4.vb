@@ -202,6 +202,7 @@ Partial Public Class fSettings
 1470:   On Error Resume Next
 1480:   objGlobalSettings.AppliedLanguage = CType(cboLangs.SelectedItem, String)
 1490:   Err.Clear()
+1495:   On Error GoTo Err_Handler
         '</20170317>
 
 1500:   objGlobalSettings.DefaultTemplateWatermark1 = cboTemplatesWatermark1.Text
@@ -437,8 +438,8 @@ Partial Public Class fSettings
 3300:   DialogResult = Windows.Forms.DialogResult.OK
 3310:   Exit Sub
 
-' Reached only for errors raised before the On Error Resume Next set ahead of AppliedLanguage;
-' later errors never arrive here. When the handler runs, WriteSettings is not called and
+' Reached for errors raised anywhere except the AppliedLanguage assignment, which runs under
+' On Error Resume Next. When the handler runs, WriteSettings is not called and
 ' DialogResult is not set, so the form stays open. Any settings assigned before the failing line
 ' have already been changed on objGlobalSettings in memory, even though nothing was persisted. The
 ' values in Erl() come from the numeric labels, so a statement added without a label is reported

@@ -277,6 +277,7 @@ Err_Handler:
 
 
 30:     strTemplateName = InputBox("Enter a name for the Profile", "New Profile", "Profile1")
+35:     If Trim(strTemplateName) = "" Then Exit Sub
 40:     frmWatermark = New frmWatermark
 50:     frmWatermark.TemplateNameToEdit = strTemplateName
 60:     If frmWatermark.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -426,6 +427,7 @@ Err_Handler:
 
 
 30:     strTemplateName = InputBox("Enter a name for the Profile", "New Profile", "Profile1")
+35:     If Trim(strTemplateName) = "" Then Exit Sub
 40:     frmSecurity = New frmSecurity
 50:     frmSecurity.TemplateNameToEdit = strTemplateName
 60:     If frmSecurity.ShowDialog() = Windows.Forms.DialogResult.OK Then
@@ -670,6 +672,7 @@ Err_Handler:
 
 
 30:     strTemplateName = InputBox("Enter a name for the Profile", "New Profile", "Profile1")
+35:     If Trim(strTemplateName) = "" Then Exit Sub
 40:     frmBates = New frmBates
 50:     frmBates.TemplateNameToEdit = strTemplateName
 60:     If frmBates.ShowDialog() = Windows.Forms.DialogResult.OK Then

@@ -14,14 +14,18 @@ Public Class frmBates
     ''' </summary>
     Public blnResetCounter As Boolean = False
     ''' <summary>
+    ''' Set when the last call to SaveTemplateBates could not write its file.
+    ''' </summary>
+    Private blnSaveFailed As Boolean = False
+    ''' <summary>
     ''' Set by the settings dialogs that open the editor. The editor always saves the profile to
     ''' its file, so the flag changes nothing here.
     ''' </summary>
     Public blnSettingsMode As Boolean = False
     ''' <summary>
     ''' Saving under an existing profile name replaces its file, because the old file is deleted
-    ''' before the new one is written. Only an exact "0" start number is rejected here. A pending
-    ''' counter reset is written at this point, so Cancel discards it.
+    ''' before the newly written one is moved into place. Only an exact "0" start number is
+    ''' rejected here. A pending counter reset is written at this point, so Cancel discards it.
     ''' </summary>
     Private Sub cmdSave_Click(sender As Object, e As EventArgs) Handles cmdSave.Click
 10:     On Error GoTo PROC_ERR
@@ -46,11 +50,14 @@ Public Class frmBates
 160:    TemplateNameToEdit = Trim(tbTemplateName.Text)
 170:    strTemplateFile = fncClearEndSlash(GetTemplatesFolder) & "\" & TemplateNameToEdit & ".bprofile"
 
+175:    SaveTemplateBates(strTemplateFile & ".tmp")
+176:    If blnSaveFailed Then Exit Sub
+
 180:    If My.Computer.FileSystem.FileExists(strTemplateFile) Then
 190:        My.Computer.FileSystem.DeleteFile(strTemplateFile)
 200:    End If
 
-210:    SaveTemplateBates(strTemplateFile)
+210:    My.Computer.FileSystem.MoveFile(strTemplateFile & ".tmp", strTemplateFile, True)
 
 220:    If blnResetCounter Then
 230:        WriteSettingToRegistry("", "BATES_" & PDFBates.BatesTemplateName, CInt(tbStart.Text) - 1)
@@ -72,6 +79,7 @@ PROC_ERR:
     Public Sub SaveTemplateBates(ByVal strTemplateFile As String)
 10:     On Error GoTo PROC_ERR
 
+15:     blnSaveFailed = False
 20:     Dim dBates As New System.Xml.XmlDocument
 30:     Dim rootNode, newNode As System.Xml.XmlElement
         'Header walking through all Bates settings
@@ -144,6 +152,7 @@ PROC_ERR:
 
 PROC_ERR:
 
+625:    blnSaveFailed = True
 630:    subGlobalErrorHandler(Err.Description, Err.Number, Erl(), "frmBates.SaveTemplate")
 
     End Sub

@@ -35,9 +35,9 @@ ErrorHandler:
         Dim Name As String
 60:     Dim strTemplatesFolder As String = GetTemplatesFolder()
 70:     If strTemplatesFolder = "" Then
-            ' An empty folder path ends loading here, before the attachment, paper size and
-            ' orientation controls are filled.
-            Exit Sub
+            ' An empty folder path skips the profile scan; the attachment, paper size and
+            ' orientation controls are still filled.
+            GoTo 180
         End If
 
 80:     For Each _File As String In My.Computer.FileSystem.GetFiles _
@@ -120,6 +120,7 @@ ErrorHandler:
 ' index outside a list leaves that combo unselected.
 ErrorHandler:
 600:    Call subGlobalErrorHandler(Err.Description, Err.Number, Erl, "frmOrder.frmOrder_Load")
+        Resume 180
     End Sub
 
 #Region "listview MouseMove List"
@@ -277,6 +278,7 @@ ErrorHandler:
 110:        If ilFiles.Images.ContainsKey(strExtNoDot) = False Then
 120:            objIcon = FileAssociatedIcon.GetIconForExtension(strExt, ShellIconSize.SmallIcon)
 130:            ilFiles.Images.Add(strExtNoDot, objIcon)
+                objIcon.Dispose()
 140:        End If
 150:        lvFiles.Items.Add(strFile, fncGetFileName(strFile), strExtNoDot)
 210:    End If
@@ -403,6 +405,7 @@ ErrorHandler:
         objGlobalSettings.DefaultTemplateBatesAdvanced = cboTemplatesBates1.Text
 
 140:    objGlobalSettings.intPaperSizeAdvanced = cboPaperSize.SelectedIndex
+        objGlobalSettings.intOverwritePageSetupAdvanced = chkOverwritePageSetup.Checked
         ' For plain files the stored attachment output stays as it was.
         If blnEmailsChoice = True Then
             objGlobalSettings.intAttachmentOutputAdvanced = cboAttachmentsOuput.SelectedIndex

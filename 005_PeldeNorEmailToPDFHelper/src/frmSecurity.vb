@@ -47,13 +47,20 @@ Public Class frmSecurity
 200:    Dim TemplateFilename As String = ""
 210:    Me.TemplateNameToEdit = Trim(tbTemplateName.Text)
 220:    TemplateFilename = mFileHandling.fncClearEndSlash(mTemplates.GetTemplatesFolder) & "\" & Me.TemplateNameToEdit & ".sprofile"
+        Dim OldTemplateBytes As Byte() = Nothing
 
 230:    If My.Computer.FileSystem.FileExists(TemplateFilename) = True Then
+            OldTemplateBytes = My.Computer.FileSystem.ReadAllBytes(TemplateFilename)
 240:        My.Computer.FileSystem.DeleteFile(TemplateFilename)
 250:
         End If
 
 260:    Me.SaveSecurityTemplate(TemplateFilename)
+        If My.Computer.FileSystem.FileExists(TemplateFilename) = False Then
+            If OldTemplateBytes IsNot Nothing Then My.Computer.FileSystem.WriteAllBytes(TemplateFilename, OldTemplateBytes, False)
+            Me.lblWarning.Text = "The template could not be saved!"
+            Exit Sub
+        End If
 
 270:    DialogResult = DialogResult.OK
 280:    Exit Sub

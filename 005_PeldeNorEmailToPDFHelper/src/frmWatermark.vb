@@ -4,7 +4,7 @@ Imports PeldeNor.EmailToPDFHelper.mSecurityWatermark
 
 ''' <summary>
 ''' Dialog for one watermark profile. The caller sets TemplateNameToEdit before showing it.
-''' DialogResult becomes OK after SaveTemplateWatermark returns.
+''' DialogResult becomes OK after SaveTemplateWatermark completes without error.
 ''' </summary>
 Public Class frmWatermark
 
@@ -15,6 +15,7 @@ Public Class frmWatermark
     Public intFontColor As Integer = 0
     Public TemplateNameToEdit As String = ""
     Private PDFWatermark As sPDFWatermark
+    Private blnSaveFailed As Boolean = False
 
     ' <summary>
     ' Selects the color button that matches the stored font color
@@ -103,8 +104,8 @@ L0:
     ''' The checks run in order: profile name, then text for a text watermark, then image path for
     ''' an image watermark. The first failure shows in lblWarning and the dialog stays open. The
     ''' trimmed name plus ".wprofile" becomes the file in the templates folder and is kept in
-    ''' TemplateNameToEdit. Any file of that name is deleted first, so a new profile with an
-    ''' existing name replaces it.
+    ''' TemplateNameToEdit. Any file of that name is replaced once the new one is written, so a new
+    ''' profile with an existing name replaces it.
     ''' </summary>
     Private Sub cmdSave_Click(sender As System.Object, e As System.EventArgs) Handles cmdSave.Click
 10:     On Error GoTo L0
@@ -125,10 +126,17 @@ L0:
 150:    Dim TemplateFile As String = ""
 160:    TemplateNameToEdit = Trim(tbTemplateName.Text)
 170:    TemplateFile = mFileHandling.fncClearEndSlash(mTemplates.GetTemplatesFolder()) & "\" + TemplateNameToEdit + ".wprofile"
+172:    Dim TempFile As String = TemplateFile & ".tmp"
+174:    blnSaveFailed = False
+176:    SaveTemplateWatermark(TempFile)
+177:    If blnSaveFailed Then
+178:        If My.Computer.FileSystem.FileExists(TempFile) Then My.Computer.FileSystem.DeleteFile(TempFile)
+179:        Exit Sub
+        End If
 180:    If My.Computer.FileSystem.FileExists(TemplateFile) Then
 190:        My.Computer.FileSystem.DeleteFile(TemplateFile)
 200:    End If
-210:    SaveTemplateWatermark(TemplateFile)
+210:    My.Computer.FileSystem.MoveFile(TempFile, TemplateFile)
 220:    Me.DialogResult = System.Windows.Forms.DialogResult.OK
 230:    Exit Sub
 L0:
@@ -212,6 +220,7 @@ L0:
 590:    xmlDoc.Save(strTemplateFile)
 600:    Exit Sub
 L0:
+605:    blnSaveFailed = True
 610:    subGlobalErrorHandler(Err.Description, Err.Number, Erl, "frmWatermark.SaveTemplate")
     End Sub
 

@@ -4,6 +4,7 @@ Public Module mErrorHandling
     ''' raised here is swallowed, so reporting never throws back into the caller.
     ''' </summary>
     Public Sub subGlobalErrorHandler(strErrorDescription As String, intErrorNumber As Long, intErrorLine As Integer, strSubRoutine As String)
+        Dim strErrSource As String = Err.Source
 20:     On Error GoTo ErrorHandler
 
         Dim strError As String
@@ -15,7 +16,7 @@ Public Module mErrorHandling
 50:     strError = strError & "In Outlook version: [OUTLOOK_VERSION]" & vbNewLine
 60:     strError = strError & "At Line: " & intErrorLine & vbNewLine
 70:     strError = strError & "In Function: " & strSubRoutine & vbNewLine
-80:     strError = strError & "Source: " & Err.Source & vbNewLine
+80:     strError = strError & "Source: " & strErrSource & vbNewLine
 90:     strError = strError & "Exception Number: " & intErrorNumber & vbNewLine
 100:    strError = strError & "Exception Description: " & strErrorDescription & vbNewLine
 110:    strError = strError & "OS:" & My.Computer.Info.OSVersion & " (" & My.Computer.Info.OSPlatform & ")" & vbNewLine

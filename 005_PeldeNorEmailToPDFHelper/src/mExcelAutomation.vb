@@ -281,8 +281,6 @@ Public Module mExcelAutomation
 1200:                   objExcelWorkbook.SaveAs(strExportFilePath, mWordAutomation.typExportToFile.wdFormatPDF)
                     End If
 
-1220:               Err.Clear()
-
 1230:               If Not My.Computer.FileSystem.FileExists(strExportFilePath) Then
 1240:                   If Err.Number = 4198 And (strExportFile = ".pdf" Or strExportFile = ".xps") Then
 1250:                       If intExcelVersion = 12 Then
@@ -343,6 +341,7 @@ Public Module mExcelAutomation
 
                     Else
                         ' The output file exists, so the export is done.
+                        Err.Clear()
                         Exit Do
                     End If
                 Loop

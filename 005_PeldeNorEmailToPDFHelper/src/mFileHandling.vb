@@ -45,7 +45,7 @@ Err_Handler:
 10:
         On Error GoTo Err_Handler
 20:
-        Dim oRd As New Random
+        Dim oRd As New Random(System.Guid.NewGuid.GetHashCode())
 30:
         Dim chars() As Char = "abcdefghijklmnopqrstuvwxyzABCDEFGHIJKLOMNOPQRSTUVWXYZ0123456789".ToCharArray
 40:
@@ -396,6 +396,7 @@ Err_Handler:
 220:
         ffile.Start()
 230:
+        ffile.Dispose()
 240:
         AppResult = True
 250:
@@ -1158,7 +1159,7 @@ Err_Handler:
 160:
       lngParentFolderLength = Len(fncClearEndSlash(strParentFolder) & "\")
 170:
-      lngFolderNameLength = lngMaxAllowedLength - lngParentFolderLength
+      lngFolderNameLength = lngMaxAllowedLength - lngParentFolderLength - If(Right(strRawFolderPath, 1) = "\", 1, 0)
 180:
       If lngFolderNameLength > 0 Then
 190:

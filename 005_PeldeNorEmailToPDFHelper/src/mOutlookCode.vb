@@ -42,8 +42,8 @@ Public Module mOutlookCode
 
     ''' <summary>
     ''' Returns False on any failure, including items that have no PropertyAccessor. The first
-    ''' property must equal one of the two listed values. For the second, "And True" keeps every
-    ''' bit, so any nonzero value counts as encrypted.
+    ''' property must equal one of the two listed values. For the second, only the encrypted bit
+    ''' (value 1) counts.
     ''' </summary>
     Public Function IsEncrypted(inboxItem As Object) As Boolean
 10:     Dim outPA As Microsoft.Office.Interop.Outlook.PropertyAccessor = Nothing
@@ -53,7 +53,7 @@ Public Module mOutlookCode
 50:     If outPA.GetProperty("http://schemas.microsoft.com/mapi/proptag/0x10800003") = 306 Or outPA.GetProperty("http://schemas.microsoft.com/mapi/proptag/0x10800003") = 308 Then
 60:         IsEncrypted = True
 70:     End If
-80:     If outPA.GetProperty("http://schemas.microsoft.com/mapi/proptag/0x6E010003") And True Then
+80:     If (outPA.GetProperty("http://schemas.microsoft.com/mapi/proptag/0x6E010003") And 1) <> 0 Then
 90:         IsEncrypted = True
 100:    End If
 ' Both the normal path and the error path end here, so the accessor is released either way.
@@ -405,8 +405,11 @@ L0:
 1720:   ourTemp = Nothing
 1730:   Exit Function
 ' Any failure, including a path with only one "\" so index 2 does not exist, ends here and returns
-' Nothing without showing the message box.
+' Nothing, showing the message box when blnReportError is set.
 L1:
+        If blnReportError Then
+            MsgBox("Cannot access the specified path!" & vbNewLine & "Please make sure it exists and you have the appropriate permission!" & vbNewLine & strFolder, MsgBoxStyle.Critical, "Email to PDF for Outlook")
+        End If
 1740:   Resume L0
     End Function
 
@@ -1199,6 +1202,7 @@ L0:
     Public Function GetIconForOutlookItem(strMessageClass As String) As String
 7360:   On Error GoTo L0
 7370:   Dim strRes As String = ""
+        strMessageClass = UCase(strMessageClass)
 
 7380:   If InStr(strMessageClass, "IPM.APPOINTMENT") > 0 Or InStr(strMessageClass, RECURRINGINST) > 0 Then
 7390:       strRes = "appointment"

@@ -418,6 +418,7 @@ Err_Handler:
         Dim strName As String = ""
 30:
         strName = InputBox("Enter a name for the Profile", "New Profile", "Profile1")
+        If Trim(strName) = "" Then Exit Sub
 40:
         Dim objWatermarkForm As New frmWatermark
 50:
@@ -567,6 +568,7 @@ Err_Handler:
         Dim strName As String = ""
 30:
         strName = InputBox("Enter a name for the Profile", "New Profile", "Profile1")
+        If Trim(strName) = "" Then Exit Sub
 40:
         Dim objSecurityForm As New frmSecurity
 50:

@@ -441,9 +441,13 @@ namespace LorsaRix.AnyFileToPdf
 			try
 			{
 				string pstrTemplateName = "";
-				// Cancelling the input box returns an empty string, and the editor is still opened
-				// with that empty name.
+				// Cancelling the input box returns an empty string, which ends here without opening
+				// the editor.
 				pstrTemplateName = Interaction.InputBox("Enter a name for the Profile", "New Profile", "Profile1");
+				if (Strings.Trim(pstrTemplateName) == "")
+				{
+					return;
+				}
 				objForm = new LorsaRix.AnyFileToPdfHelper.frmWatermark();
 				objForm.TemplateNameToEdit = pstrTemplateName;
 				if (objForm.ShowDialog() == System.Windows.Forms.DialogResult.OK)
@@ -577,6 +581,10 @@ namespace LorsaRix.AnyFileToPdf
 			{
 				string pstrTemplateName = "";
 				pstrTemplateName = Interaction.InputBox("Enter a name for the Profile", "New Profile", "Profile1");
+				if (Strings.Trim(pstrTemplateName) == "")
+				{
+					return;
+				}
 				objForm = new LorsaRix.AnyFileToPdfHelper.frmSecurity();
 				objForm.TemplateNameToEdit = pstrTemplateName;
 				if (objForm.ShowDialog() == System.Windows.Forms.DialogResult.OK)

@@ -62,6 +62,7 @@ Public Class AttachmentTests
                         Next
                         Gui.Named(Of ComboBox)(frmDialog, "cboPaperSize").SelectedIndex = Page.PageSize.Legal
                         Gui.Named(Of RadioButton)(frmDialog, "optOrientationLandscape").Checked = True
+                        Gui.Named(Of CheckBox)(frmDialog, "chkOverwritePageSetup").Checked = True
                         Gui.Named(Of Button)(frmDialog, "cmdSave").PerformClick()
                     End Sub)
 
@@ -72,6 +73,7 @@ Public Class AttachmentTests
             SettingsDialogTests.ReadStoredSettings()
             Assert.Equal(CInt(Page.PageSize.Legal), objGlobalSettings.intPaperSizeAdvanced)
             Assert.Equal(1, objGlobalSettings.intPaperOrientationAdvanced)
+            Assert.NotEqual(0, objGlobalSettings.intOverwritePageSetupAdvanced)
             Assert.Empty(objErrors.Messages)
         End Using
     End Sub

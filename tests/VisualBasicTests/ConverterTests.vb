@@ -253,12 +253,12 @@ Public Class ConverterTests
     ''' To and Cc, which the add-in fills with the entry and store IDs, attachments folder, subject)
     ''' and returns the index of each message sent.
     ''' </summary>
-    Private Shared Function StickyBatch(intMode As enPDFExportMode) As List(Of String())
+    Private Shared Function StickyBatch(intMode As enPDFExportMode, Optional strSecondStoreID As String = "STORE-1") As List(Of String())
         Dim strFolder As String = NewFolder()
         Dim strXml As String = "<DocumentProcess>"
         Dim intEmail As Integer = 0
         For Each arrEmail As String() In {SaveEmail(strFolder, "quarterly.msg", "Quarterly report", True), SaveEmail(strFolder, "statement.eml", "Statement", True)}
-            strXml &= "<ConvertFile><Mode>0</Mode><File>" & arrEmail(0) & "</File><To>ENTRY-" & intEmail & "</To><Cc>STORE-1</Cc><Attachments>" &
+            strXml &= "<ConvertFile><Mode>0</Mode><File>" & arrEmail(0) & "</File><To>ENTRY-" & intEmail & "</To><Cc>" & If(intEmail = 0, "STORE-1", strSecondStoreID) & "</Cc><Attachments>" &
                       arrEmail(1) & "</Attachments><Subject>Mail " & intEmail & "</Subject></ConvertFile>"
             intEmail += 1
         Next
@@ -268,9 +268,10 @@ Public Class ConverterTests
 
     <Fact>
     Public Sub StickyPdfOfABatchSendsEachEmailsPdfsBack()
-        Dim lstIndexes As List(Of String()) = StickyBatch(enPDFExportMode.NeitherSaveNorAttach)
+        ' The second e-mail has no store ID; it does not take the first one's.
+        Dim lstIndexes As List(Of String()) = StickyBatch(enPDFExportMode.NeitherSaveNorAttach, "")
         Assert.Equal({"notes.pdf", "doc.pdf"}, lstIndexes.Select(Function(a) Path.GetFileName(a(0))))
-        Assert.Equal({"ENTRY-1", "STORE-1"}, lstIndexes(1).Skip(1).Take(2))
+        Assert.Equal({"ENTRY-1", ""}, lstIndexes(1).Skip(1).Take(2))
         Assert.Contains("EML ATTACHMENT TEXT", Pdf.Text(lstIndexes(1)(0)))
 
         lstIndexes = StickyBatch(enPDFExportMode.AppendToEmbeddedPDF)

@@ -71,10 +71,21 @@ Public Class ProfileEditorTests
                             End Sub)
             Assert.Equal("CONFIDENTIAL" & vbCrLf & "Do not copy", strShownText)
             Assert.Equal({"DRAFT"}, LoadTemplateWatermark(ProfilePath("Confidential.wprofile")).watermarkText)
+            Assert.Empty(objErrors.Messages)
+
+            ' A save that fails, here with the size emptied, keeps the profile; a valid size then saves.
+            Dim blnKept As Boolean = False
+            ClickInSettings({"cbEditWatermark"}, "Confidential",
+                            Sub(frmEditor)
+                                Gui.Named(Of ComboBox)(frmEditor, "cboSize").Text = ""
+                                Gui.Named(Of Button)(frmEditor, "cmdSave").PerformClick()
+                                blnKept = File.Exists(ProfilePath("Confidential.wprofile"))
+                                Gui.Named(Of ComboBox)(frmEditor, "cboSize").Text = "40"
+                            End Sub)
+            Assert.True(blnKept)
 
             ClickInSettings({"cbRemoveWatermark"}, "Confidential", Nothing)
             Assert.False(File.Exists(ProfilePath("Confidential.wprofile")))
-            Assert.Empty(objErrors.Messages)
         End Using
     End Sub
 

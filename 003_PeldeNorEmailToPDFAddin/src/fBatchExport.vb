@@ -144,6 +144,12 @@ L0:
     Private Sub subEnableControls(blnEnable As Boolean)
         On Error GoTo L0
 
+        ' The worker's calls are done on the window's thread.
+        If Me.IsHandleCreated AndAlso Me.InvokeRequired Then
+            Me.Invoke(New Action(Of Boolean)(AddressOf subEnableControls), blnEnable)
+            Exit Sub
+        End If
+
         With Me
             .txtGenericName.Enabled = False
             .cmdBrowse.Enabled = blnEnable
@@ -264,7 +270,7 @@ L0:
         On Error GoTo L3
 
         If Me.blnForward = False Then
-            strDestinalFolderPath = txtDestinationFolder.Text
+            strDestinalFolderPath = fncOnWindowThread(txtDestinationFolder, "Text")
         Else
             ' Forward mode sends documents to the temp folder, with the trailing slash removed. A
             ' typed folder is only trimmed later, in ProcessMailToTemp.
@@ -274,7 +280,7 @@ L0:
         blnGenericName = False
         ' The naming choice is read once per run. ProcessMailToTemp depends on blnGenericName and
         ' the strOutputFileName* and strSep* fields filled by cmdProcess_Click.
-        If Me.optNamingGeneric.Checked Then
+        If fncOnWindowThread(optNamingGeneric, "Checked") Then
             blnGenericName = True
         End If
 
@@ -299,10 +305,10 @@ L0:
             ' The settings are written before any item is processed. They stay saved even if the
             ' run is cancelled or fails, and the folder text is stored in forward mode too.
             With objGlobalSettings
-                .strBatchFolderPath = txtDestinationFolder.Text
+                .strBatchFolderPath = fncOnWindowThread(txtDestinationFolder, "Text")
                 If blnGenericName Then
                     .intBatchNamingOption = 0 ' 0 for generic name
-                    .strGenericName = txtGenericName.Text
+                    .strGenericName = fncOnWindowThread(txtGenericName, "Text")
                 Else
                     .intBatchNamingOption = 1 ' 1 for use of metadata
                 End If
@@ -310,11 +316,11 @@ L0:
             End With
 
             iItemCount = oCount.Count
-            pb.Visible = True
-            lblWarning.Text = "Please wait... working..."
-            lblWarning.Visible = True
+            fncOnWindowThread(pb, "Visible", True)
+            fncOnWindowThread(lblWarning, "Text", "Please wait... working...")
+            fncOnWindowThread(lblWarning, "Visible", True)
 
-            pb.Visible = True
+            fncOnWindowThread(pb, "Visible", True)
 
 
             ' Batch count example: with a batch size of 10, 25 items give Ceiling(2.5) = 3 batches
@@ -375,6 +381,7 @@ L0:
                         ReleaseCOM(oFirstOutlookItem, True)
                         oFirstOutlookItem = Nothing
                         Err.Clear()
+                        On Error GoTo L3
                     End If
 
                 Next
@@ -405,7 +412,7 @@ L2:
 
         subEnableControls(True)
 
-        cmdProcess.Enabled = True
+        fncOnWindowThread(cmdProcess, "Enabled", True)
 
         ReleaseCOM(oFirstOutlookItem, True)
         oFirstOutlookItem = Nothing
@@ -436,13 +443,13 @@ L3:
         On Error GoTo L3
 
         If Me.blnForward = False Then
-            strDestinalFolderPath = txtDestinationFolder.Text
+            strDestinalFolderPath = fncOnWindowThread(txtDestinationFolder, "Text")
         Else
             strDestinalFolderPath = fncClearEndSlash(GetWindowsTempEpoFolder())
         End If
 
         blnGenericName = False
-        If Me.optNamingGeneric.Checked Then
+        If fncOnWindowThread(optNamingGeneric, "Checked") Then
             blnGenericName = True
         End If
 
@@ -465,10 +472,10 @@ L3:
         If Not oCount Is Nothing Then
 
             With objGlobalSettings
-                .strBatchFolderPath = txtDestinationFolder.Text
+                .strBatchFolderPath = fncOnWindowThread(txtDestinationFolder, "Text")
                 If blnGenericName Then
                     .intBatchNamingOption = 0 ' 0 for generic name
-                    .strGenericName = txtGenericName.Text
+                    .strGenericName = fncOnWindowThread(txtGenericName, "Text")
                 Else
                     .intBatchNamingOption = 1 ' 1 for use of metadata
                 End If
@@ -478,11 +485,11 @@ L3:
             objXMLFilePath = New Collections.Generic.Dictionary(Of Integer, String)
 
             iItemCount = oCount.Count
-            pb.Visible = True
-            lblWarning.Text = "Please wait... working..."
-            lblWarning.Visible = True
+            fncOnWindowThread(pb, "Visible", True)
+            fncOnWindowThread(lblWarning, "Text", "Please wait... working...")
+            fncOnWindowThread(lblWarning, "Visible", True)
 
-            pb.Visible = True
+            fncOnWindowThread(pb, "Visible", True)
 
             Dim decBatch As Decimal = iItemCount / PACKET_BATCH_SIZE
             Dim iTotalBatch As Integer = Math.Ceiling(decBatch)
@@ -547,6 +554,7 @@ L3:
                         ReleaseCOM(oFirstOutlookItem, True)
                         oFirstOutlookItem = Nothing
                         Err.Clear()
+                        On Error GoTo L3
 
                     End If
                 Next
@@ -607,7 +615,7 @@ L2:
 
         subEnableControls(True)
 
-        cmdProcess.Enabled = True
+        fncOnWindowThread(cmdProcess, "Enabled", True)
 
         ReleaseCOM(oFirstOutlookItem, True)
         oFirstOutlookItem = Nothing
@@ -652,7 +660,7 @@ L3:
                         ' Generic names use the item's overall position, for example "Invoice" and
                         ' item 7 give "Invoice7". They are not checked against colFiles, and the
                         ' attachment prefix stays empty.
-                        strOutputFileName = Me.txtGenericName.Text & i
+                        strOutputFileName = fncOnWindowThread(txtGenericName, "Text") & i
                     End If
 
                     ' A metadata name can come back empty, so the position number still keeps it

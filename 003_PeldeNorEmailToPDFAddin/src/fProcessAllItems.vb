@@ -66,7 +66,7 @@ Err_Header:
         Dim strText As String = ""
         Dim intFolderCount As Integer = 0
 
-        If optNew1.Checked = True Then
+        If fncOnWindowThread(optNew1, "Checked") = True Then
             If Me.objNewFoldersList.dicList.Count > 0 Then
 
                 For Each objMonitorFolder In Me.objNewFoldersList.dicList.Values
@@ -160,8 +160,8 @@ Err_Header:
                 intCount = objItemsCol.Count
                 If intCount > 0 Then
 
-                    pb.Visible = True
-                    lblWarning.Text = LANG_PLEASE_WAIT
+                    fncOnWindowThread(pb, "Visible", True)
+                    fncOnWindowThread(lblWarning, "Text", LANG_PLEASE_WAIT)
 
                     '========================================================================
                     '20130604: Asynchronous Changes
@@ -216,11 +216,12 @@ Err_Header:
                                 ' again does not produce duplicates.
                                 If IsAlreadyAutoConvertedEmail(ouiItem) = False Then
 
-                                    ProcessMailToTempProcessAllItems(intProcessedCount, ouiItem, objXML, objRootElement, intAddZero, strDestinalFolderPath, colfiles, objFolderSetting)
-
                                     ' The flag is set once the item is added to the job, before
-                                    ' the helper has converted it.
-                                    SetAutoProcessFlag(ouiItem)
+                                    ' the helper has converted it; an item that could not be saved
+                                    ' stays unflagged, so a later run tries it again.
+                                    If ProcessMailToTempProcessAllItems(intProcessedCount, ouiItem, objXML, objRootElement, intAddZero, strDestinalFolderPath, colfiles, objFolderSetting) Then
+                                        SetAutoProcessFlag(ouiItem)
+                                    End If
 
                                 End If
 
@@ -231,6 +232,7 @@ Err_Header:
                                 ReleaseCOM(ouiItem, True)
                                 ouiItem = Nothing
                                 Err.Clear()
+                                On Error GoTo Err_Header
                             End If
                         Next
 
@@ -259,6 +261,10 @@ Err_Header:
 
                         End If
 
+                        ' A cancel ends the run with the batch it stopped in, whose items are
+                        ' already flagged; the later batches are not started.
+                        If e.Cancel Then Exit For
+
                     Next
 
                 End If
@@ -279,9 +285,9 @@ Err_End:
         '================================
         'Clear Batch 
         '================================
-        lblWarning.Text = LANG_SUCCESS_PROCESS
-        pb.Visible = False
-        cmdProceed.Enabled = True
+        fncOnWindowThread(lblWarning, "Text", LANG_SUCCESS_PROCESS)
+        fncOnWindowThread(pb, "Visible", False)
+        fncOnWindowThread(cmdProceed, "Enabled", True)
 
         ReleaseCOM(ouiItem, True)
         ouiItem = Nothing
@@ -342,9 +348,9 @@ Err_Header:
                 intCount = objItemsCol.Count
                 If intCount > 0 Then
 
-                    pb.Visible = True
+                    fncOnWindowThread(pb, "Visible", True)
 
-                    lblWarning.Text = LANG_PLEASE_WAIT
+                    fncOnWindowThread(lblWarning, "Text", LANG_PLEASE_WAIT)
 
                     '========================================================================
                     '20130604: Asynchronous Changes
@@ -402,9 +408,9 @@ Err_Header:
 
                                 If IsAlreadyAutoConvertedEmail(ouiItem) = False Then
 
-                                    ProcessMailToTempProcessAllItems(intProcessedCount, ouiItem, objXML, objRootElement, intAddZero, strDestinalFolderPath, colfiles, objFolderSetting)
-
-                                    SetAutoProcessFlag(ouiItem)
+                                    If ProcessMailToTempProcessAllItems(intProcessedCount, ouiItem, objXML, objRootElement, intAddZero, strDestinalFolderPath, colfiles, objFolderSetting) Then
+                                        SetAutoProcessFlag(ouiItem)
+                                    End If
 
                                 End If
 
@@ -413,6 +419,7 @@ Err_Header:
                                 ReleaseCOM(ouiItem, True)
                                 ouiItem = Nothing
                                 Err.Clear()
+                                On Error GoTo Err_Header
                             End If
                         Next
 
@@ -497,9 +504,9 @@ Err_End:
         objPageResultsNode = Nothing
         '================================
 
-        lblWarning.Text = LANG_SUCCESS_PROCESS
-        pb.Visible = False
-        cmdProceed.Enabled = True
+        fncOnWindowThread(lblWarning, "Text", LANG_SUCCESS_PROCESS)
+        fncOnWindowThread(pb, "Visible", False)
+        fncOnWindowThread(cmdProceed, "Enabled", True)
 
         ReleaseCOM(ouiItem, True)
         ouiItem = Nothing
@@ -521,11 +528,12 @@ Err_Header:
     ''' <param name="strDestinalFolderPath"></param>
     ''' <param name="colFiles"></param>
     ''' <param name="objFolderSetting"></param>
+    ''' <returns>False when the item could not be saved or an error occurred, so it is not flagged as converted</returns>
     ''' <remarks>Does not close the opened Window. Allows multiple windows to be open and created</remarks>
-    Private Sub ProcessMailToTempProcessAllItems(ByVal i As Integer, ByVal ouiItem As Object, ByVal objXML As Object, _
+    Private Function ProcessMailToTempProcessAllItems(ByVal i As Integer, ByVal ouiItem As Object, ByVal objXML As Object, _
                                                  ByVal objRootElement As System.Xml.XmlElement, ByVal intTotalItems As Integer, _
                                                  ByVal strDestinalFolderPath As String, ByVal colFiles As cSingleList, _
-                                                 ByVal objFolderSetting As cMonitoredFolder)
+                                                 ByVal objFolderSetting As cMonitoredFolder) As Boolean
 
         On Error GoTo Err_Header
 
@@ -565,9 +573,10 @@ Err_Header:
                 strAttachmentTempFolder = ""
 
                 strTempPathSource = SaveDocumentFromSpecfiedPath(ouiItem, strTempDestinalFolderPath, 17, False, False, False, True, False, strAttachmentTempFolder, objFolderSetting.intPDFType, False, Nothing, intTotalItems)
+                If strTempPathSource = "" Then Exit Function
 
-                ' One ConvertFile entry is written per supported item. Unsupported items add
-                ' nothing, so a batch file can hold fewer entries than intTotalItems.
+                ' One ConvertFile entry is written per supported item that was saved. Other items
+                ' add nothing, so a batch file can hold fewer entries than intTotalItems.
                 objXMLElement = objRootElement.AppendChild(objXML.CreateElement("ConvertFile"))
 
                 'Check if  prefix
@@ -598,12 +607,13 @@ Err_Header:
             End If
         End If
 
+        ProcessMailToTempProcessAllItems = True
 Err_End:
-        Exit Sub
+        Exit Function
 Err_Header:
         subGlobalErrorHandler(Err.Description, Err.Number, Erl(), "fProcessAllItems.ProcessMailToTemp")
 
-    End Sub
+    End Function
 
 #End Region
 

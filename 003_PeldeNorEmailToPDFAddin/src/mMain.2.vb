@@ -893,6 +893,21 @@ L0:
         Err.Clear()
     End Function
 
+    ''' <summary>
+    ''' A worker reads and sets the properties of a window's controls through here, so that it is
+    ''' done on the window's thread; without objValue the property is read. A window already closed
+    ''' has no handle, and it is done where it is.
+    ''' </summary>
+    Friend Function fncOnWindowThread(ByVal objControl As Windows.Forms.Control, ByVal strProperty As String, Optional ByVal objValue As Object = Nothing) As Object
+        Dim objWindow As Windows.Forms.Control = objControl.TopLevelControl
+        If objWindow IsNot Nothing AndAlso objWindow.IsHandleCreated AndAlso objWindow.InvokeRequired Then
+            Return objWindow.Invoke(New Func(Of Windows.Forms.Control, String, Object, Object)(AddressOf fncOnWindowThread), objControl, strProperty, objValue)
+        End If
+        If objValue Is Nothing Then Return CallByName(objControl, strProperty, CallType.Get)
+        CallByName(objControl, strProperty, CallType.Let, objValue)
+        Return Nothing
+    End Function
+
 #End Region
 
 End Module

@@ -48,6 +48,10 @@ internal static class ProgramHost
         log = Environment.GetEnvironmentVariable("PROGRAMHOST_LOG");
         string scriptFile = Environment.GetEnvironmentVariable("PROGRAMHOST_SCRIPT");
         if (!string.IsNullOrEmpty(scriptFile)) script = File.ReadAllLines(scriptFile).ToList();
+        // In the add-in's host, a window's handle used from a thread other than its own fails, as under
+        // a debugger on Windows. Not in the other programs: Mono also counts a modal dialog shown on a
+        // worker thread as such a use, when it disables the other threads' windows.
+        Control.CheckForIllegalCrossThreadCalls = Path.GetFileName(exe) == "OutlookHost.exe";
         new Thread(Watch) { IsBackground = true }.Start();
         return AppDomain.CurrentDomain.ExecuteAssembly(exe, args);
     }

@@ -94,8 +94,9 @@ L0:
 
 
     ''' <summary>
-    ''' Exact, case-insensitive match against eight base classes. Any other class returns True, so
-    ''' "IPM.Note.SMIME" is True, but so are "IPM.Schedule.Meeting.Request" and "IPM.StickyNote".
+    ''' Exact, case-insensitive match against eight base classes. Any other class returns True only
+    ''' when it is an S/MIME or secure class, so "IPM.Note.SMIME" is True, while
+    ''' "IPM.Schedule.Meeting.Request" and "IPM.StickyNote" are not.
     ''' </summary>
     Public Function IsDigitallySignedOrEncryptedItem(MessageClass As String) As Boolean
         Dim blnNormalMessageClass As Boolean = False
@@ -109,11 +110,10 @@ L0:
             Case "IPM.ACTIVITY" : blnNormalMessageClass = False
             Case "IPM.POST" : blnNormalMessageClass = False
             Case "IPM.SCHEDULE" : blnNormalMessageClass = False
-            Case Else : blnNormalMessageClass = True
+            Case Else : blnNormalMessageClass = (InStr(UCase(MessageClass), ".SMIME") > 0 Or InStr(UCase(MessageClass), ".SECURE") > 0)
         End Select
 
-        ' Despite the variable name, True here means the class is not one of the plain classes
-        ' listed above.
+        ' Despite the variable name, True here means a signed or encrypted class.
         Return blnNormalMessageClass
     End Function
 

@@ -409,6 +409,9 @@ Public Module mWordAutomation
 
 1810:                       If Len(strOutputFileName) > 8 Then
 1820:                           strOutputFileName = Left(strOutputFileName, 8)
+                            Else
+                                'Already short: the folder alone is too long
+                                Exit Do
 1830:                       End If
 
 1840:                       If strOutputFileName <> "" Then

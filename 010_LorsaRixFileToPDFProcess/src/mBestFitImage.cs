@@ -169,8 +169,8 @@ namespace LorsaRix.FileToPDFProcess
 				// 4000x3000 image with TargetHeight 800 gives width 1067. Height is not checked
 				// against the source, so this path can also enlarge.
 				int tempWidth = System.Convert.ToInt32(System.Math.Round((double)tempHeight / OldImage.Height * OldImage.Width));
-				// Only images wider than the target are resized at all; a narrower image keeps its
-				// own size even when it is taller than TargetHeight.
+				// An image wider than the target is fitted to it; a narrower one keeps its own size
+				// unless it is taller than TargetHeight, when the height-based size above is used.
 				if (OldImage.Width > TargetWidth)
 				{
 					// When the height-based width still overflows, width becomes the limit and
@@ -181,7 +181,7 @@ namespace LorsaRix.FileToPDFProcess
 						tempHeight = System.Convert.ToInt32(System.Math.Round((double)tempWidth / OldImage.Width * OldImage.Height));
 					}
 				}
-				else
+				else if (OldImage.Height <= TargetHeight)
 				{
 					tempWidth = OldImage.Width;
 					tempHeight = OldImage.Height;

@@ -979,6 +979,8 @@ namespace LorsaRix.AnyFileToPdf
                 ComboBox cbo = cmbPDF;
                 cbo.Items.Add("Convert each file to own PDF file");
                 cbo.Items.Add("Combine all files into one PDF file");
+                cbo.Items.Add("Append all files to an existing PDF file");
+                cbo.Items.Add("Insert all files as cover page of an existing PDF file");
                 cbo.SelectedIndex = (int)intPdfOption;
                 tbDestinationFolder.Text = mMain.objUISettings.FolderDestinationFolder;
                 cbo = null;

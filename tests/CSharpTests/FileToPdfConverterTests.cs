@@ -266,6 +266,11 @@ namespace CSharpTests
             Assert.Empty(lstWindows);
             Assert.Equal(new[] { "order.txt.pdf" }, Directory.GetFiles(strOutput).Select(Path.GetFileName));
             Assert.False(File.Exists(Path.Combine(strFolder, "stray.pdf")));
+
+            // An e-mail's attachments are converted beside it.
+            File.Copy(Files.Data("statement.eml"), Path.Combine(strWatched, "statement.eml"));
+            Convert(new string[0], Path.Combine(strWatched, "statement.eml"), "6");
+            Assert.Contains("EML ATTACHMENT TEXT", Pdf.Text(Path.Combine(strOutput, "doc.pdf")));
         }
 
         [Fact]
